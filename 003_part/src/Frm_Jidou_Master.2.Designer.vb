@@ -1,0 +1,55 @@
+Partial Class Frm_Jidou_Master
+    Inherits 請求ソフト.Frm_Base_Main
+
+    Friend WithEvents grpGroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents pnlPanel1 As System.Windows.Forms.Panel
+    Friend WithEvents txtJidouMeiNm As System.Windows.Forms.TextBox
+    Friend WithEvents txtJidouCd As System.Windows.Forms.TextBox
+    Friend WithEvents lblJidouCd As System.Windows.Forms.Label
+    Friend WithEvents lblJidouShiNm As System.Windows.Forms.Label
+    Friend WithEvents lblJidouMeiNm As System.Windows.Forms.Label
+    Friend WithEvents txtJidouShiNm As System.Windows.Forms.TextBox
+    Friend WithEvents btnJidouKensaku As System.Windows.Forms.Button
+    Friend WithEvents grpGroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents pnlPanel3 As System.Windows.Forms.Panel
+    Friend WithEvents btnExcel As System.Windows.Forms.Button
+    Friend WithEvents btnCSV As System.Windows.Forms.Button
+    Friend WithEvents grpGroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblNendoShitei As System.Windows.Forms.Label
+    Friend WithEvents btnSakujo As System.Windows.Forms.Button
+    Friend WithEvents dgvJidou_Master As System.Windows.Forms.DataGridView
+    Friend WithEvents btnSansho As System.Windows.Forms.Button
+    Friend WithEvents btnSyusei As System.Windows.Forms.Button
+    Friend WithEvents btnShinki As System.Windows.Forms.Button
+    Friend WithEvents chkTaisho As System.Windows.Forms.CheckBox
+    Friend WithEvents lblNenrei As System.Windows.Forms.Label
+    Friend WithEvents grpGroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents pnlPanel2 As System.Windows.Forms.Panel
+    Friend WithEvents txtShisetsuNm As System.Windows.Forms.TextBox
+    Friend WithEvents txtShisetsuKb As System.Windows.Forms.TextBox
+    Friend WithEvents txtShisetsuCd As System.Windows.Forms.TextBox
+    Friend WithEvents lblShisetsuCd As System.Windows.Forms.Label
+    Friend WithEvents lblShisetsuKb As System.Windows.Forms.Label
+    Friend WithEvents lblShisetsuNm As System.Windows.Forms.Label
+    Friend WithEvents btnShisetsuKensaku As System.Windows.Forms.Button
+    Friend WithEvents cmbNenrei As System.Windows.Forms.ComboBox
+    Friend WithEvents lblNendo As System.Windows.Forms.Label
+    Friend WithEvents txtNendoShitei As System.Windows.Forms.TextBox
+    Friend WithEvents chkTekiyou As System.Windows.Forms.CheckBox
+    Friend WithEvents btnRireki As System.Windows.Forms.Button
+    Friend WithEvents btnTaisho As System.Windows.Forms.Button
+    Friend WithEvents btnZenSentaku As System.Windows.Forms.Button
+    Friend WithEvents btnEnchouTime As System.Windows.Forms.Button
+    Friend WithEvents lblTaisyoYM As System.Windows.Forms.Label
+    Friend WithEvents dtpTaisyouYM As System.Windows.Forms.DateTimePicker
+    Friend WithEvents btnFukusha As System.Windows.Forms.Button
+    Friend WithEvents btnKakoRireki As System.Windows.Forms.Button
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents btnFoldJidouKensaku As System.Windows.Forms.Button
+    Friend WithEvents btnFoldShisetsuKensaku As System.Windows.Forms.Button
+    Friend WithEvents btnShowRirekiList As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents btnNendoKoushin As System.Windows.Forms.Button
+    Friend WithEvents dgcJidouMasterPk As System.Windows.Forms.DataGridViewTextBoxColumn
+End Class

@@ -1,0 +1,54 @@
+Partial Class Frm_Jidou_Master_Main
+    Inherits 請求ソフト.Frm_Base_Main
+
+    Friend WithEvents pnlPanel1 As System.Windows.Forms.Panel
+    Friend WithEvents txtJidouCd As System.Windows.Forms.TextBox
+    Friend WithEvents lblJidouCd As System.Windows.Forms.Label
+    Friend WithEvents lblJidouShimei_Kana As System.Windows.Forms.Label
+    Friend WithEvents txtJidouShi_Kana As System.Windows.Forms.TextBox
+    Friend WithEvents grpGroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblNyushoYMD As System.Windows.Forms.Label
+    Friend WithEvents dtpTaishoYMD As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lblTaishoYMD As System.Windows.Forms.Label
+    Friend WithEvents dtpNyushoYMD As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lblHosokuKyuhu As System.Windows.Forms.Label
+    Friend WithEvents txtHutanGaku As System.Windows.Forms.TextBox
+    Friend WithEvents lblHutanGaku As System.Windows.Forms.Label
+    Friend WithEvents lblHutanKb As System.Windows.Forms.Label
+    Friend WithEvents lblNinteiKb As System.Windows.Forms.Label
+    Friend WithEvents dtpJidouSeinenYMD As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lblJidouSeinenYMD As System.Windows.Forms.Label
+    Friend WithEvents txtHogoshaShi As System.Windows.Forms.TextBox
+    Friend WithEvents lblHogoshaShimei As System.Windows.Forms.Label
+    Friend WithEvents txtJidouMei_Kana As System.Windows.Forms.TextBox
+    Friend WithEvents txtJidouShi As System.Windows.Forms.TextBox
+    Friend WithEvents lblJidouShimei As System.Windows.Forms.Label
+    Friend WithEvents cmbHosokuKyuhu As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbKyoudaiKb As System.Windows.Forms.ComboBox
+    Friend WithEvents lblKyoudaiKb As System.Windows.Forms.Label
+    Friend WithEvents cmbHutanKb As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbNinteiKb As System.Windows.Forms.ComboBox
+    Friend WithEvents lblNenrei As System.Windows.Forms.Label
+    Friend WithEvents btnBackSansho As System.Windows.Forms.Button
+    Friend WithEvents dtpTekiyouYMD_Kaishi As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpTekiyouYMD_Syuryo As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lblTekiyouYMD_Syuryo As System.Windows.Forms.Label
+    Friend WithEvents lblTekiyouYMD_Kaishi As System.Windows.Forms.Label
+    Friend WithEvents btnExec As System.Windows.Forms.Button
+    Friend WithEvents lblKara1 As System.Windows.Forms.Label
+    Friend WithEvents lblHissu1 As System.Windows.Forms.Label
+    Friend WithEvents lblHissu8 As System.Windows.Forms.Label
+    Friend WithEvents lblHissu7 As System.Windows.Forms.Label
+    Friend WithEvents lblHissu4 As System.Windows.Forms.Label
+    Friend WithEvents lblHissu3 As System.Windows.Forms.Label
+    Friend WithEvents lblHissu2 As System.Windows.Forms.Label
+    Friend WithEvents lblHissu5 As System.Windows.Forms.Label
+    Friend WithEvents lblKara2 As System.Windows.Forms.Label
+    Friend WithEvents dtpNinteiYMD_Kaishi As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpNinteiYMD_Syuryo As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lblNinteiYMD As System.Windows.Forms.Label
+    Friend WithEvents lblNinteiInf As System.Windows.Forms.Label
+    Friend WithEvents txtJusho1 As System.Windows.Forms.TextBox
+    Friend WithEvents lblJusho As System.Windows.Forms.Label
+    Friend WithEvents txtHogoshaMei As System.Windows.Forms.TextBox
+End Class

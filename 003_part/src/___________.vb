@@ -1,0 +1,289 @@
+Imports 請求ソフト.単価取得ロジック.eo
+
+''' <summary>
+''' Same lookup code "250" and flow as no852, but 処遇改善等加算I加算額 is fixed at 0, so only 単価 drives the
+''' amounts.
+''' </summary>
+Module no856_施設_看護師雇用補助費
+
+    Public Function 施設_看護師雇用補助費001(iKijunDT As Date, ByVal p_eoFNB公定施設情報 As EOFNBKoteiShisetsuJoho, ByVal p_eoFNB公定価格情報 As EOFNBKoteiKakakuJoho, ByRef p_eoFNB市助成_情報 As ShiJoseiJoho) As Integer
+
+        ' ret holds the lookup status and is returned unchanged. -1 means failure.
+        Dim ret As Integer
+
+        LogClass.OutDebugLog("施設_看護師雇用補助費001 開始", "")
+
+        Dim s As String
+        s = ""
+
+        '適用年月の取得
+        s = メイン処理.get適用年月(iKijunDT)
+
+        '事業者用補正テーブルから、単価を取得する
+        Dim eoFZJigyoYokenJohou As New 単価取得ロジック.eo.EOFZJigyoYokenJohou
+
+        ' 項目０１ is read as 単価 and 項目０２ as 処遇改善等加算I.
+        ret = 単価取得2(p_eoFNB市助成_情報.get事業コード(),
+             "250",
+             p_eoFNB市助成_情報.get年度(), p_eoFNB市助成_情報.get改正区分(), p_eoFNB市助成_情報.get公定価格算定種別(),
+             p_eoFNB市助成_情報.get保育所変数種別(),
+             Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing,
+             s, eoFZJigyoYokenJohou)
+
+
+        ' On -1 nothing is written to p_eoFNB市助成_情報.
+        If ret = -1 Then
+            LogClass.OutDebugLog("施設_看護師雇用補助費001 終了/ " & ret, "")
+            Return ret
+        End If
+
+        ' Val then Long.Parse: non-numeric text becomes 0, and a table value with a fraction
+        ' throws.
+        Dim 単価 As Long                              '単価
+        Dim 処遇改善等加算I As Long                   '処遇改善等加算I
+        Dim 加算率 As Integer                         '加算率
+
+        '設定
+        '単価
+        単価 = Long.Parse(Val(eoFZJigyoYokenJohou.get項目０１().ToString.Trim))
+        処遇改善等加算I = Long.Parse(Val(eoFZJigyoYokenJohou.get項目０２().ToString.Trim))
+
+        '加算率
+        加算率 = p_eoFNB公定施設情報.get加算率()
+
+        Dim 端数処理桁数 As String         '端数処理桁数
+        Dim 端数処理方法 As String         '端数処理方法
+
+        端数処理桁数 = p_eoFNB公定施設情報.get端数処理桁数()
+        端数処理方法 = p_eoFNB公定施設情報.get端数処理方法()
+
+        '処遇改善等加算I加算額
+        Dim 処遇改善等加算I加算額 As Long    ''処遇改善等加算I加算額
+        処遇改善等加算I加算額 = 0            '算定月改正により不要となっていた計算をコメント
+
+        'FN単位項目名
+        Dim sFNTanniKoumokumei As String    'FN単位項目名
+        ' With the addition fixed at 0 the amount is 単価 × 数量, e.g. 8000 × 1.5 = 12000, with no
+        ' rounding.
+        Dim result加算額 As Decimal
+
+        sFNTanniKoumokumei = 単価 + 処遇改善等加算I加算額
+
+        ' Blank or non-numeric input gives 数量 0 and an amount of 0.
+        Dim 数量 As Decimal   '数量
+        数量 = Decimal.Parse(Val(p_eoFNB市助成_情報.get画面入力値１().ToString.Trim))
+
+
+        result加算額 = Long.Parse(sFNTanniKoumokumei) * 数量
+        p_eoFNB市助成_情報.set加算額(result加算額)
+
+        p_eoFNB市助成_情報.set加算名(FNコード.Get_FNコード_加算名(iKijunDT, p_eoFNB市助成_情報.get保育所変数種別()))
+
+        ' 処遇改善等加算I and 加算率 are recorded as results although they do not enter the amount.
+        p_eoFNB市助成_情報.set結果単価(単価)
+        p_eoFNB市助成_情報.set結果処遇改善等単価(処遇改善等加算I)
+        p_eoFNB市助成_情報.set結果加算率(加算率)
+        p_eoFNB市助成_情報.set結果数量(数量)
+
+
+        LogClass.OutDebugLog("施設_看護師雇用補助費001 終了/ " & ret, "")
+        Return ret
+
+    End Function
+
+    '賞与分
+    Public Function 施設_看護師雇用補助費_賞与001(iKijunDT As Date, ByVal p_eoFNB公定施設情報 As EOFNBKoteiShisetsuJoho, ByVal p_eoFNB公定価格情報 As EOFNBKoteiKakakuJoho, ByRef p_eoFNB市助成_情報 As ShiJoseiJoho) As Integer
+
+        ' Bonus amount is 単価 × the 項目０３ rate × 数量, rounded by the facility's rounding settings.
+        Dim ret As Integer
+
+        LogClass.OutDebugLog("施設_看護師雇用補助費_賞与001 開始", "")
+
+        Dim s As String
+        s = ""
+
+        '適用年月の取得
+        s = メイン処理.get適用年月(iKijunDT)
+
+        '事業者用補正テーブルから、単価を取得する
+        Dim eoFZJigyoYokenJohou As New 単価取得ロジック.eo.EOFZJigyoYokenJohou
+
+        ret = 単価取得2(p_eoFNB市助成_情報.get事業コード(),
+             "250",
+             p_eoFNB市助成_情報.get年度(), p_eoFNB市助成_情報.get改正区分(), p_eoFNB市助成_情報.get公定価格算定種別(),
+             p_eoFNB市助成_情報.get保育所変数種別(),
+             Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing,
+             s, eoFZJigyoYokenJohou)
+
+
+        ' On -1 nothing is written to p_eoFNB市助成_情報.
+        If ret = -1 Then
+            LogClass.OutDebugLog("施設_看護師雇用補助費_賞与001 終了/ " & ret, "")
+            Return ret
+        End If
+
+        Dim 単価 As Long                              '単価
+        Dim 処遇改善等加算I As Long                   '処遇改善等加算I
+        Dim 加算率 As Integer                         '加算率
+        Dim i100分率 As Decimal
+
+        '設定
+        '単価
+        単価 = Long.Parse(Val(eoFZJigyoYokenJohou.get項目０１().ToString.Trim))
+        処遇改善等加算I = Long.Parse(Val(eoFZJigyoYokenJohou.get項目０２().ToString.Trim))
+        'FNアラート　制度改正（2015年5月）説明会資料P30
+        '加算率
+        加算率 = p_eoFNB公定施設情報.get加算率()
+
+
+        'i100分率
+        i100分率 = Decimal.Parse(Val(eoFZJigyoYokenJohou.get項目０３.ToString))
+
+        Dim 端数処理桁数 As String         '端数処理桁数
+        Dim 端数処理方法 As String         '端数処理方法
+
+        端数処理桁数 = p_eoFNB公定施設情報.get端数処理桁数()
+        端数処理方法 = p_eoFNB公定施設情報.get端数処理方法()
+
+        '処遇改善等加算I加算額
+        Dim 処遇改善等加算I加算額 As Long    ''処遇改善等加算I加算額
+        処遇改善等加算I加算額 = 0            '算定月改正の場合不要となった計算をコメント
+
+        Dim 数量 As Decimal   '数量
+        数量 = Decimal.Parse(Val(p_eoFNB市助成_情報.get画面入力値１().ToString.Trim))
+
+
+        ' After the rounding call, gaku must hold an integer string, or Long.Parse below throws.
+        Dim gaku As String = String.Empty
+
+        'R4.6.1 根拠資料変更による改修--------------------------------------START
+        '2022/6/1以降と以前で計算方法が異なる。
+        '以前の計算に関してはそれ迄の計算方法を踏襲。
+        If iKijunDT < CDate("2022/06/01") Then
+            端数計算.加算調整額端数処理２((単価 + 処遇改善等加算I加算額) * i100分率 * 数量, 100, 端数処理桁数, 端数処理方法, gaku)
+        Else
+            端数計算.加算調整額端数処理２((単価 + 処遇改善等加算I加算額) * i100分率, 100, 端数処理桁数, 端数処理方法, gaku)
+            ' From 2022/06/01 the per-unit amount is rounded first and then multiplied, with
+            ' Decimal.ToInt64 truncating any fraction. Before that date the total is rounded once.
+            ' The comparison includes the time of day.
+            gaku = Convert.ToString(Decimal.ToInt64(Decimal.Parse(gaku) * Decimal.Parse(数量)))
+        End If
+        'R4.6.1 根拠資料変更による改修--------------------------------------END
+
+
+        p_eoFNB市助成_情報.set加算額(Long.Parse(gaku))
+
+        p_eoFNB市助成_情報.set加算名(FNコード.Get_FNコード_加算名(iKijunDT, p_eoFNB市助成_情報.get保育所変数種別()))
+
+        ' 処遇改善等加算I and 加算率 are stored only for display here.
+        p_eoFNB市助成_情報.set結果単価(単価)
+        p_eoFNB市助成_情報.set結果処遇改善等単価(処遇改善等加算I)
+        p_eoFNB市助成_情報.set結果加算率(加算率)
+        p_eoFNB市助成_情報.set結果数量(数量)
+
+        '根拠内容に単価()×100分率を表示する
+        p_eoFNB市助成_情報.set根拠内容０５(i100分率.ToString)
+
+        LogClass.OutDebugLog("施設_看護師雇用補助費_賞与001 終了/ " & ret, "")
+        Return ret
+
+    End Function
+
+    '賞与分 ２）の場合
+    Public Function 施設_看護師雇用補助費_賞与002(iKijunDT As Date, ByVal p_eoFNB公定施設情報 As EOFNBKoteiShisetsuJoho, ByVal p_eoFNB公定価格情報 As EOFNBKoteiKakakuJoho, ByRef p_eoFNB市助成_情報 As ShiJoseiJoho) As Integer
+
+        ' Same as 賞与001 except the rate comes from 項目０４.
+        Dim ret As Integer
+
+        LogClass.OutDebugLog("施設_看護師雇用補助費_賞与002 開始", "")
+
+        Dim s As String
+        s = ""
+
+        '適用年月の取得
+        s = メイン処理.get適用年月(iKijunDT)
+
+        ' 数量 is read before the lookup but used only after it succeeds.
+        Dim 数量 As Decimal   '数量
+        数量 = Decimal.Parse(Val(p_eoFNB市助成_情報.get画面入力値１().ToString.Trim))
+
+
+        '事業者用補正テーブルから、単価を取得する
+        Dim eoFZJigyoYokenJohou As New 単価取得ロジック.eo.EOFZJigyoYokenJohou
+
+        ret = 単価取得2(p_eoFNB市助成_情報.get事業コード(),
+             "250",
+             p_eoFNB市助成_情報.get年度(), p_eoFNB市助成_情報.get改正区分(), p_eoFNB市助成_情報.get公定価格算定種別(),
+             p_eoFNB市助成_情報.get保育所変数種別(),
+             Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing,
+             s, eoFZJigyoYokenJohou)
+
+
+        If ret = -1 Then
+            LogClass.OutDebugLog("施設_看護師雇用補助費_賞与002 終了/ " & ret, "")
+            Return ret
+        End If
+
+        Dim 単価 As Long                              '単価
+        Dim 処遇改善等加算I As Long                   '処遇改善等加算I
+        Dim 加算率 As Integer                         '加算率
+        Dim i100分率 As Decimal
+
+        '設定
+        '単価
+        単価 = Long.Parse(Val(eoFZJigyoYokenJohou.get項目０１().ToString.Trim))
+        処遇改善等加算I = Long.Parse(Val(eoFZJigyoYokenJohou.get項目０２().ToString.Trim))
+
+        '加算率
+        加算率 = p_eoFNB公定施設情報.get加算率()
+
+        ' 項目０４ selects the second bonus rate.
+        i100分率 = Decimal.Parse(Val(eoFZJigyoYokenJohou.get項目０４().ToString.Trim))
+
+        Dim 端数処理桁数 As String         '端数処理桁数
+        Dim 端数処理方法 As String         '端数処理方法
+
+        端数処理桁数 = p_eoFNB公定施設情報.get端数処理桁数()
+        端数処理方法 = p_eoFNB公定施設情報.get端数処理方法()
+
+        '処遇改善等加算I加算額
+        Dim 処遇改善等加算I加算額 As Long    ''処遇改善等加算I加算額
+        処遇改善等加算I加算額 = 0             '算定月改正の場合不要となった計算をコメント
+
+
+        ' gaku must hold an integer string after rounding, or Long.Parse below throws.
+        Dim gaku As String = String.Empty
+
+        'R4.6.1 根拠資料変更による改修--------------------------------------START
+        '2022/6/1以降と以前で計算方法が異なる。
+        '以前の計算に関してはそれ迄の計算方法を踏襲。
+        If iKijunDT < CDate("2022/06/01") Then
+            端数計算.加算調整額端数処理２((単価 + 処遇改善等加算I加算額) * i100分率 * 数量, 100, 端数処理桁数, 端数処理方法, gaku)
+        Else
+            端数計算.加算調整額端数処理２((単価 + 処遇改善等加算I加算額) * i100分率, 100, 端数処理桁数, 端数処理方法, gaku)
+            ' Rounds per unit and then truncates after multiplying, from 2022/06/01 only.
+            gaku = Convert.ToString(Decimal.ToInt64(Decimal.Parse(gaku) * Decimal.Parse(数量)))
+        End If
+        'R4.6.1 根拠資料変更による改修--------------------------------------END
+
+
+        p_eoFNB市助成_情報.set加算額(Long.Parse(gaku))
+
+
+        p_eoFNB市助成_情報.set加算名(FNコード.Get_FNコード_加算名(iKijunDT, p_eoFNB市助成_情報.get保育所変数種別()))
+
+
+        p_eoFNB市助成_情報.set結果単価(単価)
+        p_eoFNB市助成_情報.set結果処遇改善等単価(処遇改善等加算I)
+        p_eoFNB市助成_情報.set結果加算率(加算率)
+        p_eoFNB市助成_情報.set結果数量(数量)
+
+        '根拠内容に単価()×100分率を表示する
+        p_eoFNB市助成_情報.set根拠内容０５(i100分率.ToString)
+
+
+        LogClass.OutDebugLog("施設_看護師雇用補助費_賞与002 終了/ " & ret, "")
+        Return ret
+    End Function
+
+End Module
