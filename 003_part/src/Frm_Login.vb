@@ -54,7 +54,7 @@ Public Class Frm_Login
                     If Environment.GetCommandLineArgs.GetValue(4).ToString() = "2" Then
                         ' 施設No(主キー)
                         Call ShisetsuInf("WHERE SHISETSU_NO  = '" + shisetsuRow(0).ToString() + "' AND '" _
-                                & Left(strKijunYM, 4) & Right(strKijunYM, 2) & "' BETWEEN M_SHISETSUJOHO.SHISETSU_TEKIYOU_START " _
+                                & Strings.Left(strKijunYM, 4) & Strings.Right(strKijunYM, 2) & "' BETWEEN M_SHISETSUJOHO.SHISETSU_TEKIYOU_START " _
                                 & "AND COALESCE(M_SHISETSUJOHO.SHISETSU_TEKIYOU_END,'999812') ORDER BY SHISETSU_NO")
                     End If
 
@@ -149,9 +149,9 @@ Public Class Frm_Login
                     If dsinputdata.Tables("dt_p_eo保育所情報").Rows(0)(1).ToString() = "2" Then
 
                         If (dsinputdata.Tables("dt_p_eo保育所情報").Rows(0)(0).ToString() = "14") Then
-                            Call Ningetsu_Set(Left(strKijunYM, 4) & Right(strKijunYM, 2), 2, dsinputdata)
+                            Call Ningetsu_Set(Strings.Left(strKijunYM, 4) & Strings.Right(strKijunYM, 2), 2, dsinputdata)
                         Else
-                            Call Ningetsu_Set(Left(strKijunYM, 4) & Right(strKijunYM, 2), 0, dsinputdata)
+                            Call Ningetsu_Set(Strings.Left(strKijunYM, 4) & Strings.Right(strKijunYM, 2), 0, dsinputdata)
                         End If
                     End If
 
@@ -1192,7 +1192,7 @@ Public Class Frm_Login
             Dim ds As DataSet = New DataSet
             Dim da As NpgsqlDataAdapter = New NpgsqlDataAdapter(strSQL, con)
             da.SelectCommand.Parameters.Add(New NpgsqlParameter("shisetsuNo", DbType.String)).Value = If(iSHISETSU_NO, "")
-            da.SelectCommand.Parameters.Add(New NpgsqlParameter("shikyutaisyoDate", DbType.String)).Value = Left(iSHIKYUTAISYO_DATE, 4) & Mid(iSHIKYUTAISYO_DATE, 6, 2)
+            da.SelectCommand.Parameters.Add(New NpgsqlParameter("shikyutaisyoDate", DbType.String)).Value = Strings.Left(iSHIKYUTAISYO_DATE, 4) & Mid(iSHIKYUTAISYO_DATE, 6, 2)
             da.Fill(ds, "t_seikyum_ss_code")
 
             If ds.Tables(0).Rows.Count > 0 Then

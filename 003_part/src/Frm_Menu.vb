@@ -453,6 +453,20 @@ Public Class Frm_Menu
         End If
     End Sub
 
+    ''' <summary>
+    ''' DB復元情報（db_fukugen）を取得する。テーブルが無い時は Nothing を返す。
+    ''' </summary>
+    Private Sub SelectDbFukugen(ByRef dtDbFukugen As System.Data.DataTable)
+        Try
+            Using da As New NpgsqlDataAdapter("SELECT * FROM db_fukugen", DBCONNECTION)
+                dtDbFukugen = New System.Data.DataTable()
+                da.Fill(dtDbFukugen)
+            End Using
+        Catch ex As PostgresException When ex.SqlState = "42P01"
+            dtDbFukugen = Nothing
+        End Try
+    End Sub
+
     Private Function setDbFukugen(ByVal filename As String, ByVal password As String) As Boolean
 
         Dim dtDbFukugen As New System.Data.DataTable()

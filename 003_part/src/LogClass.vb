@@ -288,25 +288,25 @@ Public Class LogClass
         '各データテーブル定義 
         For rowCount As Integer = 0 To dsParam.Tables("dt_p_eo施設定員実員情報").Rows.Count - 1 '行数分ループ
             For columnCount As Integer = 0 To dsParam.Tables("dt_p_eo施設定員実員情報").Columns.Count - 1 '列数分
-                datasheisetsu_teiin_jittsuin(rowCount, columnCount) = dsParam.Tables("dt_p_eo施設定員実員情報")(rowCount).Item(columnCount).ToString
+                datasheisetsu_teiin_jittsuin(rowCount, columnCount) = dsParam.Tables("dt_p_eo施設定員実員情報").Rows(rowCount).Item(columnCount).ToString
             Next
         Next
 
         For rowCount As Integer = 0 To dsParam.Tables("dt_p_listFNBS施設職員情報").Rows.Count - 1 '行数分ループ
             For columnCount As Integer = 0 To dsParam.Tables("dt_p_listFNBS施設職員情報").Columns.Count - 1 '列数分
-                datasheisetsu_shokuin(rowCount, columnCount) = dsParam.Tables("dt_p_listFNBS施設職員情報")(rowCount).Item(columnCount).ToString
+                datasheisetsu_shokuin(rowCount, columnCount) = dsParam.Tables("dt_p_listFNBS施設職員情報").Rows(rowCount).Item(columnCount).ToString
             Next
         Next
 
         For rowCount As Integer = 0 To dsParam.Tables("dt_p_list基準配置人数").Rows.Count - 1 '行数分ループ
             For columnCount As Integer = 0 To dsParam.Tables("dt_p_list基準配置人数").Columns.Count - 1 '列数分
-                datakijun_haichi_ninzu(rowCount, columnCount) = dsParam.Tables("dt_p_list基準配置人数")(rowCount).Item(columnCount).ToString
+                datakijun_haichi_ninzu(rowCount, columnCount) = dsParam.Tables("dt_p_list基準配置人数").Rows(rowCount).Item(columnCount).ToString
             Next
         Next
 
         For rowCount As Integer = 0 To dsParam.Tables("dt_p_eo教職員基準人数").Rows.Count - 1 '行数分ループ
             For columnCount As Integer = 0 To dsParam.Tables("dt_p_eo教職員基準人数").Columns.Count - 1 '列数分
-                datakyoshokuin_kijun_ninzu(rowCount, columnCount) = dsParam.Tables("dt_p_eo教職員基準人数")(rowCount).Item(columnCount).ToString
+                datakyoshokuin_kijun_ninzu(rowCount, columnCount) = dsParam.Tables("dt_p_eo教職員基準人数").Rows(rowCount).Item(columnCount).ToString
             Next
         Next
 
@@ -446,25 +446,25 @@ Public Class LogClass
         '各データテーブル定義 
         For rowCount As Integer = 0 To dsParam.Tables("dt_p_eo施設定員実員情報").Rows.Count - 1 '行数分ループ
             For columnCount As Integer = 0 To dsParam.Tables("dt_p_eo施設定員実員情報").Columns.Count - 1 '列数分
-                datasheisetsu_teiin_jittsuin(rowCount, columnCount) = dsParam.Tables("dt_p_eo施設定員実員情報")(rowCount).Item(columnCount).ToString
+                datasheisetsu_teiin_jittsuin(rowCount, columnCount) = dsParam.Tables("dt_p_eo施設定員実員情報").Rows(rowCount).Item(columnCount).ToString
             Next
         Next
 
         For rowCount As Integer = 0 To dsParam.Tables("dt_p_listfnbs施設職員情報").Rows.Count - 1 '行数分ループ
             For columnCount As Integer = 0 To dsParam.Tables("dt_p_listfnbs施設職員情報").Columns.Count - 1 '列数分
-                datasheisetsu_shokuin(rowCount, columnCount) = dsParam.Tables("dt_p_listfnbs施設職員情報")(rowCount).Item(columnCount).ToString
+                datasheisetsu_shokuin(rowCount, columnCount) = dsParam.Tables("dt_p_listfnbs施設職員情報").Rows(rowCount).Item(columnCount).ToString
             Next
         Next
 
         For rowCount As Integer = 0 To dsParam.Tables("dt_p_list基準配置人数").Rows.Count - 1 '行数分ループ
             For columnCount As Integer = 0 To dsParam.Tables("dt_p_list基準配置人数").Columns.Count - 1 '列数分
-                datakijun_haichi_ninzu(rowCount, columnCount) = dsParam.Tables("dt_p_list基準配置人数")(rowCount).Item(columnCount).ToString
+                datakijun_haichi_ninzu(rowCount, columnCount) = dsParam.Tables("dt_p_list基準配置人数").Rows(rowCount).Item(columnCount).ToString
             Next
         Next
 
         For rowCount As Integer = 0 To dsParam.Tables("dt_p_eo教職員基準人数").Rows.Count - 1 '行数分ループ
             For columnCount As Integer = 0 To dsParam.Tables("dt_p_eo教職員基準人数").Columns.Count - 1 '列数分
-                datakyoshokuin_kijun_ninzu(rowCount, columnCount) = dsParam.Tables("dt_p_eo教職員基準人数")(rowCount).Item(columnCount).ToString
+                datakyoshokuin_kijun_ninzu(rowCount, columnCount) = dsParam.Tables("dt_p_eo教職員基準人数").Rows(rowCount).Item(columnCount).ToString
             Next
         Next
 

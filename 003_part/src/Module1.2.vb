@@ -521,6 +521,41 @@ Partial Module Module1
         End Try
 
     End Function
+
+    ''' <summary>
+    ''' 値取得（列名 GetColumn の先頭行の値、無い時は "0"）
+    ''' </summary>
+    Friend Function DataGet(ByVal strSQL As String) As String
+        Dim ncnConn As New NpgsqlConnection(DBCONNECTION)
+        Dim ncmComm As New NpgsqlCommand
+        Dim ndrData As NpgsqlDataReader = Nothing
+
+        Try
+            '施設接続
+            ncnConn.Open()
+            ncmComm = New NpgsqlCommand(strSQL, ncnConn)
+
+            'データ取得
+            ndrData = ncmComm.ExecuteReader(CommandBehavior.Default)
+            If ndrData.Read() AndAlso ndrData("GetColumn").ToString <> "" Then
+                Return ndrData("GetColumn").ToString
+            End If
+            Return "0"
+        Catch ex As Exception
+            MessageBox.Show("エラーが発生しました。" + vbNewLine + ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "")
+            Return "0"
+        Finally
+            'リソース解放
+            ncmComm.Dispose()
+            If Not ndrData Is Nothing Then
+                ndrData.Close()
+            End If
+            '施設切断
+            ncnConn.Close()
+        End Try
+
+    End Function
 #End Region
 
 #Region "処理 施設情報格納"
@@ -572,6 +607,45 @@ Partial Module Module1
             ncmShisetsuComm.Dispose()
         End Try
 
+    End Function
+
+    ''' <summary>
+    ''' 施設数取得（登録されている施設・事業所の数）
+    ''' </summary>
+    Friend Function getShisetsuSu() As Integer
+        Return CInt(DataCount("SELECT COUNT(DISTINCT SHISETSU_NO) AS COUNT FROM M_SHISETSUJOHO"))
+    End Function
+
+    ''' <summary>
+    ''' 施設が１件の時、その最新の適用期間の施設データを ndrShisetsuData へ格納する
+    ''' </summary>
+    Friend Sub getShisetsuSuData()
+        ShisetsuInf("WHERE SHISETSU_TEKIYOU_START = (SELECT MAX(SHISETSU_TEKIYOU_START) FROM M_SHISETSUJOHO) ORDER BY SHISETSU_NO")
+    End Sub
+
+    ''' <summary>
+    ''' 対象年月に在籍する自施設の児童数（認定区分別）
+    ''' </summary>
+    ''' <param name="strNinteiKbn">認定区分（1～3）</param>
+    ''' <param name="strTaishouYM">対象年月（yyyyMM）</param>
+    Friend Function JidouNum_Hon(ByVal strNinteiKbn As String, ByVal strTaishouYM As String) As Integer
+        Dim ncnConn As New NpgsqlConnection(DBCONNECTION)
+        Dim sbdSql As New System.Text.StringBuilder
+
+        sbdSql.Append("SELECT COUNT(*) FROM M_JIDOUJOHO ")
+        sbdSql.Append("WHERE SHISETSU_NO = @SHISETSU_NO AND NINTEI_KBN = @NINTEI_KBN ")
+        sbdSql.Append("AND @TAISHOU_YM BETWEEN JIDOU_TEKIYOU_START AND COALESCE(JIDOU_TEKIYOU_END,'999812')")
+        Try
+            ncnConn.Open()
+            Using ncmComm As New NpgsqlCommand(sbdSql.ToString, ncnConn)
+                ncmComm.Parameters.AddWithValue("@SHISETSU_NO", ndrShisetsuData("SHISETSU_NO").ToString)
+                ncmComm.Parameters.AddWithValue("@NINTEI_KBN", strNinteiKbn)
+                ncmComm.Parameters.AddWithValue("@TAISHOU_YM", strTaishouYM)
+                Return CInt(ncmComm.ExecuteScalar())
+            End Using
+        Finally
+            ncnConn.Close()
+        End Try
     End Function
 
 #End Region

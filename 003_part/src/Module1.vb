@@ -820,6 +820,28 @@ Partial Module Module1
     Friend strPrcName As String
 #End Region
 
+#Region "列挙体"
+    ''' <summary>チェック結果</summary>
+    Friend Enum egOKNGFLG
+        OK = 0
+        NG = 1
+    End Enum
+
+    ''' <summary>戻るボタン押下フラグ（intBackBtnFlg）</summary>
+    Friend Enum egBACKBTNFLG
+        No = 0
+        Yes = 1
+    End Enum
+
+    ''' <summary>デバッグログの出力タイプ（LogClass.DebugLogType）</summary>
+    Friend Enum DebugLogClassType
+        LoginLog = 1
+    End Enum
+
+    '単価取得等の正常終了
+    Friend Const C_OK As Integer = 0
+#End Region
+
 #Region "年号定義"
 #End Region
 
@@ -925,7 +947,53 @@ Partial Module Module1
     ' モジュールのプロシージャ
     '************************************************************
 #Region "モジュールのプロシージャ"
+    ''' <summary>文字列の左から指定文字数を返す</summary>
+    Friend Function Left(ByVal str As String, ByVal length As Integer) As String
+        Return Strings.Left(str, length)
+    End Function
 
+    ''' <summary>文字列の右から指定文字数を返す</summary>
+    Friend Function Right(ByVal str As String, ByVal length As Integer) As String
+        Return Strings.Right(str, length)
+    End Function
+
+    ''' <summary>文字列の指定位置（1から）から指定文字数を返す</summary>
+    Friend Function Mid(ByVal str As String, ByVal start As Integer, ByVal length As Integer) As String
+        Return Strings.Mid(str, start, length)
+    End Function
+
+    ''' <summary>Shift_JISのバイト数で文字列の先頭から切り出す</summary>
+    Friend Function LeftB(ByVal stTarget As String, ByVal iByteSize As Integer) As String
+        Return MidB(stTarget, 1, iByteSize)
+    End Function
+
+    ''' <summary>Shift_JISのバイト数で文字列を切り出す（iStartは1から）</summary>
+    Friend Function MidB(ByVal stTarget As String, ByVal iStart As Integer, ByVal iByteSize As Integer) As String
+        Dim oSjisEnc As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
+        Dim arBytes() As Byte = oSjisEnc.GetBytes(stTarget)
+        '文字列の長さを超える分は切り出さない
+        iByteSize = Math.Max(0, Math.Min(iByteSize, arBytes.Length - iStart + 1))
+        Dim strWORK As String = oSjisEnc.GetString(arBytes, iStart - 1, iByteSize)
+        '末尾が全角で切れた場合
+        If Strings.Right(strWORK, 1) = "・" Then
+            strWORK = strWORK.Substring(0, strWORK.Length - 1)
+        End If
+        Return strWORK
+    End Function
+
+    ''' <summary>指定の桁で切り捨てる（iDigits：小数点以下の桁数、-1で十の位）</summary>
+    Friend Function ToRoundDown(ByVal dValue As Double, ByVal iDigits As Integer) As Double
+        Dim dCoef As Decimal = CDec(Math.Pow(10, iDigits))
+        Return CDbl(Decimal.Truncate(CDec(dValue) * dCoef) / dCoef)
+    End Function
+
+    ''' <summary>日付コントロールの日付を和暦でToolTipに表示する</summary>
+    Friend Sub SetTooltip(ByVal sender As Object, ByVal toolTip As ToolTip)
+        Dim ci As New System.Globalization.CultureInfo("ja-JP")
+        ci.DateTimeFormat.Calendar = New System.Globalization.JapaneseCalendar()
+        Dim dtp As DateTimePicker = CType(sender, DateTimePicker)
+        toolTip.SetToolTip(dtp, dtp.Value.ToString("ggy年M月d日", ci))
+    End Sub
 
 #End Region
 
