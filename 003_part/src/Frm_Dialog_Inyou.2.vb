@@ -1,4 +1,6 @@
 Imports System.ComponentModel
+Imports System.Globalization
+Imports System.Threading
 Imports Npgsql
 
 
@@ -101,6 +103,70 @@ Partial Public Class Frm_Dialog_Inyou
 
     Private Sub SetDtpValue(param As DateTime)
         dtpInyouSaki.Value = param
+    End Sub
+
+    ''' <summary>
+    ''' 非同期処理：退避した対象年月から作成月数分、請求明細（児童・施設）を作成する
+    ''' </summary>
+    Private Sub bgwBackgroundWorker_DoWork(sender As Object, e As DoWorkEventArgs) Handles bgwBackgroundWorker.DoWork
+        'Thread の文化プロパティに日本語を設定する
+        Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("ja-JP")
+        Thread.CurrentThread.CurrentUICulture = CultureInfo.GetCultureInfo("ja-JP")
+
+        For i As Integer = 0 To CInt(sakuseiTsukisuBk) - 1
+            '作成中の年月を表示
+            Me.Invoke(DtpDelegate, dtpInyousakiBk.AddMonths(i))
+            Me.Invoke(New SetFocusDelegate(AddressOf Timer2_Start))
+            '画面（請求明細）を使うため、作成はUIスレッドで行う
+            Me.Invoke(New Action(Of String)(AddressOf Seikyu_Sakusei), eiyoshiKbn(i))
+        Next
+
+        ' コントロールをタイマーの RaiseEvent にフォーカスする
+        Me.Invoke(New SetFocusDelegate(AddressOf Timer_Start))
+    End Sub
+
+    ''' <summary>
+    ''' 対象年月の請求明細作成：請求明細の無い在籍児童ごとに児童明細を、施設明細が無ければ施設明細を登録する
+    ''' </summary>
+    Private Sub Seikyu_Sakusei(ByVal strEiyoshiKbn As String)
+        Dim strShisetsuNo As String = lblSHISETSU_NO_arg.Text
+        Dim strTaishouYM As String = Format(dtpInyouSaki.Value, "yyyy/MM")
+        txtEiyoshiHaichiKbn.Text = strEiyoshiKbn
+
+        '請求情報（画面は表示しない）
+        Dim frmMain As New Frm_Seikyu_Main
+        frmMain.txtTaishouYM.Text = Format(dtpInyouSaki.Value, "yyyy年M月")
+        frmMain.txtHan.Text = txtHan.Text
+        frmMain.txtSeikyuSbt.Tag = If(txtPROC.Text = "0", "01", "02")
+        frmMain.txtSeikyuSbt.Text = DSet("025003", frmMain.txtSeikyuSbt.Tag, False, 0)
+        intFormCnt += 1
+        aryFormNm(intFormCnt) = SEIKYU_MAIN_SHINKI_NM
+
+        '対象年月に在籍する児童
+        Dim dtJidou As New DataTable
+        Dim da As New NpgsqlDataAdapter("SELECT DISTINCT NINTEISHO_NO FROM M_JIDOUJOHO WHERE SHISETSU_NO = @SHISETSU_NO AND " &
+                                        "@TAISHOU_YM BETWEEN JIDOU_TEKIYOU_START AND COALESCE(JIDOU_TEKIYOU_END,'999812') ORDER BY NINTEISHO_NO", DBCONNECTION)
+        da.SelectCommand.Parameters.AddWithValue("@SHISETSU_NO", strShisetsuNo)
+        da.SelectCommand.Parameters.AddWithValue("@TAISHOU_YM", strTaishouYM.Replace("/", ""))
+        da.Fill(dtJidou)
+
+        For Each drJidou As DataRow In dtJidou.Rows
+            Dim strNinteishoNo As String = drJidou("NINTEISHO_NO").ToString
+            Dim intMaxHan As Integer
+            '請求明細作成済みの児童は対象外
+            If Not Get_Max_HAN_NO_JIDOU(strTaishouYM, strShisetsuNo, strNinteishoNo, intMaxHan) OrElse 請求明細.CheckExist_JIDOU(strTaishouYM, strShisetsuNo, strNinteishoNo) Then Continue For
+            '請求明細の無い利用実績を削除してから作成
+            Data_Koushin_Start()
+            If deleteRiyoujisseki(strShisetsuNo, strTaishouYM.Replace("/", ""), strNinteishoNo, intMaxHan) Then
+                Throw New ApplicationException("利用実績の削除に失敗しました。（" & strNinteishoNo & "）")
+            End If
+            Data_Koushin_End()
+            frmMain.JidouShinki_Auto(strNinteishoNo)
+        Next
+
+        If Not 請求明細.CheckExist_SHISETSU(strTaishouYM, strShisetsuNo) Then frmMain.btnShisetsuMeisai_Click_Auto()
+        intFormCnt -= 1
+        frmMain.Dispose()
     End Sub
 
 End Class

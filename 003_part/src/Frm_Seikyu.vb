@@ -396,14 +396,7 @@ Public Class Frm_Seikyu
 
             '■□■□　DBバックアップ処理　■□■□
             '****バックアップ元の指定****
-            Dim strPgExePath As String
-            '64bitのOS
-            If Environment.Is64BitOperatingSystem = True Then
-                strPgExePath = "C:\Program Files (x86)\PostgreSQL\9.3\bin\"
-            Else
-                '32bitのOSなら
-                strPgExePath = "C:\Program Files\PostgreSQL\9.3\bin\"
-            End If
+            Dim strPgExePath As String = strDbBinPath
 
             '環境変数設定
             Environment.SetEnvironmentVariable("PGPASSWORD", "YOUR_DB_PASSWORD")

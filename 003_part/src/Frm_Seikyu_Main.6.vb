@@ -584,7 +584,7 @@ Partial Public Class Frm_Seikyu_Main
                         If shisetuCheck = True Then
                             Dim objjidDataChk As DataRow() = jidData.Select("NINTEISHO_NO = '" & youbi(2) & "'")
                             If objjidDataChk.Length <= 0 Then
-                                If Not CheckExist_JIDOU(kihon_SHIKYUTAISHO_YM, kihon_shisetsu_no, youbi(2), txtHan.Text) Then
+                                If Not マスタ児童情報.CheckExist_JIDOU(kihon_SHIKYUTAISHO_YM, kihon_shisetsu_no, youbi(2), txtHan.Text) Then
                                     shisetuCheck = False
                                     vLogWk = vLogWk & set_log(hanView, row, "請求明細(児童)", "児童(" & youbi(2) & ")の請求明細が作成されていないため取り込めませんでした。", shisetuBase)
                                 End If
@@ -904,11 +904,11 @@ NEXT_SEET:
             If jidouTargetData.Rows.Count > 0 Then
                 Dim rowCnt As Integer = jidouTargetData.Rows.Count - 1
                 For rit As Integer = 0 To rowCnt
-                    Dim objjidRiyoukejid As DataRow() = jidData.Select("NINTEISHO_NO = '" & jidouTargetData(rit).Item(0).ToString & "'")
+                    Dim objjidRiyoukejid As DataRow() = jidData.Select("NINTEISHO_NO = '" & jidouTargetData.Rows(rit).Item(0).ToString & "'")
                     If objjidRiyoukejid.Length <= 0 Then
                         ' Item(1) in the last argument needs getJidouRiyouJiseki to supply a
                         ' second column besides the NINTEISHO_NO column added above.
-                        Update_riyoujikan_syoki(jidouTargetData(rit).Item(0).ToString,
+                        Update_riyoujikan_syoki(jidouTargetData.Rows(rit).Item(0).ToString,
                                                 kihon_SHIKYUTAISHO_YM,
                                                 meisaiSbtjid,
                                                 kaifuType,
@@ -931,7 +931,7 @@ NEXT_SEET:
                                                 vYobi09,
                                                 vYobi10,
                                                 vLogWk,
-                                                jidouTargetData(rit).Item(1).ToString)
+                                                jidouTargetData.Rows(rit).Item(1).ToString)
                     End If
                 Next
             End If

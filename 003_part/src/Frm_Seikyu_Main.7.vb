@@ -250,7 +250,7 @@ Partial Public Class Frm_Seikyu_Main
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub btnFold_Click(sender As Object, e As EventArgs)
+    Private Sub btnFold_Click(sender As Object, e As EventArgs) Handles btnFold.Click
         ' These points form a triangle 22 wide and 14 high with its tip at the top. This shape is
         ' used only when the panel expands, because the other branch replaces it.
         Dim linksb = {
@@ -294,7 +294,7 @@ Partial Public Class Frm_Seikyu_Main
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub btnFold2_Click(sender As Object, e As EventArgs)
+    Private Sub btnFold2_Click(sender As Object, e As EventArgs) Handles btnFold2.Click
 
         ' This triangle is 14 wide and 22 high and points right, shown while the right panel is
         ' open.
@@ -339,6 +339,311 @@ Partial Public Class Frm_Seikyu_Main
             Dim s2 As New Drawing2D.GraphicsPath(linksb22, typesb22)
             btnFold2.Region = New Region(s2)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' フォームロード時
+    ''' </summary>
+    Private Sub Frm_Seikyu_Main_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        'ロード中はチェック処理を行わない
+        intjidouFlg = 1
+        lblBaseUserNm.Visible = True
+        btnBaseLogOut.Visible = True
+        Me.Location = New Point(intLocationX, intLocationY)
+        'GroupBox用初期サイズ記録
+        If intGrpBoxInitSize = 0 Then intGrpBoxInitSize = grpGroupBox5.Size.Width
+
+        txtShisetsuCd.Text = ndrShisetsuData("SHISETSU_NO").ToString
+        txtShisetsuNm.Text = ndrShisetsuData("SHISETSU_NAME").ToString
+        txtShisetsuKb.Text = DSet("020405", ndrShisetsuData("SHISETSU_SBT").ToString, False, 0)
+        If cmbNenrei.Items.Count = 0 Then CSet(cmbNenrei, "SK0001", "", True, 0, "", False)
+
+        '施設明細（T_SEIKYUM_S_M）の設定、無い場合は「無し」
+        Dim cn As New NpgsqlConnection(DBCONNECTION)
+        Dim cmd As New NpgsqlCommand("SELECT * FROM T_SEIKYUM_S_M WHERE SHISETSU_NO = @SHISETSU_NO AND SHIKYUTAISYO_DATE = @TAISHOU_YM AND HAN_NO = @HAN_NO ORDER BY RIREKI_NO DESC", cn)
+        cmd.Parameters.AddWithValue("@SHISETSU_NO", ndrShisetsuData("SHISETSU_NO").ToString)
+        cmd.Parameters.AddWithValue("@TAISHOU_YM", Format(CDate(txtTaishouYM.Text), "yyyyMM"))
+        cmd.Parameters.AddWithValue("@HAN_NO", CInt(txtHan.Text))
+        Try
+            cn.Open()
+            Dim dr As NpgsqlDataReader = cmd.ExecuteReader()
+            Dim blnShisetsu As Boolean = dr.Read()
+            If blnShisetsu Then
+                txtSeikyuKinGaku_Shisetsu.Text = KinGakuChk(dr("SEIKYUGOUKEIGAKU_SISETU").ToString)
+                txtShoharaiZumiKinGaku_Shisetsu.Text = KinGakuChk(dr("SUMI_GOUKEIGAKU_SISETSU").ToString)
+                lblRireki.Text = dr("RIREKI_NO").ToString
+                lblShimeDate.Text = dr("SHIME_DATE").ToString
+                txtKakutei.Tag = dr("KAKUTEI_FLG").ToString
+                txtKakutei.Text = If(txtKakutei.Tag = "1", "確定", "未確定")
+            Else
+                txtSeikyuKinGaku_Shisetsu.Text = NASHI
+                txtShoharaiZumiKinGaku_Shisetsu.Text = 0
+            End If
+            chkError.Checked = blnShisetsu AndAlso dr("ER_FLG").ToString = "1"
+            chkTorikeshi.Checked = blnShisetsu AndAlso dr("KAGO_FLG").ToString = "1"
+            dr.Close()
+            chkError_Hikaku.Checked = chkError.Checked
+            chkTorikeshi_Hikaku.Checked = chkTorikeshi.Checked
+            chkError.Enabled = blnShisetsu
+            chkTorikeshi.Enabled = blnShisetsu
+            btnSakujoShisetsu.Enabled = blnShisetsu
+            btnShisetsuSansho.Enabled = blnShisetsu
+        Catch ex As Exception
+            MessageBox.Show("エラーが発生しました。" & vbCrLf & ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "")
+        Finally
+            cmd.Dispose()
+            cn.Close()
+        End Try
+        '施設の最大版
+        lblMaxHan.Text = Max_Han_No("T_SEIKYUM_S_M", txtTaishouYM.Text, ndrShisetsuData("SHISETSU_NO").ToString)
+
+        '児童明細一覧、合計の設定
+        MeisaiSet_Jidou("", 0)
+        Goukei_set()
+        JidouSakujo()
+        set_kakutei_control_enabled()
+        intjidouFlg = 0
+    End Sub
+
+    ''' <summary>
+    ''' 確定済みの請求は修正できないよう、修正系ボタンの活性・非活性を切り替える
+    ''' </summary>
+    Private Sub set_kakutei_control_enabled()
+        Dim blnMikakutei As Boolean = txtKakutei.Tag <> "1"
+        btnShinki.Enabled = blnMikakutei
+        btnExcel.Enabled = blnMikakutei
+        btnShisetsuMeisai.Enabled = blnMikakutei
+        btnJidouSyusei.Enabled = blnMikakutei And dgvJidou.RowCount > 0
+        btnSakujoJidou.Enabled = blnMikakutei And dgvJidou.RowCount > 0
+        btnSakujoShisetsu.Enabled = blnMikakutei And txtSeikyuKinGaku_Shisetsu.Text <> NASHI
+    End Sub
+
+    ''' <summary>
+    ''' 削除時　現在の版において最後の一件のデータかチェックする(True:複数件　False:１件)
+    ''' </summary>
+    Private Function lastData() As Boolean
+        Dim strShisetsuNo As String = ndrShisetsuData("SHISETSU_NO").ToString
+        '　０版、最大版のデータは可
+        If txtHan.Text = 0 OrElse txtHan.Text >= Math.Max(Max_Han_No("T_SEIKYUM_S_M", txtTaishouYM.Text, strShisetsuNo), Max_Han_No("T_SEIKYUM_J_M", txtTaishouYM.Text, strShisetsuNo)) Then
+            Return True
+        End If
+        '　その版の施設明細と児童明細の件数
+        Dim cn As New NpgsqlConnection(DBCONNECTION)
+        Dim cmd As New NpgsqlCommand("SELECT (SELECT COUNT(*) FROM T_SEIKYUM_S_M WHERE SHISETSU_NO = @SHISETSU_NO AND SHIKYUTAISYO_DATE = @TAISHOU_YM AND HAN_NO = @HAN_NO) + " &
+                                     "(SELECT COUNT(*) FROM T_SEIKYUM_J_M WHERE SHISETSU_NO = @SHISETSU_NO AND SHIKYUTAISYO_DATE = @TAISHOU_YM AND HAN_NO = @HAN_NO)", cn)
+        cmd.Parameters.AddWithValue("@SHISETSU_NO", strShisetsuNo)
+        cmd.Parameters.AddWithValue("@TAISHOU_YM", Format(CDate(txtTaishouYM.Text), "yyyyMM"))
+        cmd.Parameters.AddWithValue("@HAN_NO", CInt(txtHan.Text))
+        Try
+            cn.Open()
+            Return CInt(cmd.ExecuteScalar()) > 1
+        Finally
+            cmd.Dispose()
+            cn.Close()
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' 降所一覧取込エラーログの１行（シート、行、項目、内容）
+    ''' </summary>
+    Private Function set_log(ByVal iSheet As Integer, ByVal iRow As Integer, ByVal strItem As String, ByVal strMsg As String, ByVal iBase As Integer) As String
+        '[シート] + [行数] + [項目]　+ [エラー内容]　行数は様式（施設種別あり）の行位置
+        set_log = "エラー：シート「" & iSheet & "」 " & (iRow - iBase) & "行目 [" & strItem & "]　" & strMsg.TrimEnd(vbCr, vbLf) & vbCrLf
+    End Function
+
+    ''' <summary>
+    ''' 降所一覧に無い児童の利用時間を初期化する（T_SEIKYUM_J_RIYOJ）
+    ''' </summary>
+    Private Sub Update_riyoujikan_syoki(ByVal strNinteishoNo As String, ByVal strTaishouYM As String, ByVal strAzukariSbt As String, ByVal strShisetsuSbt As String,
+                                        ByVal strCreateTime As String, ByVal strUpdateTime As String, ByVal strCreateUserId As String, ByVal strCreateUserName As String,
+                                        ByVal strUpdateUserId As String, ByVal strUpdateUserName As String, ByVal strVersion As String, ByVal strSVersion As String,
+                                        ByVal strYobi01 As String, ByVal strYobi02 As String, ByVal strYobi03 As String, ByVal strYobi04 As String, ByVal strYobi05 As String,
+                                        ByVal strYobi06 As String, ByVal strYobi07 As String, ByVal strYobi08 As String, ByVal strYobi09 As String, ByVal strYobi10 As String,
+                                        ByRef strLog As String, ByVal strRirekiNo As String)
+        Dim sb As New System.Text.StringBuilder("UPDATE T_SEIKYUM_J_RIYOJ SET AZUKARI_SBT = @AZUKARI_SBT")
+        For i As Integer = 1 To 31
+            sb.Append(", JISSEKI_RIYOU_ST_TIME_" & i & " = NULL, JISSEKI_RIYOU_ED_TIME_" & i & " = NULL, JISSEKI_ASA_" & i & " = 0, JISSEKI_YUU_" & i & " = 0, JISSEKI_HOKA_" & i & " = 0, JISSEKI_AZUKARI_" & i & " = 0")
+        Next
+        Dim aryKoumoku As String() = {"UPDATE_TIME", "UPDATE_USER_ID", "UPDATE_USER_NAME", "VERSION", "S_VERSION", "YOBI_01", "YOBI_02", "YOBI_03", "YOBI_04", "YOBI_05", "YOBI_06", "YOBI_07", "YOBI_08", "YOBI_09", "YOBI_10"}
+        Dim aryAtai As String() = {strUpdateTime, strUpdateUserId, strUpdateUserName, strVersion, strSVersion, strYobi01, strYobi02, strYobi03, strYobi04, strYobi05, strYobi06, strYobi07, strYobi08, strYobi09, strYobi10}
+        Dim cmd As New NpgsqlCommand()
+        For i As Integer = 0 To aryKoumoku.Length - 1
+            sb.Append(", " & aryKoumoku(i) & " = @" & aryKoumoku(i))
+            cmd.Parameters.AddWithValue("@" & aryKoumoku(i), If(aryAtai(i) = "", DBNull.Value, If(i = 0, CObj(CDate(aryAtai(i))), aryAtai(i))))
+        Next
+        sb.Append(" WHERE SHISETSU_NO = @SHISETSU_NO AND SHIKYUTAISYO_DATE = @TAISHOU_YM AND HAN_NO = @HAN_NO AND NINTEISHO_NO = @NINTEISHO_NO AND RIREKI_NO = @RIREKI_NO")
+        cmd.Parameters.AddWithValue("@AZUKARI_SBT", strAzukariSbt)
+        cmd.Parameters.AddWithValue("@SHISETSU_NO", txtShisetsuCd.Text)
+        cmd.Parameters.AddWithValue("@TAISHOU_YM", strTaishouYM)
+        cmd.Parameters.AddWithValue("@HAN_NO", CInt(txtHan.Text))
+        cmd.Parameters.AddWithValue("@NINTEISHO_NO", strNinteishoNo)
+        cmd.Parameters.AddWithValue("@RIREKI_NO", CInt(strRirekiNo))
+        cmd.CommandText = sb.ToString
+        cmd.Connection = ncnConn_Koushin
+        If Data_Koushin(cmd) Then
+            strLog = strLog & "情報：児童(" & strNinteishoNo & ")は降所一覧に無いため、利用時間を初期化しました。" & vbCrLf
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 児童明細画面（請求（児童明細））の作成　intRow：児童明細一覧の行（新規は-1）
+    ''' </summary>
+    Private Function JidouMeisai(ByVal intRow As Integer, ByVal strTag As String) As Frm_Seikyu_Jidou
+        Dim NewFrm_SeikyuJidou As New Frm_Seikyu_Jidou
+        With NewFrm_SeikyuJidou
+            .txtTaishouYM1.Text = txtTaishouYM.Text
+            .txtTaishouYM2.Text = txtTaishouYM.Text
+            .txtTaishouYM3.Text = txtTaishouYM.Text
+            .txtTaishouYM4.Text = txtTaishouYM.Text
+            .lblSeikyuSbt.Text = txtSeikyuSbt.Text
+            .lblSeikyuSbt.Tag = txtSeikyuSbt.Tag
+            .lblHan.Text = txtHan.Text
+            .lblHan.Tag = txtHan.Text
+            .lblSeikyuYMD.Text = txtSeikyuYMD.Text
+            .lblMax_Han.Text = txtHan.Text
+            .lblErr.Text = "0"
+            .lblKago.Text = "0"
+            .lblKakuteiFlg.Text = "0"
+            .lblSaishinsei.Text = "0"
+            If intRow >= 0 Then
+                .lblMax_Han.Text = dgvJidou(MAX_HAN_NO_NO, intRow).Value.ToString
+                .lblErr.Text = dgvJidou(ERRFLG_H_NO, intRow).Value.ToString
+                .lblKago.Text = dgvJidou(KAGOFLG_H_NO, intRow).Value.ToString
+                .lblShimeDate.Text = dgvJidou(SHIME_NO, intRow).Value.ToString
+                .lblKakuteiFlg.Text = dgvJidou(KAKUTEIFLG_NO, intRow).Value.ToString
+                .lblSaishinsei.Text = dgvJidou(ERRFLG_NO, intRow).Value.ToString
+                .txtJidouCd_Inf.Text = dgvJidou(JIDOUNO_NO, intRow).Value.ToString
+                .txtJidouCd_Kensaku.Enabled = False
+                .txtJidouShi_Kensaku.Enabled = False
+                .txtJidouMei_Kensaku.Enabled = False
+                .cmbNenrei_Kensaku.Enabled = False
+                .btnJidouKensaku.Enabled = False
+            End If
+            .Tag = strTag
+        End With
+        '　フォーム名を配列に追加
+        intFormCnt += 1
+        aryFormNm(intFormCnt) = strTag
+        intLocationX = Me.Location.X
+        intLocationY = Me.Location.Y
+        Return NewFrm_SeikyuJidou
+    End Function
+
+    ''' <summary>
+    ''' 施設明細画面（請求（施設明細））の作成
+    ''' </summary>
+    Private Function ShisetsuMeisai(ByVal strTag As String) As Frm_Seikyu_Shisetsu
+        Dim NewFrm_SeikyuShisetsu As New Frm_Seikyu_Shisetsu
+        With NewFrm_SeikyuShisetsu
+            .txtTaishouYM1.Text = txtTaishouYM.Text
+            .txtTaishouYM2.Text = txtTaishouYM.Text
+            .txtTaishouYM3.Text = txtTaishouYM.Text
+            .lblSeikyuSbt.Text = txtSeikyuSbt.Text
+            .lblSeikyuSbt.Tag = txtSeikyuSbt.Tag
+            .lblHan.Text = txtHan.Text
+            .lblHan.Tag = txtHan.Text
+            .lblSeikyuYMD.Text = txtSeikyuYMD.Text
+            .lblShimeDate.Text = lblShimeDate.Text
+            .lblMax_Han.Text = lblMaxHan.Text
+            .lblErr.Text = If(chkError_Hikaku.Checked, "1", "0")
+            .lblKago.Text = If(chkTorikeshi_Hikaku.Checked, "1", "0")
+            .lblKakuteiFlg.Text = If(txtKakutei.Tag = "1", "1", "0")
+            .lblSaishinsei.Text = If(chkError.Checked, "1", "0")
+        End With
+        intFormCnt += 1
+        aryFormNm(intFormCnt) = strTag
+        intLocationX = Me.Location.X
+        intLocationY = Me.Location.Y
+        Return NewFrm_SeikyuShisetsu
+    End Function
+
+    ''' <summary>
+    ''' 明細画面を表示し、この画面を閉じる
+    ''' </summary>
+    Private Sub Meisai_Show(ByVal frm As Form)
+        frm.Show()
+        intValivatingFlg = 1
+        Me.Close()
+        intValivatingFlg = 0
+    End Sub
+
+    Private Sub btnShinki_Click(sender As Object, e As EventArgs) Handles btnShinki.Click
+        Meisai_Show(JidouMeisai(-1, SEIKYU_JIDOU_SHINKI_NM))
+    End Sub
+
+    Private Sub btnJidouSyusei_Click(sender As Object, e As EventArgs) Handles btnJidouSyusei.Click
+        Dim intRow As Integer = dgvJidou.CurrentCell.RowIndex
+        If dgvJidou(KAGOFLG_H_NO, intRow).Value = 1 And dgvJidou(KAGOFLG_NO, intRow).Value = 1 Then
+            MessageBox.Show("取消チェックが付いているデータは修正を行えません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+        Meisai_Show(JidouMeisai(intRow, SEIKYU_JIDOU_SYUSEI_NM))
+    End Sub
+
+    Private Sub btnJidouSansho_Click(sender As Object, e As EventArgs) Handles btnJidouSansho.Click
+        Meisai_Show(JidouMeisai(dgvJidou.CurrentCell.RowIndex, SEIKYU_JIDOU_SANSHO_NM))
+    End Sub
+
+    Private Sub dgvJidou_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvJidou.CellDoubleClick
+        If e.RowIndex > -1 And e.ColumnIndex <> ERRFLG_NO And e.ColumnIndex <> KAGOFLG_NO Then
+            If btnJidouSyusei.Enabled Then
+                btnJidouSyusei_Click(sender, e)
+            Else
+                btnJidouSansho_Click(sender, e)
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 降所一覧取込後の児童明細の再計算（画面を表示せずに登録）
+    ''' </summary>
+    Private Sub dgvJidou_CellDoubleClick_Auto(ByVal intRow As Integer)
+        Jidou_Auto(JidouMeisai(intRow, SEIKYU_JIDOU_SYUSEI_NM))
+    End Sub
+
+    ''' <summary>
+    ''' 一括登録：児童の請求明細を新規作成（画面を表示せずに登録）
+    ''' </summary>
+    Friend Sub JidouShinki_Auto(ByVal strNinteishoNo As String)
+        Dim frm As Frm_Seikyu_Jidou = JidouMeisai(-1, SEIKYU_JIDOU_SHINKI_NM)
+        frm.txtJidouCd_Inf.Text = strNinteishoNo
+        Jidou_Auto(frm)
+    End Sub
+
+    Private Sub Jidou_Auto(ByVal frm As Frm_Seikyu_Jidou)
+        frm.pAutoMode = 1
+        frm.Frm_Seikyu_Jidou_PreLoad()
+        frm.btnBaseExec_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub btnShisetsuMeisai_Click(sender As Object, e As EventArgs) Handles btnShisetsuMeisai.Click
+        Meisai_Show(ShisetsuMeisai(SEIKYU_SHISETSU_TOUROKU_NM))
+    End Sub
+
+    Private Sub btnShisetsuSansho_Click(sender As Object, e As EventArgs) Handles btnShisetsuSansho.Click
+        Meisai_Show(ShisetsuMeisai(SEIKYU_SHISETSU_SANSHO_NM))
+    End Sub
+
+    ''' <summary>
+    ''' 降所一覧取込後の施設明細の再計算（画面を表示せずに登録）
+    ''' </summary>
+    Friend Sub btnShisetsuMeisai_Click_Auto()
+        If txtSeikyuKinGaku_Shisetsu.Text = NASHI Then Exit Sub
+        Dim frm As Frm_Seikyu_Shisetsu = ShisetsuMeisai(SEIKYU_SHISETSU_TOUROKU_NM)
+        frm.pAutoMode = 1
+        frm.Frm_Seikyu_Shisetsu_PreLoad()
+        frm.btnBaseExec_Click(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' 戻るボタン（請求明細情報検索へ）
+    ''' </summary>
+    Private Sub btnBack_Click(sender As Object, e As EventArgs) Handles btnBack.Click
+        intFormCnt -= 1
+        intLocationX = Me.Location.X
+        intLocationY = Me.Location.Y
+        Meisai_Show(New Frm_Seikyu)
     End Sub
 
 End Class

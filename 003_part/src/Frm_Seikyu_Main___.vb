@@ -388,7 +388,7 @@ Partial Public Class Frm_Seikyu_Main
     ''' </summary>
     ''' <param name="sender">オプションのパラメータ。</param>
     ''' <param name="e">オプションのパラメータ。</param>
-    Private Sub btnExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcel.Click
 
         Dim Dialog As New System.Windows.Forms.OpenFileDialog
         Dialog.Title = "降所一覧取込み"
@@ -479,7 +479,7 @@ Partial Public Class Frm_Seikyu_Main
     ''' </summary>
     ''' <param name="sender">オプションのパラメータ。</param>
     ''' <param name="e">オプションのパラメータ。</param>
-    Private Sub bgwBackgroundWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub bgwBackgroundWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwBackgroundWorker.DoWork
         '' Worker スレッドでは、ここで時間のかかる処理を行う。
         ' 非同期処理で実行するメソッドを呼び出し
 
@@ -505,7 +505,7 @@ Partial Public Class Frm_Seikyu_Main
     ''' </summary>
     ''' <param name="sender">オプションのパラメータ。</param>
     ''' <param name="e">オプションのパラメータ。</param>
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrFileResult.Tick
         '' タイマーの RaiseEvent 処理として、一定間隔で実行する。
         ' フォーカスのチェック
         Me.Invoke(New SetFocusDelegate(AddressOf Timer_Stop))
@@ -541,7 +541,7 @@ Partial Public Class Frm_Seikyu_Main
     ''' </summary>
     ''' <param name="sender">オプションのパラメータ。</param>
     ''' <param name="e">オプションのパラメータ。</param>
-    Private Sub bgwBackgroundWorker_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs)
+    Private Sub bgwBackgroundWorker_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bgwBackgroundWorker.ProgressChanged
         '' Worker スレッドの状態が変わった場合に呼ばれる
     End Sub
 
@@ -550,7 +550,7 @@ Partial Public Class Frm_Seikyu_Main
     ''' </summary>
     ''' <param name="sender">オプションのパラメータ。</param>
     ''' <param name="e">オプションのパラメータ。</param>
-    Private Sub bgwBackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub bgwBackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwBackgroundWorker.RunWorkerCompleted
         '' Worker 完了時(中断を含む)
         If Not (e.Error Is Nothing) Then
             ' 例外発生時の処理
