@@ -388,9 +388,9 @@ Partial Public Class Frm_Jidou_Master
 
                                         Select Case Val(Trim(ListItem_betu(intCol)))
                                             Case 6
-                                                vl_date = Left(Trim(ListData(intCol)), 4) & "/" & Right(Trim(ListData(intCol)), 2) & "/01"
+                                                vl_date = Strings.Left(Trim(ListData(intCol)), 4) & "/" & Strings.Right(Trim(ListData(intCol)), 2) & "/01"
                                             Case 8
-                                                vl_date = Left(Trim(ListData(intCol)), 4) & "/" & Mid(Trim(ListData(intCol)), 5, 2) & "/" & Right(Trim(ListData(intCol)), 2)
+                                                vl_date = Strings.Left(Trim(ListData(intCol)), 4) & "/" & Mid(Trim(ListData(intCol)), 5, 2) & "/" & Strings.Right(Trim(ListData(intCol)), 2)
                                         End Select
                                     End If
 

@@ -431,4 +431,67 @@ Partial Public Class Frm_Jidou_Master_Main
 
     End Sub
 
+    ''' <summary>
+    ''' 児童の最新の適用開始年月を取得する
+    ''' </summary>
+    Private Function Get_Saishin_TekiyouYMD_Kaishi() As Date
+        Using con As New NpgsqlConnection(DBCONNECTION),
+              cmd As New NpgsqlCommand("SELECT MAX(JIDOU_TEKIYOU_START) FROM M_JIDOUJOHO WHERE SHISETSU_NO = @SHISETSU_NO AND NINTEISHO_NO = @NINTEISHO_NO", con)
+            cmd.Parameters.AddWithValue("@SHISETSU_NO", ndrShisetsuData("SHISETSU_NO").ToString)
+            cmd.Parameters.AddWithValue("@NINTEISHO_NO", strNinteisho_No_Taihi)
+            con.Open()
+            Return Date.ParseExact(cmd.ExecuteScalar().ToString, "yyyyMM", Nothing)
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' 認定証番号重複チェック（自施設に入力した認定証番号の児童がいなければTrue）
+    ''' </summary>
+    Private Function chkNinteisyono() As Boolean
+        Using con As New NpgsqlConnection(DBCONNECTION),
+              cmd As New NpgsqlCommand("SELECT COUNT(*) FROM M_JIDOUJOHO WHERE SHISETSU_NO = @SHISETSU_NO AND NINTEISHO_NO = @NINTEISHO_NO", con)
+            cmd.Parameters.AddWithValue("@SHISETSU_NO", ndrShisetsuData("SHISETSU_NO").ToString)
+            cmd.Parameters.AddWithValue("@NINTEISHO_NO", txtJidouCd.Text.Trim)
+            con.Open()
+            Return CLng(cmd.ExecuteScalar()) = 0
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' 負担区分のコンボボックスを、保育必要量区分に合う負担区分で設定する
+    ''' </summary>
+    ''' <param name="hoikuHitsuyoryo">保育必要量区分（00:無 01:短時間 02:標準）</param>
+    Private Sub CHutanKbSet(ctlControl As ComboBox, strCodeSyubetsu As String, strSetdata As String, booNull As Boolean, hoikuHitsuyoryo As String)
+        Dim sql As New StringBuilder
+        sql.Append("SELECT ""システムコード"",""コード名称"" FROM ""FNコード"" WHERE ""コード種別ID"" = @codeSyubetsu ")
+        sql.Append("AND @today BETWEEN COALESCE(""開始年月日"",'10000101') AND COALESCE(""終了年月日"",'99981231') ")
+        Select Case hoikuHitsuyoryo
+            Case hoikuMu
+                sql.Append("AND (""システムコード"" <= " & sysCodeMu & " OR ""システムコード"" BETWEEN " & sysCodeMuH28Min & " AND " & sysCodeMuH28Max & ") ")
+            Case hoikuHyou
+                sql.Append("AND (""システムコード"" BETWEEN " & sysCodeHyou1 & " AND " & sysCodeHyou2 & " OR ""システムコード"" = " & sysCodeHyou75 & ") ")
+            Case hoikuTan
+                sql.Append("AND (""システムコード"" BETWEEN " & sysCodeTan & " AND " & sysCodeTanMax & " OR ""システムコード"" = " & sysCodeTan76 & ") ")
+        End Select
+        sql.Append("ORDER BY ""順序""")
+
+        ctlControl.Items.Clear()
+        If booNull Then
+            ctlControl.Items.Add("")
+        End If
+        Using con As New NpgsqlConnection(DBCONNECTION), cmd As New NpgsqlCommand(sql.ToString, con)
+            cmd.Parameters.AddWithValue("@codeSyubetsu", strCodeSyubetsu)
+            cmd.Parameters.AddWithValue("@today", Format(DateTime.Now, "yyyyMMdd"))
+            con.Open()
+            Using dr As NpgsqlDataReader = cmd.ExecuteReader()
+                While dr.Read
+                    ctlControl.Items.Add(dr("コード名称").ToString.Trim & Space(100) & dr("システムコード").ToString.Trim)
+                    If strSetdata.Trim = dr("システムコード").ToString.Trim Then
+                        ctlControl.SelectedIndex = ctlControl.Items.Count - 1
+                    End If
+                End While
+            End Using
+        End Using
+    End Sub
+
 End Class

@@ -395,7 +395,7 @@ Partial Public Class Frm_Jidou_Master_Main
         ' Only the last character of the item text counts. Ending "0" resets both pickers to
         ' today, unchecks the end picker and locks both. Ending "1" unlocks them. Any other ending
         ' leaves them as they are.
-        str_buf = Right(cmbHosokuKyuhu.Text, 1)
+        str_buf = Strings.Right(cmbHosokuKyuhu.Text, 1)
 
         Select Case str_buf
 

@@ -345,4 +345,16 @@ Partial Module Module1
 
     End Function
 
+    ''' <summary>
+    ''' 市基準保育料を入力する施設種別か（認定区分・施設タイプによらない種別）
+    ''' </summary>
+    Public Function Check_Shisetsu_2(ByVal shisetsuSbt As String) As Boolean
+        Select Case shisetsuSbt
+            Case "01", "03", "04", "05", "06"
+                Return True
+            Case Else
+                Return False
+        End Select
+    End Function
+
 End Module
