@@ -1134,11 +1134,6 @@ Public Class Frm_Shisetsu_Master
         wSHISETSUDJsql = wSHISETSUDJsql & vbCrLf & "SHISETSU_TEKIYOU_START = '" & EscapeLiteral(SHISETSUTEKIYOUSTART) & "' AND "
         wSHISETSUDJsql = wSHISETSUDJsql & vbCrLf & "SHISETSU_NO = '" & EscapeLiteral(iSHISETSU_NO) & "'"
 
-        Dim WShisetsuSQL As New StringBuilder
-        Dim WShisetsuDjSQL As New StringBuilder
-        WShisetsuSQL.Append(wSHISETSUsql)
-        WShisetsuDjSQL.Append(wSHISETSUDJsql)
-
         ' 施設・事業所情報マスタ更新処理
         If Data_Koushin(WShisetsuSQL.ToString) = False Then
             Return False

@@ -45,7 +45,7 @@ Partial Module マスタ職員情報
         strSQL += vbCrLf + " SHISETSU_NO    = @shisetsu_no"
 
         '   ↓共通のDBオブジェクト生成
-        Dim dbConnection As New NpgsqlConnection(DBCONNECTION)
+        Dim dbConnection As New NpgsqlConnection(Module1.DBCONNECTION)
         Dim sqlCommand As New NpgsqlCommand
         'データセット定義
         Dim retDataSet As New DataSet
@@ -118,7 +118,7 @@ Partial Module マスタ職員情報
         strSQL += vbCrLf + " )"
 
         '   ↓共通のDBオブジェクト生成
-        Dim dbConnection As New NpgsqlConnection(DBCONNECTION)
+        Dim dbConnection As New NpgsqlConnection(Module1.DBCONNECTION)
         Dim sqlCommand As New NpgsqlCommand
         'データセット定義
         Dim retDataSet As New DataSet
@@ -173,7 +173,7 @@ Partial Module マスタ職員情報
 
 
         '   ↓共通のDBオブジェクト生成
-        Dim dbConnection As New NpgsqlConnection(DBCONNECTION)
+        Dim dbConnection As New NpgsqlConnection(Module1.DBCONNECTION)
         Dim sqlCommand As New NpgsqlCommand
         'データセット定義
         Dim retDataSet As New DataSet
@@ -345,7 +345,7 @@ Partial Module マスタ職員情報
         strSQL += vbCrLf + "  WHERE X.RK = 1"
 
         '   ↓共通のDBオブジェクト生成
-        Dim dbConnection As New NpgsqlConnection(DBCONNECTION)
+        Dim dbConnection As New NpgsqlConnection(Module1.DBCONNECTION)
         Dim sqlCommand As New NpgsqlCommand
         'データセット定義
         Dim retDataSet As New DataSet
@@ -450,7 +450,7 @@ Partial Module マスタ職員情報
         strSQL += vbCrLf + " ORDER BY coalesce(fnc.""順序"",99), YOBI_19_ORDER DESC, YOBI_16, SHOKUIN_KANA_NAME, YOBI_06 "
 
         '   ↓共通のDBオブジェクト生成
-        Dim dbConnection As New NpgsqlConnection(DBCONNECTION)
+        Dim dbConnection As New NpgsqlConnection(Module1.DBCONNECTION)
         Dim sqlCommand As New NpgsqlCommand
         'データセット定義
         Dim retDataSet As New DataSet

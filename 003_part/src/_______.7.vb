@@ -29,7 +29,7 @@ Partial Module マスタ職員情報
         Dim sql = ""
 
         '具象クラスの基底クラス生成
-        Dim dbConnection As New NpgsqlConnection(DBCONNECTION)
+        Dim dbConnection As New NpgsqlConnection(Module1.DBCONNECTION)
         Dim Command1 As New NpgsqlCommand
         Dim DataAdapter1 As NpgsqlDataAdapter
         'データテーブル
@@ -311,7 +311,7 @@ Partial Module マスタ職員情報
         SQL.Append("   YOBI_06 = CAST(@taishou_ymd AS date) ")
 
         Try
-            dbConnection = New NpgsqlConnection(DBCONNECTION)
+            dbConnection = New NpgsqlConnection(Module1.DBCONNECTION)
             Command1 = New NpgsqlCommand '()得実行コマンド
             DataAdapter1 = New NpgsqlDataAdapter(SQL.ToString(), dbConnection)
             DataAdapter1.SelectCommand.Parameters.AddWithValue("@shisetsu_no", If(txtShisetsuCd, ""))
@@ -465,7 +465,7 @@ Partial Module マスタ職員情報
         ' Within one staff, records follow in start-date order.
         sql.AppendLine("   m.YOBI_06 ")
 
-        Dim dbConnection As New NpgsqlConnection(DBCONNECTION)
+        Dim dbConnection As New NpgsqlConnection(Module1.DBCONNECTION)
         Dim Command1 As New NpgsqlCommand
         Dim DataAdapter1 As NpgsqlDataAdapter
         Try
