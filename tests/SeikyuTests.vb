@@ -1,0 +1,460 @@
+Imports System.Globalization
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Npgsql
+Imports Xunit
+Imports 請求ソフト
+
+''' <summary>
+''' 請求明細登録（Frm_Seikyu）、請求情報（Frm_Seikyu_Main）、一括登録（Frm_Dialog_Inyou）、
+''' 児童別請求明細修正（Frm_Jidou）のテスト。画面を表示してボタンを押し、DBの結果を確認する。
+''' 共有DB（localhost:5434）のテスト用施設 SHISETSU のデータだけを作成・削除する。
+''' </summary>
+<Collection("請求ソフト")>
+Public Class SeikyuTests
+    Implements IDisposable
+
+    Private Const SHISETSU As String = "9999900081"   'テスト用施設番号
+    Private Const JIDOU As String = "0000000099081"   'テスト用認定証番号
+    Private Const YM As String = "202404"
+
+    ''' <summary>表示されたメッセージボックスの見出し</summary>
+    Private ReadOnly lstCaption As New List(Of String)
+    ''' <summary>メッセージボックスで押すボタン（Yes/No）</summary>
+    Private strAnswer As String = "Yes"
+    ''' <summary>モーダル画面が開いた時の操作</summary>
+    Private ReadOnly dicDialog As New Dictionary(Of Type, Action(Of Form))
+    Private WithEvents tmrAuto As New System.Windows.Forms.Timer With {.Interval = 100}
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("ja-JP")
+        Thread.CurrentThread.CurrentUICulture = CultureInfo.GetCultureInfo("ja-JP")
+        strUser_Id = "T081" : strUser_Name = "テスト" : strUser_Pw = "pw081"
+        For Each strTable As String In {"T_SEIKYUM_J_M", "T_SEIKYUM_JS_CODE", "T_SEIKYUM_J_RIYOJ", "T_SEIKYUM_S_M", "T_SEIKYUM_SS_CODE", "T_SEIKYUM_KIHON", "M_JIDOUJOHO", "M_CALENDAR", "M_SHISETSUJOHO"}
+            Sql("DELETE FROM " & strTable & " WHERE SHISETSU_NO = @S")
+        Next
+        Sql("INSERT INTO M_SHISETSUJOHO (SHISETSU_NO, SHISETSU_NAME, SHISETSU_SBT, SHISETSU_TYPE, SHISETSU_TEKIYOU_START, SHISETSU_TEKIYOU_END) VALUES (@S, 'テスト保育園', '01', '01', '202304', NULL)")
+        ncnShisetsuConn = New NpgsqlConnection(DBCONNECTION)
+        ncnShisetsuConn.Open()
+        ShisetsuInf("WHERE SHISETSU_NO = '" & SHISETSU & "'")
+        intShisetsuCount = 1
+        intFormCnt = 2
+        aryFormNm(1) = MENU_NM
+        aryFormNm(2) = SEIKYU_TSUKI_NM
+        intValivatingFlg = 0
+        tmrAuto.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        tmrAuto.Stop()
+        intValivatingFlg = 1
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
+            frm.Close()
+        Next
+        intValivatingFlg = 0
+        ndrShisetsuData.Close()
+        ncnShisetsuConn.Close()
+    End Sub
+
+    ''' <summary>メッセージボックスに答え、登録されたモーダル画面を操作する</summary>
+    Private Sub tmrAuto_Tick(sender As Object, e As EventArgs) Handles tmrAuto.Tick
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
+            If frm.GetType.Name = "MessageBoxForm" Then
+                lstCaption.Add(frm.Text)
+                Dim btns = frm.Controls.OfType(Of Button).ToList
+                Dim btn = If(btns.FirstOrDefault(Function(b) b.Text = strAnswer), btns.First)
+                btn.PerformClick()
+            ElseIf dicDialog.ContainsKey(frm.GetType) AndAlso frm.Visible Then
+                Dim act = dicDialog(frm.GetType)
+                dicDialog.Remove(frm.GetType)
+                act(frm)
+            End If
+        Next
+    End Sub
+
+    Private Function Sql(ByVal strSql As String, ParamArray prm As Object()) As Object
+        Using cn As New NpgsqlConnection(DBCONNECTION), cmd As New NpgsqlCommand(strSql, cn)
+            cmd.Parameters.AddWithValue("@S", SHISETSU)
+            cmd.Parameters.AddWithValue("@J", JIDOU)
+            cmd.Parameters.AddWithValue("@YM", YM)
+            For i As Integer = 0 To prm.Length - 1
+                cmd.Parameters.AddWithValue("@P" & i, prm(i))
+            Next
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>児童の請求明細（J_M、JS_CODE、RIYOJ）を１版作成する</summary>
+    Private Sub SeedJidou(ByVal intHan As Integer, Optional ByVal strSeikyuDate As Object = Nothing, Optional ByVal strKakutei As String = "0", Optional ByVal strNinteisho As String = JIDOU)
+        Sql("INSERT INTO T_SEIKYUM_J_M (SEIKYUMEISAI_JIDOU_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, NINTEISHO_NO, RIREKI_NO, SEIKYU_SBT, SEIKYU_DATE, KAKUTEI_FLG, ER_FLG, KAGO_FLG, DEL_FLG, JIDOU_NAME, JIDOU_KANA_NAME, NINTEI_KBN, KYUHUGAKU_JIDOU, SEIKYUGOUKEIGAKU_JOSEI_JIDOU, SEIKYUGOUKEIGAKU_JIDOU, SUMI_KYUFUHI_JIDOU, SUMI_JOSEIGAKU_JIDOU, SUMI_GOUKEIGAKU_JIDOU) " &
+            "VALUES (NEXTVAL('t_seikyum_j_m_seikyumeisai_jidou_pk_seq'), @S, @YM, @P0, @P3, 1, '01', @P1, @P2, 0, 0, 0, 'テスト　太郎', 'ﾃｽﾄ ﾀﾛｳ', '2', 10000, 2000, 12000, 0, 0, 0)",
+            intHan, If(strSeikyuDate, DBNull.Value), strKakutei, strNinteisho)
+        Sql("INSERT INTO T_SEIKYUM_JS_CODE (SEIKYUMEISAI_JIDOUCD_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, NINTEISHO_NO, RIREKI_NO, DEL_FLG, KYUHUSHUBETU, SEIKYUCD, KINGAKU) " &
+            "VALUES (NEXTVAL('t_seikyum_js_code_seikyumeisai_jidoucd_pk_seq'), @S, @YM, @P0, @P1, 1, 0, '1', '100', 10000)", intHan, strNinteisho)
+        Sql("INSERT INTO T_SEIKYUM_J_RIYOJ (SEIKYUMEISAI_JISSEKI_CD_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, NINTEISHO_NO, RIREKI_NO, JIDOU_NO, DEL_FLG) " &
+            "VALUES (NEXTVAL('t_seikyum_j_riyoj_seikyumeisai_jisseki_cd_pk_seq'), @S, @YM, @P0, @P1, 1, 0, 0)", intHan, strNinteisho)
+    End Sub
+
+    ''' <summary>施設の請求明細（S_M、KIHON）を１版作成する</summary>
+    Private Sub SeedShisetsu(ByVal intHan As Integer, Optional ByVal strKakutei As String = "0")
+        Sql("INSERT INTO T_SEIKYUM_S_M (SEIKYUMEISAI_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, RIREKI_NO, SEIKYU_SBT, KAKUTEI_FLG, ER_FLG, KAGO_FLG, DEL_FLG, SEIKYUGOUKEIGAKU_SISETU, JYOSEIGAKU_SISETSU, SUMI_GOUKEIGAKU_SISETSU) " &
+            "VALUES (NEXTVAL('t_seikyum_s_m_seikyumeisai_pk_seq'), @S, @YM, @P0, 1, '01', @P1, 0, 0, 0, 50000, 0, 0)", intHan, strKakutei)
+        Sql("INSERT INTO T_SEIKYUM_KIHON (SEIKYUMEISAI_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, RIREKI_NO, DEL_FLG) VALUES (NEXTVAL('t_seikyum_kihon_seikyumeisai_pk_seq'), @S, @YM, @P0, 1, 0)", intHan)
+    End Sub
+
+    Private Function Count(ByVal strTable As String, Optional ByVal strWhere As String = "") As Integer
+        Return CInt(Sql("SELECT COUNT(*) FROM " & strTable & " WHERE SHISETSU_NO = @S AND SHIKYUTAISYO_DATE = @YM" & strWhere))
+    End Function
+
+    ''' <summary>請求明細登録画面を開き、2024年4月を検索する</summary>
+    Private Function OpenSeikyu() As Frm_Seikyu
+        Dim frm As New Frm_Seikyu
+        frm.Show()
+        frm.dtpKaishiYM.Value = New Date(2024, 4, 1)
+        frm.dtpSyuryoYM.Value = New Date(2024, 4, 1)
+        frm.btnSearch_Kikan.PerformClick()
+        Return frm
+    End Function
+
+    ''' <summary>請求情報画面を開く（詳細と同じ引渡し）</summary>
+    Private Function OpenMain(ByVal intHan As Integer) As Frm_Seikyu_Main
+        Dim frm As New Frm_Seikyu_Main
+        frm.txtTaishouYM.Text = "2024年4月"
+        frm.txtHan.Text = intHan
+        frm.txtSeikyuSbt.Text = "当初"
+        frm.txtSeikyuSbt.Tag = "01"
+        intFormCnt += 1
+        aryFormNm(intFormCnt) = SEIKYU_MAIN_SYUSEI_NM
+        frm.Show()
+        Return frm
+    End Function
+
+    Private Function OpenForm(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T).Last
+    End Function
+
+    '==================== 請求明細登録（Frm_Seikyu） ====================
+
+    <Fact>
+    Public Sub 検索で対象期間の請求明細が一覧に出る()
+        SeedJidou(0)
+        SeedShisetsu(0)
+        Dim frm = OpenSeikyu()
+        Assert.Equal(1, frm.dgvSeikyu.RowCount)
+        Assert.Equal("2024年4月", frm.dgvSeikyu(2, 0).Value)
+        Assert.Equal("62,000", frm.dgvSeikyu(9, 0).Value)
+    End Sub
+
+    <Fact>
+    Public Sub 個別登録で新規の請求情報が版0履歴1で開く()
+        Sql("INSERT INTO M_CALENDAR (SHISETSU_NO, CALENDAR_YEAR, CALENDAR_MONTH) VALUES (@S, '2024', '4')")
+        Dim frm = OpenSeikyu()
+        dicDialog(GetType(Frm_Dialog_Shinki)) = Sub(dlg)
+                                                    Dim shinki = DirectCast(dlg, Frm_Dialog_Shinki)
+                                                    shinki.dtpTaishouYM.Value = New Date(2024, 4, 1)
+                                                    shinki.rdbTousho.Checked = True
+                                                    shinki.btnExec.PerformClick()
+                                                End Sub
+        frm.btnShinki.PerformClick()
+        Dim main = OpenForm(Of Frm_Seikyu_Main)()
+        Assert.Equal(SEIKYU_MAIN_SHINKI_NM, main.lblBaseHeader.Text)
+        Assert.Equal("0", main.txtHan.Text)
+        Assert.Equal("1", main.lblRireki.Text)
+        Assert.Equal("01", main.txtSeikyuSbt.Tag)
+        Assert.Equal("無し", main.txtSeikyuKinGaku_Shisetsu.Text)
+    End Sub
+
+    <Fact>
+    Public Sub 当初の請求明細がある月は個別登録できない()
+        SeedJidou(0)
+        Dim dlg As New Frm_Dialog_Shinki
+        dlg.Show()
+        dlg.dtpTaishouYM.Value = New Date(2024, 4, 1)
+        dlg.rdbTousho.Checked = True
+        dlg.btnExec.PerformClick()
+        Assert.Contains("エラー", lstCaption)
+        Assert.Equal(DialogResult.None, dlg.DialogResult)
+    End Sub
+
+    <Fact>
+    Public Sub 一括登録で在籍児童の請求明細が作成される()
+        Sql("INSERT INTO M_JIDOUJOHO (SHISETSU_NO, NINTEISHO_NO, JIDOU_TEKIYOU_START, JIDOU_TEKIYOU_END, JIDOU_NAME, JIDOU_KANA_NAME, NINTEI_KBN, JIDOU_SEINEN_DATE, NYUSHO_DATE) VALUES (@S, @J, '202304', NULL, 'テスト　太郎', 'ﾃｽﾄ ﾀﾛｳ', '2', '2020-05-01', '2023-04-01')")
+        Sql("INSERT INTO M_CALENDAR (SHISETSU_NO, CALENDAR_YEAR, CALENDAR_MONTH) VALUES (@S, '2024', '4')")
+        Dim frm = OpenSeikyu()
+        dicDialog(GetType(Frm_Dialog_Progress)) = AddressOf CloseWhenDone
+        dicDialog(GetType(Frm_Dialog_Inyou)) = Sub(dlg)
+                                                   Dim inyou = DirectCast(dlg, Frm_Dialog_Inyou)
+                                                   inyou.dtpInyouSaki.Value = New Date(2024, 4, 1)
+                                                   inyou.btnExec.PerformClick()
+                                               End Sub
+        frm.btnInyou.PerformClick()
+        Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND NINTEISHO_NO = '" & JIDOU & "' AND HAN_NO = 0 AND SEIKYU_SBT = '01'"))
+    End Sub
+
+    ''' <summary>処理中ダイアログはＯＫが押せるようになったら閉じる</summary>
+    Private Sub CloseWhenDone(ByVal dlg As Form)
+        Dim progress = DirectCast(dlg, Frm_Dialog_Progress)
+        If progress.btnOK.Enabled Then
+            progress.btnOK.PerformClick()
+        Else
+            dicDialog(GetType(Frm_Dialog_Progress)) = AddressOf CloseWhenDone
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub 詳細で選択した月の請求情報が修正で開く()
+        SeedJidou(0)
+        Dim frm = OpenSeikyu()
+        frm.btnSyousai.PerformClick()
+        Dim main = OpenForm(Of Frm_Seikyu_Main)()
+        Assert.Equal(SEIKYU_MAIN_SYUSEI_NM, main.lblBaseHeader.Text)
+        Assert.Equal(1, main.dgvJidou.RowCount)
+        Assert.Equal(JIDOU, main.dgvJidou(0, 0).Value)
+    End Sub
+
+    <Fact>
+    Public Sub 請求日のある月の削除はDB保存してから消す()
+        SeedJidou(0, New Date(2024, 5, 10))
+        SeedShisetsu(0)
+        '環境の pg_dump（\ 区切りのパスを / に直して渡す）
+        Dim strBin As String = IO.Path.Combine(IO.Path.GetTempPath(), "b8pgsql") & "/"
+        IO.Directory.CreateDirectory(strBin)
+        IO.File.WriteAllText(strBin & "pg_dump", "#!/bin/sh" & vbLf & "exec /usr/lib/postgresql/15/bin/pg_dump $(echo ""$@"" | tr '\\' '/')" & vbLf)
+        Process.Start("chmod", "+x " & strBin & "pg_dump").WaitForExit()
+        strDbBinPath = strBin
+        IO.Directory.CreateDirectory("LOG")
+        Dim zips = IO.Directory.GetFiles("LOG", "*.zip").Length
+        Dim frm = OpenSeikyu()
+        frm.btnSakujo.PerformClick()
+        Assert.Equal(0, Count("T_SEIKYUM_J_M") + Count("T_SEIKYUM_S_M") + Count("T_SEIKYUM_JS_CODE") + Count("T_SEIKYUM_KIHON"))
+        Assert.Equal(zips + 1, IO.Directory.GetFiles("LOG", "*.zip").Length)
+    End Sub
+
+    <Fact>
+    Public Sub 再申請中の月の0版を削除すると最大版の再申請が戻る()
+        SeedJidou(1, Nothing, "1")
+        SeedShisetsu(1, "1")
+        Sql("UPDATE T_SEIKYUM_J_M SET ER_FLG = 1 WHERE SHISETSU_NO = @S AND HAN_NO = 1")
+        SeedJidou(0)
+        Sql("UPDATE T_SEIKYUM_J_M SET SEIKYU_SBT = '02', ER_FLG = 1 WHERE SHISETSU_NO = @S AND HAN_NO = 0")
+        Dim frm = OpenSeikyu()
+        Dim intRow = Enumerable.Range(0, frm.dgvSeikyu.RowCount).First(Function(i) frm.dgvSeikyu(6, i).Value = "0")
+        frm.dgvSeikyu.CurrentCell = frm.dgvSeikyu(2, intRow)
+        frm.btnSakujo.PerformClick()
+        Assert.Equal(0, Count("T_SEIKYUM_J_M", " AND HAN_NO = 0"))
+        Assert.Equal(0, Count("T_SEIKYUM_J_M", " AND HAN_NO = 1 AND ER_FLG = 1"))
+        Assert.Equal(1, Count("T_SEIKYUM_S_M", " AND HAN_NO = 1"))
+    End Sub
+
+    <Fact>
+    Public Sub 確定で最大版の確定フラグが立つ()
+        SeedJidou(1)
+        SeedShisetsu(1)
+        Dim frm = OpenSeikyu()
+        frm.dgvSeikyu(1, 0).Value = "1"
+        frm.btnKakutei.PerformClick()
+        Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 1 AND KAKUTEI_FLG = '1'"))
+        Assert.Equal(1, Count("T_SEIKYUM_S_M", " AND HAN_NO = 1 AND KAKUTEI_FLG = '1'"))
+    End Sub
+
+    <Fact>
+    Public Sub 最大版でない請求は確定を変更できない()
+        SeedJidou(1)
+        SeedJidou(2)
+        Dim frm = OpenSeikyu()
+        Dim intRow = Enumerable.Range(0, frm.dgvSeikyu.RowCount).First(Function(i) frm.dgvSeikyu(6, i).Value = "1")
+        frm.dgvSeikyu.CurrentCell = frm.dgvSeikyu(1, intRow)
+        frm.dgvSeikyu.BeginEdit(False)
+        frm.dgvSeikyu(1, intRow).Value = "1"
+        frm.dgvSeikyu.CurrentCell = frm.dgvSeikyu(2, intRow)
+        Assert.Contains("エラー", lstCaption)
+        Assert.Equal("0", frm.dgvSeikyu(1, intRow).Value.ToString)
+    End Sub
+
+    '==================== 請求情報（Frm_Seikyu_Main） ====================
+
+    <Fact>
+    Public Sub 絞込で認定証番号の児童だけが残る()
+        SeedJidou(0)
+        SeedJidou(0, Nothing, "0", "0000000099082")
+        Dim main = OpenMain(0)
+        Assert.Equal(2, main.dgvJidou.RowCount)
+        main.txtJidouCd.Text = "99082"
+        main.txtJidouCd.Focus()
+        main.btnShiborikomi.Focus()
+        main.btnShiborikomi.PerformClick()
+        Assert.Equal(1, main.dgvJidou.RowCount)
+        Assert.Equal("0000000099082", main.dgvJidou(0, 0).Value)
+    End Sub
+
+    <Fact>
+    Public Sub 児童の削除で児童の明細が消える()
+        SeedJidou(0)
+        SeedJidou(0, Nothing, "0", "0000000099082")
+        Dim main = OpenMain(0)
+        main.dgvJidou.CurrentCell = main.dgvJidou(1, 0)
+        main.btnSakujoJidou.PerformClick()
+        Assert.Equal(0, Count("T_SEIKYUM_J_M", " AND NINTEISHO_NO = '" & JIDOU & "'") + Count("T_SEIKYUM_J_RIYOJ", " AND NINTEISHO_NO = '" & JIDOU & "'") + Count("T_SEIKYUM_JS_CODE", " AND NINTEISHO_NO = '" & JIDOU & "'"))
+        Assert.Equal(1, Count("T_SEIKYUM_J_M"))
+        Assert.Equal(1, main.dgvJidou.RowCount)
+    End Sub
+
+    <Fact>
+    Public Sub 施設の削除で施設の明細が消え無しになる()
+        SeedJidou(0)
+        SeedShisetsu(0)
+        Dim main = OpenMain(0)
+        Assert.Equal("50,000", main.txtSeikyuKinGaku_Shisetsu.Text)
+        main.btnSakujoShisetsu.PerformClick()
+        Assert.Equal(0, Count("T_SEIKYUM_S_M"))
+        Assert.Equal("無し", main.txtSeikyuKinGaku_Shisetsu.Text)
+        Assert.Equal("12,000", main.txtSeikyuKinGaku_Jidou.Text)
+    End Sub
+
+    <Fact>
+    Public Sub 登録で再申請の0版が版0履歴1で作られる()
+        SeedJidou(1, Nothing, "1")
+        SeedShisetsu(1, "1")
+        Dim main = OpenMain(1)
+        main.dgvJidou(14, 0).Value = 1
+        main.btnExec.PerformClick()
+        Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 0 AND RIREKI_NO = 1 AND ER_FLG = 1 AND SEIKYU_SBT = '02' AND KAKUTEI_FLG = '0'"))
+        Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 1 AND ER_FLG = 1"))
+        Assert.Equal(1, Count("T_SEIKYUM_J_RIYOJ", " AND HAN_NO = 0 AND RIREKI_NO = 1"))
+    End Sub
+
+    <Fact>
+    Public Sub 小計で認定区分ごとと施設と合計が出る()
+        SeedJidou(0)
+        SeedShisetsu(0)
+        Dim main = OpenMain(0)
+        Dim dtShokei As DataTable = Nothing
+        dicDialog(GetType(Frm_Dialog_Shokei)) = Sub(dlg)
+                                                    dtShokei = DirectCast(DirectCast(dlg, Frm_Dialog_Shokei).dgvShokei.DataSource, DataTable)
+                                                    dlg.Close()
+                                                End Sub
+        main.btnShokei.PerformClick()
+        Assert.Equal(3, dtShokei.Rows.Count)
+        Assert.Equal("施設", dtShokei.Rows(1)(0))
+        Assert.Equal("62,000", dtShokei.Rows(2)(4))
+    End Sub
+
+    <Fact>
+    Public Sub 降所一覧取込で日の利用時間が入る()
+        SeedJidou(0)
+        Sql("UPDATE M_SHISETSUJOHO SET KAISHOTIME_23_WEEKDAY_START_HON = '07:00', KAISHOTIME_23_WEEKDAY_END_HON = '19:00', STDTIME_23_WEEKDAY_START_HON = '07:00', STDTIME_23_WEEKDAY_END_HON = '18:00', SHORTTIME_23_WEEKDAY_START_HON = '08:00', SHORTTIME_23_WEEKDAY_END_HON = '16:00', " &
+            "KAISHOTIME_23_SUT_START_HON = '00:00', KAISHOTIME_23_SUT_END_HON = '00:00', KAISHOTIME_23_SUN_START_HON = '00:00', KAISHOTIME_23_SUN_END_HON = '00:00' WHERE SHISETSU_NO = @S")
+        Sql("INSERT INTO M_JIDOUJOHO (SHISETSU_NO, NINTEISHO_NO, JIDOU_TEKIYOU_START, NINTEI_KBN, HOIKUHITSUYORYO_KBN) VALUES (@S, @J, '202304', '2', '02')")
+        Sql("INSERT INTO M_CALENDAR (SHISETSU_NO, CALENDAR_YEAR, CALENDAR_MONTH, NINTEI_KBN, DAY01) VALUES (@S, '2024', '4', '2', '1')")
+        '降所一覧（2号・3号）：4月1日（月）のシートに 8:30～17:15
+        Dim strPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "b8_kousho.xlsx")
+        Dim xl As Object = CreateObject("Excel.Application")
+        Dim book As Object = xl.Workbooks.Add()
+        book.Worksheets(1).Cells(1, 1).Value = "降所一覧入力シート（2号・3号）"
+        book.Worksheets(1).Cells(4, 1).Value = "施設種別"
+        book.Worksheets(1).Cells(6, 3).Value = SHISETSU
+        book.Worksheets(1).Cells(8, 3).Value = "2024/04/01"
+        For intDay As Integer = 1 To 30
+            Dim sheet As Object = book.Worksheets.Add(After:=book.Worksheets(book.Worksheets.Count))
+            sheet.Name = intDay.ToString
+        Next
+        book.Worksheets("1").Cells(17, 2).Value = JIDOU
+        book.Worksheets("1").Cells(17, 7).Value = "8:30"
+        book.Worksheets("1").Cells(17, 8).Value = "17:15"
+        book.SaveAs(strPath)
+        book.Close()
+        xl.Quit()
+        Dim main = OpenMain(0)
+        main.wPath = strPath
+        GetType(Frm_Seikyu_Main).GetMethod("Excel_Upload", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, Nothing)
+        Assert.Equal(0, main.pExcelError)
+        Assert.Equal("08:30", Sql("SELECT JISSEKI_RIYOU_ST_TIME_1 FROM T_SEIKYUM_J_RIYOJ WHERE SHISETSU_NO = @S AND NINTEISHO_NO = @J AND HAN_NO = 0"))
+        Assert.Equal("17:15", Sql("SELECT JISSEKI_RIYOU_ED_TIME_1 FROM T_SEIKYUM_J_RIYOJ WHERE SHISETSU_NO = @S AND NINTEISHO_NO = @J AND HAN_NO = 0"))
+        Assert.Equal(DBNull.Value, Sql("SELECT JISSEKI_RIYOU_ST_TIME_2 FROM T_SEIKYUM_J_RIYOJ WHERE SHISETSU_NO = @S AND NINTEISHO_NO = @J AND HAN_NO = 0"))
+    End Sub
+
+    <Fact>
+    Public Sub 児童修正と施設明細でそれぞれの明細画面が開く()
+        SeedJidou(0)
+        SeedShisetsu(0)
+        Dim main = OpenMain(0)
+        main.dgvJidou.CurrentCell = main.dgvJidou(1, 0)
+        main.btnJidouSyusei.PerformClick()
+        Dim jidou = OpenForm(Of Frm_Seikyu_Jidou)()
+        Assert.Equal(SEIKYU_JIDOU_SYUSEI_NM, jidou.Tag)
+        Assert.Equal(JIDOU, jidou.txtJidouCd_Inf.Text)
+        Assert.Equal("0", jidou.lblHan.Text)
+        Dim main2 = OpenMain(0)
+        main2.btnShisetsuMeisai.PerformClick()
+        Dim shisetsu = OpenForm(Of Frm_Seikyu_Shisetsu)()
+        Assert.Equal(SEIKYU_SHISETSU_TOUROKU_NM, aryFormNm(intFormCnt))
+        Assert.Equal("2024年4月", shisetsu.txtTaishouYM1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub 戻るで請求明細登録に戻る()
+        Dim main = OpenMain(0)
+        main.btnBack.PerformClick()
+        Assert.Equal(SEIKYU_TSUKI_NM, OpenForm(Of Frm_Seikyu)().lblBaseHeader.Text)
+        Assert.False(main.Visible)
+    End Sub
+
+    '==================== 児童別請求明細修正（Frm_Jidou） ====================
+
+    Private Function OpenJidou() As Frm_Jidou
+        Dim frm As New Frm_Jidou
+        frm.dtpKaishiYM.Value = New Date(2024, 4, 1)
+        frm.dtpSyuryoYM.Value = New Date(2024, 4, 1)
+        frm.lblJidouCd_Kensaku.Text = JIDOU
+        frm.cmbNenrei.Tag = ""
+        aryFormNm(2) = JIDOU_NM
+        frm.Show()
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub 児童別の検索で選択児童の月ごとの請求が出る()
+        SeedJidou(1, Nothing, "1")
+        SeedJidou(0)
+        Dim frm = OpenJidou()
+        Assert.Equal(1, frm.dgvJidou.RowCount)
+        Assert.Equal("2024年4月", frm.dgvJidou(5, 0).Value)
+        Assert.Equal("1", frm.dgvJidou(14, 0).Value)
+    End Sub
+
+    <Fact>
+    Public Sub 児童別の児童修正で児童明細が開く()
+        SeedJidou(0)
+        Dim frm = OpenJidou()
+        frm.btnJidouSyusei.PerformClick()
+        Dim jidou = OpenForm(Of Frm_Seikyu_Jidou)()
+        Assert.Equal(SEIKYU_JIDOU_SYUSEI_NM, jidou.Tag)
+        Assert.Equal(JIDOU, jidou.txtJidouCd_Inf.Text)
+    End Sub
+
+    <Fact>
+    Public Sub 児童別の削除で0版の再申請が消え最大版が戻る()
+        SeedJidou(1, Nothing, "1")
+        Sql("UPDATE T_SEIKYUM_J_M SET ER_FLG = 1 WHERE SHISETSU_NO = @S AND HAN_NO = 1")
+        SeedJidou(0)
+        Sql("UPDATE T_SEIKYUM_J_M SET ER_FLG = 1 WHERE SHISETSU_NO = @S AND HAN_NO = 0")
+        Dim frm = OpenJidou()
+        frm.dgvJidou.CurrentCell = frm.dgvJidou(3, 0)
+        frm.btnSakujo.PerformClick()
+        Assert.Equal(0, Count("T_SEIKYUM_J_M", " AND HAN_NO = 0"))
+        Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 1 AND ER_FLG = 0"))
+    End Sub
+
+    <Fact>
+    Public Sub 児童別の登録で取消の0版が作られる()
+        SeedJidou(1, Nothing, "1")
+        SeedShisetsu(1, "1")
+        Dim frm = OpenJidou()
+        frm.dgvJidou(11, 0).Value = "1"
+        frm.btnExec.PerformClick()
+        Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 0 AND KAGO_FLG = 1 AND SEIKYUGOUKEIGAKU_JIDOU = 0"))
+        Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 1 AND KAGO_FLG = 1"))
+    End Sub
+
+End Class
