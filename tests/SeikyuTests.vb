@@ -224,11 +224,11 @@ Public Class SeikyuTests
         Process.Start("chmod", "+x " & strBin & "pg_dump").WaitForExit()
         strDbBinPath = strBin
         IO.Directory.CreateDirectory("LOG")
-        Dim zips = IO.Directory.GetFiles("LOG", "*.zip").Length
+        Dim dtmStart As Date = Now.AddSeconds(-1)
         Dim frm = OpenSeikyu()
         frm.btnSakujo.PerformClick()
         Assert.Equal(0, Count("T_SEIKYUM_J_M") + Count("T_SEIKYUM_S_M") + Count("T_SEIKYUM_JS_CODE") + Count("T_SEIKYUM_KIHON"))
-        Assert.Equal(zips + 1, IO.Directory.GetFiles("LOG", "*.zip").Length)
+        Assert.Contains(IO.Directory.GetFiles("LOG", "*_請求データ削除時点のＤＢ保存データ_テスト保育園.zip"), Function(f) IO.File.GetLastWriteTime(f) >= dtmStart)
     End Sub
 
     <Fact>

@@ -401,7 +401,6 @@ Partial Public Class Frm_Seikyu_Main
         '児童明細一覧、合計の設定
         MeisaiSet_Jidou("", 0)
         Goukei_set()
-        JidouSakujo()
         set_kakutei_control_enabled()
         intjidouFlg = 0
     End Sub
