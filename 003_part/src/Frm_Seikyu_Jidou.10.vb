@@ -259,6 +259,20 @@ Partial Public Class Frm_Seikyu_Jidou
         AddHandler tecKeyCtrl.KeyPress, AddressOf TextEditCtrl_KeyPress
 
     End Sub
+
+    '時刻入力枠におかれるキーの制御をする（利用実績グリッド）
+    Private Sub TextEditCtrl_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+
+        Select Case dgvRiyouZisseki.CurrentCellAddress.X
+            Case 6, 7                                                   '利用開始、利用終了
+                Select Case e.KeyChar
+                    Case ControlChars.Back, "0"c To "9"c, ":"c
+                    Case Else
+                        e.Handled = True
+                End Select
+        End Select
+
+    End Sub
     Private Sub dgvRiyouZisseki_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles dgvRiyouZisseki.CellEndEdit
         ' Time handling runs only while pEditFlg is 0.
         If pEditFlg = 0 Then

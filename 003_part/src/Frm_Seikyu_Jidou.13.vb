@@ -526,6 +526,23 @@ Partial Public Class Frm_Seikyu_Jidou
 
 
     End Sub
+    ''' <summary>児童情報から障害児区分を取得する（施設種別により障害児保育区分）</summary>
+    ''' <param name="strSQL">児童情報(M_JIDOUJOHO)の抽出SQL</param>
+    Private Sub GetSyogaijiKbn(ByVal strSQL As String)
+        Dim dtJidou As New DataTable
+
+        Using daJidou As New NpgsqlDataAdapter(strSQL, DBCONNECTION)
+            daJidou.Fill(dtJidou)
+        End Using
+
+        If dtJidou.Rows.Count > 0 Then
+            If Check_Shisetsu(ndrShisetsuData("SHISETSU_SBT").ToString, dtJidou.Rows(0)("NINTEI_KBN").ToString, ndrShisetsuData("SHISETSU_TYPE").ToString) = True Then
+                txtSHOGAIJI_KBN.Text = dtJidou.Rows(0)("SHOGAIJIHOIKU_KBN").ToString.Trim
+            Else
+                txtSHOGAIJI_KBN.Text = dtJidou.Rows(0)("SHOGAIJI_KBN").ToString.Trim
+            End If
+        End If
+    End Sub
     ''' <summary>実績欄の値を設定する処理</summary>
     ''' <remarks></remarks>
     Private Sub setRiyouZissekiGokei()

@@ -35,7 +35,7 @@ Partial Public Class Frm_Seikyu_Jidou
         txtShisetsuKb.Text = DSet("020405", ndrShisetsuData.Item("SHISETSU_SBT").ToString, False, 0)
         psShisetsuType = ndrShisetsuData.Item("SHISETSU_TYPE").ToString
         '対象月から所定受入日数を取得する処理に変更
-        txtSyojitsuJidouSu.Text = CStr(getSyojitsuJidouSu(CDate(txtTaishouYM1.Text), ndrShisetsuData.Item("SHISETSU_NO").ToString))
+        txtSyojitsuJidouSu.Text = CStr(マスタ児童情報.Get_JIDOU_SU(CDate(txtTaishouYM1.Text), ndrShisetsuData.Item("SHISETSU_NO").ToString, 0))
 
         Dim s As New StringBuilder
 

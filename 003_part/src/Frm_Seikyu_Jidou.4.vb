@@ -330,6 +330,32 @@ Partial Public Class Frm_Seikyu_Jidou
         intValivatingFlg = 0
     End Sub
 
+    '-------------------------------------------------------------------------------
+    '　機能：ヘッダー部の折りたたみ
+    '-------------------------------------------------------------------------------
+    Private Sub btnFold_Click(sender As Object, e As EventArgs) Handles btnFold.Click
+        If SplitContainer1.SplitterDistance = 23 Then
+            SplitContainer1.SplitterDistance = 250
+            Dim ptPoints() As Point = {New Point(0, 14), New Point(11, 0), New Point(22, 14)}
+            Dim btTypes() As Byte = {1, 1, 1}
+            btnFold.Region = New Region(New System.Drawing.Drawing2D.GraphicsPath(ptPoints, btTypes))
+        Else
+            SplitContainer1.SplitterDistance = 23
+            Dim ptPoints() As Point = {New Point(0, 0), New Point(11, 14), New Point(22, 0)}
+            Dim btTypes() As Byte = {1, 1, 1}
+            btnFold.Region = New Region(New System.Drawing.Drawing2D.GraphicsPath(ptPoints, btTypes))
+        End If
+    End Sub
+
+    '-------------------------------------------------------------------------------
+    '　機能：児童番号（検索）Leave　13桁に満たない場合は左側を0で補う
+    '-------------------------------------------------------------------------------
+    Private Sub txtJidouCd_Kensaku_Leave(sender As Object, e As EventArgs) Handles txtJidouCd_Kensaku.Leave
+        If txtJidouCd_Kensaku.Text <> "" Then
+            txtJidouCd_Kensaku.Text = txtJidouCd_Kensaku.Text.PadLeft(13, "0"c)
+        End If
+    End Sub
+
 #Region "児童検索ボタン　クリックイベント"
     '-------------------------------------------------------------------------------
     '　機能：児童検索ボタン

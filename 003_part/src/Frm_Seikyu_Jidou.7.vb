@@ -443,13 +443,66 @@ Partial Public Class Frm_Seikyu_Jidou
     '引数　:なし
     '戻値　:なし
     '===============================
-    Private Sub txtTab_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtTab_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTaishouYM1.Enter, txtTaishouYM2.Enter, txtTaishouYM3.Enter, txtTaishouYM4.Enter, txtTaishouYM5.Enter
         If intTabflg = 1 Then
             '逆TAB
             Me.SelectNextControl(Me.ActiveControl, True, True, True, True)
         Else
             Me.SelectNextControl(Me.ActiveControl, False, True, True, True)
         End If
+    End Sub
+
+    '===============================
+    '処理名:負担額入力開始処理
+    '機能　:カンマを除いて表示し、ESCキー用に入力前の値を保持する
+    '引数　:なし
+    '戻値　:なし
+    '===============================
+    Private Sub txtHutanGaku_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHutanGaku.Enter, txtHutanGaku_Shi.Enter
+        sender.Text = CInt(sender.Text)
+        sender.Tag = sender.Text
+        intTabflg = 1
+    End Sub
+
+    '===============================
+    '処理名:負担額マウス押下処理
+    '機能　:全選択状態にする
+    '引数　:なし
+    '戻値　:なし
+    '===============================
+    Private Sub txtHutanGaku_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtHutanGaku.MouseDown, txtHutanGaku_Shi.MouseDown
+        sender.SelectAll()
+    End Sub
+
+    '===============================
+    '処理名:負担額キー入力処理
+    '機能　:数字のみ入力可、ESCキーで入力前の値に戻す
+    '引数　:なし
+    '戻値　:なし
+    '===============================
+    Private Sub txtHutanGaku_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtHutanGaku.KeyPress, txtHutanGaku_Shi.KeyPress
+        Select Case e.KeyChar
+            Case ControlChars.Back, "0"c To "9"c
+            Case Chr(Keys.Escape)
+                sender.Text = sender.Tag
+            Case Else
+                e.Handled = True
+        End Select
+    End Sub
+
+    '===============================
+    '処理名:負担額確定処理
+    '機能　:施設負担額、給付額、請求額を再計算する
+    '引数　:なし
+    '戻値　:なし
+    '===============================
+    Private Sub txtHutanGaku_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHutanGaku.Validated, txtHutanGaku_Shi.Validated
+        sender.Text = KinGakuChk(sender.Text)
+        '施設負担額
+        txtShisetsuHutanGaku.Text = KinGakuChk(Math.Abs(CInt(txtHutanGaku_Shi.Text) - CInt(txtHutanGaku.Text)))
+        '給付額（公定価格－市基準保育料）
+        txtKyuhuGaku.Text = KinGakuChk(CInt(txtkouteiKakakuSouGaku2.Text) - CInt(txtHutanGaku_Shi.Text))
+        SeikyuGokei()
     End Sub
 
     '===============================

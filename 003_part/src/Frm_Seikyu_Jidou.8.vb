@@ -132,7 +132,7 @@ Partial Public Class Frm_Seikyu_Jidou
 
                     Case "-"c                                                   '-入力
 
-                    Case ControlChars.Escape                                    'ESCキー入力時、データを復元する 2011-10-06
+                    Case Chr(Keys.Escape)                                       'ESCキー入力時、データを復元する 2011-10-06
                         ' Esc rebuilds the totals from the committed cell values rather than
                         ' restoring the cell.
                         SonotaKingakuSet()
@@ -597,7 +597,7 @@ Partial Public Class Frm_Seikyu_Jidou
 
                     Case "-"c                                                   '-入力
 
-                    Case ControlChars.Escape                                    'ESCキー入力時、データを復元する 2011-10-06
+                    Case Chr(Keys.Escape)                                       'ESCキー入力時、データを復元する 2011-10-06
                         ' In VB an empty string compares equal to Nothing, so an empty strKingaku
                         ' also skips the restore.
                         If strKingaku <> Nothing Then
@@ -632,7 +632,7 @@ Partial Public Class Frm_Seikyu_Jidou
 
                         Case ControlChars.Back, "0"c To "9"c
 
-                        Case ControlChars.Escape                                    'ESCキー入力時、データを復元する 2011-10-06
+                        Case Chr(Keys.Escape)                                       'ESCキー入力時、データを復元する 2011-10-06
                             If strKingaku <> Nothing Then
                                 dgvJosei.Item(dgvJosei.CurrentCellAddress.X, dgvJosei.CurrentCellAddress.Y).Value = strOldKingaku
                                 dgvJosei.Item(4, dgvJosei.CurrentCellAddress.Y).Value = KinGakuChk(CInt(dgvJosei.Item(2, dgvJosei.CurrentCellAddress.Y).Value) - CInt(dgvJosei.Item(3, dgvJosei.CurrentCellAddress.Y).Value))
@@ -651,7 +651,7 @@ Partial Public Class Frm_Seikyu_Jidou
 
                         Case "-"c                                                   '-入力
 
-                        Case ControlChars.Escape                                    'ESCキー入力時、データを復元する 2011-10-06
+                        Case Chr(Keys.Escape)                                       'ESCキー入力時、データを復元する 2011-10-06
                             If strKingaku <> Nothing Then
                                 dgvJosei.Item(dgvJosei.CurrentCellAddress.X, dgvJosei.CurrentCellAddress.Y).Value = strOldKingaku
                                 dgvJosei.Item(4, dgvJosei.CurrentCellAddress.Y).Value = KinGakuChk(CInt(dgvJosei.Item(2, dgvJosei.CurrentCellAddress.Y).Value) - CInt(dgvJosei.Item(3, dgvJosei.CurrentCellAddress.Y).Value))

@@ -154,6 +154,38 @@ Partial Public Class Frm_Seikyu_Jidou
         End If
     End Sub
     ''' <summary>
+    ''' 算定額の加算サブ（上限のある助成コード831・832の算定額を計算上の上限額に収める）
+    ''' </summary>
+    ''' <param name="intShoriFlg">0:自動加算（全行） 1:入力中の行</param>
+    ''' <param name="lngKingaku">0:上限を反映した算定額の合計 1:入力された算定額（上限を超えれば上限額）</param>
+    ''' <remarks></remarks>
+    Private Sub Kasan_set1(ByVal intShoriFlg As Integer, ByRef lngKingaku As Long)
+        Dim intTanka1 As Integer = 0
+        Dim intTanka2 As Integer = 0
+        Dim intJougen As Integer = 0
+        Dim intSyoguKaizen As Integer = 0
+        Dim strSbt As String = ""
+        Dim strKyufuCd As String = ""
+
+        For i As Integer = 0 To dgvJosei.RowCount - 1
+            '入力中の行のみ（助成グリッドの編集時）
+            If intShoriFlg = 1 AndAlso (Not dgvJosei.IsCurrentCellDirty OrElse i <> dgvJosei.CurrentCellAddress.Y) Then Continue For
+
+            Select Case Strings.Left(CStr(dgvJosei(0, i).Value), 3)
+                Case "831", "832"
+                    call_CalcSeikyu(New DataTable, ndrShisetsuData("SHISETSU_NO").ToString, txtTaishouYM2.Text, Strings.Left(CStr(dgvJosei(0, i).Value), 3), "", "",
+                                    intTanka1, intTanka2, intJougen, strSbt, strKyufuCd, intSyoguKaizen)
+                    If intShoriFlg = 1 Then
+                        If lngKingaku > intJougen Then lngKingaku = intJougen
+                    ElseIf CLng(dgvJosei(2, i).Value) > intJougen Then
+                        dgvJosei(2, i).Value = KinGakuChk(intJougen)
+                    End If
+            End Select
+
+            If intShoriFlg = 0 Then lngKingaku += CLng(dgvJosei(2, i).Value)
+        Next
+    End Sub
+    ''' <summary>
     ''' 加減算後の再計算用サブ 工程項目
     ''' </summary>
     ''' <remarks></remarks>

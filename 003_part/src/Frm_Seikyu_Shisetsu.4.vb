@@ -33,7 +33,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
                 Select Case e.KeyChar
                     ' The quantity column also accepts a decimal point.
                     Case "0"c To "9"c, vbBack, "."c             '数字(0～9)または、バックスペースの場合、入力を許可
-                    Case vbEscape
+                    Case Chr(Keys.Escape)
                         ' In VB a string equal to "" also compares equal to Nothing, so Escape
                         ' restores nothing until a non-empty value has been saved.
                         If strSuryo <> Nothing Then
@@ -54,7 +54,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
                     ' The amount column also accepts a minus sign, so negative amounts can be
                     ' typed.
                     Case "0"c To "9"c, vbBack, "-"c             '数字(0～9)または、バックスペースの場合、入力を許可
-                    Case vbEscape
+                    Case Chr(Keys.Escape)
                         If strKingaku <> Nothing Then
                             dgvJosei.Item(dgvJosei.CurrentCellAddress.X, dgvJosei.CurrentCellAddress.Y).Value = strOldKingaku
                             dgvJosei.Item(8, dgvJosei.CurrentCellAddress.Y).Value = KinGakuChk(CInt(dgvJosei.Item(4, dgvJosei.CurrentCellAddress.Y).Value) - CInt(dgvJosei.Item(7, dgvJosei.CurrentCellAddress.Y).Value))
@@ -67,7 +67,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
                 Select Case e.KeyChar
                     ' The unit price column takes digits only, with no sign or decimal point.
                     Case "0"c To "9"c, vbBack                   '数字(0～9)または、バックスペースの場合、入力を許可
-                    Case vbEscape
+                    Case Chr(Keys.Escape)
                         If strTanka <> Nothing Then
                             dgvJosei.Item(dgvJosei.CurrentCellAddress.X, dgvJosei.CurrentCellAddress.Y).Value = strOldTanka
                             dgvJosei.Item(4, dgvJosei.CurrentCellAddress.Y).Value = strOldKingaku

@@ -474,4 +474,21 @@ Partial Public Class Frm_Seikyu_Shisetsu
         End If
     End Sub
 
+    ''' <summary>
+    ''' 市加算（雇用費）を請求できないかを判定する
+    ''' 国の配置改善加算（3歳児・4歳以上児）又はチーム保育の加算を受けていて、
+    ''' 改善後（雇用費）の保育士数が必要数を上回らない場合は請求不可
+    ''' </summary>
+    ''' <returns>True:請求不可 False:請求可</returns>
+    Private Function isShikasanKoyohiSeikyuHuka(ByVal kaizen3haichi_ksn As String, ByVal hoikushi_sankyu_hoiku3 As Integer, ByVal hoikushi_sankyu_hoiku3miman As Integer,
+                                                ByVal kaizen4haichi_ksn As String, ByVal hoikushi_kyu_hoiku3 As Integer, ByVal hoikushi_kyu_hoiku3miman As Integer,
+                                                ByVal team_hoiku As String) As Boolean
+        '加算を受けていない場合は請求可
+        If kaizen3haichi_ksn.Trim <> "1" AndAlso kaizen4haichi_ksn.Trim <> "1" AndAlso Val(team_hoiku) = 0 Then
+            Return False
+        End If
+
+        Return hoikushi_kyu_hoiku3 + hoikushi_kyu_hoiku3miman <= hoikushi_sankyu_hoiku3 + hoikushi_sankyu_hoiku3miman
+    End Function
+
 End Class

@@ -514,7 +514,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
     ''' <param name="sender">イベント発生元オブジェクト</param>
     ''' <param name="e">マウスイベント</param>
     ''' <remarks></remarks>
-    Private Sub TextBox_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TextBox_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtSonotaSouGaku1.MouseDown
 
         sender.SelectAll()
 

@@ -5,7 +5,7 @@ Imports System.Text
 Partial Public Class Frm_Seikyu_Shisetsu
     Inherits Frm_Base_Main
 
-    Private Sub TextBox_Enter(sender As Object, e As EventArgs)
+    Private Sub TextBox_Enter(sender As Object, e As EventArgs) Handles txtSonotaSouGaku1.Enter
         ' This shows the amount as a plain integer while it is edited.
         sender.Text = CInt(sender.Text)
         ' The value is kept for Escape only while intKinGakuFlg is 1. A rejected entry in
@@ -18,13 +18,13 @@ Partial Public Class Frm_Seikyu_Shisetsu
         intTabflg = 1
     End Sub
 
-    Private Sub TextBox_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TextBox_KeyUp(sender As Object, e As KeyEventArgs) Handles txtSonotaSouGaku1.KeyUp
         If e.KeyCode = Keys.Escape Then
             sender.Text = sender.Tag
         End If
     End Sub
 
-    Private Sub txtInPut_Validating(sender As Object, e As CancelEventArgs)
+    Private Sub txtInPut_Validating(sender As Object, e As CancelEventArgs) Handles txtSonotaSouGaku1.Validating
         sender.Text = KinGakuChk(sender.Text)
 
         ' CLng is used so the comparison itself cannot overflow Integer. Only the upper limit is
@@ -42,7 +42,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
         txtSeikyuGaku.Text = KinGakuChk(CLng(txtJoseiSouGaku2.Text) + CLng(txtKyufuGaku2.Text))
     End Sub
 
-    Private Sub txtTab_Enter(sender As Object, e As EventArgs)
+    Private Sub txtTab_Enter(sender As Object, e As EventArgs) Handles txtTaishouYM1.Enter, txtTaishouYM2.Enter, txtTaishouYM3.Enter
         ' intTabflg decides the direction, so this control passes focus on to the next or the
         ' previous control instead of keeping it.
         If intTabflg = 1 Then
@@ -312,7 +312,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
         ' asks to remove it.
         If intHoseiFlg = 0 Then
 
-            Dim dbConnection As New NpgsqlConnection(DBCONNECTION)
+            Dim dbConnection As New NpgsqlConnection(Module1.DBCONNECTION)
             Dim dbReader As NpgsqlDataReader = Nothing
             Dim dbCommand As New NpgsqlCommand
             Dim sqlSelect As New StringBuilder

@@ -357,4 +357,68 @@ Partial Module Module1
         End Select
     End Function
 
+    ''' <summary>
+    ''' 障害児加算の対象とする施設種別か（Check_Shisetsu の対象外で、認定区分によらない種別）
+    ''' </summary>
+    Public Function Check_Shisetsu_3(ByVal shisetsuSbt As String, ByVal shisetsuType As String) As Boolean
+        Select Case shisetsuSbt
+            Case "07", "08"
+                Return True
+            Case "12"
+                Return shisetsuType = "09" OrElse shisetsuType = "10"
+            Case Else
+                Return False
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' その他グリッドの種別コンボに、給付種別「その他」の請求コード（900番台）をセットする
+    ''' </summary>
+    ''' <param name="dgvSonota">その他グリッド（2列目が種別コンボ）</param>
+    ''' <param name="booNull">ブランク選択を許容するならTrue</param>
+    Friend Sub SonotaCSet(ByVal dgvSonota As DataGridView, ByVal booNull As Boolean)
+        Dim dtSonota As New DataTable
+        Dim strSQL As New StringBuilder
+
+        strSQL.Append("SELECT ""システムコード"" AS CODE,""コード名称"" AS NAME ")
+        strSQL.Append("FROM ""FNコード"" WHERE ""コード種別ID"" = '020417' AND ""分類コード1"" = @KYUHU_SONOTA AND ")
+        strSQL.Append("""システムコード"" >= '900' AND ")
+        strSQL.Append("'" & Format(DateTime.Now, "yyyyMMdd") & "' BETWEEN COALESCE(""開始年月日"",'10000101') AND COALESCE(""終了年月日"",'99981231') ")
+        strSQL.Append("ORDER BY ""順序""")
+
+        Using daSonota As New NpgsqlDataAdapter(strSQL.ToString, DBCONNECTION)
+            daSonota.SelectCommand.Parameters.AddWithValue("@KYUHU_SONOTA", KYUHU_SONOTA)
+            daSonota.Fill(dtSonota)
+        End Using
+
+        If booNull = True Then
+            Dim drBlank As DataRow = dtSonota.NewRow
+            drBlank("CODE") = ""
+            drBlank("NAME") = ""
+            dtSonota.Rows.InsertAt(drBlank, 0)
+        End If
+
+        With CType(dgvSonota.Columns(2), DataGridViewComboBoxColumn)
+            .DataSource = dtSonota
+            .ValueMember = "CODE"
+            .DisplayMember = "NAME"
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' 指定した施設の請求基本情報を削除する（Seikyu_Kihon_Ins の前に、更新中のトランザクションで実行）
+    ''' </summary>
+    ''' <param name="strShikyuTaishouYM">対象年月</param>
+    ''' <param name="intHan">版数</param>
+    Friend Sub Seikyu_Kihon_Del(ByVal strShikyuTaishouYM As String, ByVal intHan As Integer)
+        Dim ncmCommand As New NpgsqlCommand("DELETE FROM T_SEIKYUM_KIHON WHERE SHISETSU_NO = @SHISETSU_NO AND SHIKYUTAISYO_DATE = @SHIKYUTAISYO_DATE AND HAN_NO = @HAN_NO", ncnConn_Koushin)
+
+        ' 型はDB側の列から推定させる
+        ncmCommand.Parameters.Add(New NpgsqlParameter("SHISETSU_NO", NpgsqlTypes.NpgsqlDbType.Unknown)).Value = ndrShisetsuData("SHISETSU_NO").ToString
+        ncmCommand.Parameters.Add(New NpgsqlParameter("SHIKYUTAISYO_DATE", NpgsqlTypes.NpgsqlDbType.Unknown)).Value = strShikyuTaishouYM
+        ncmCommand.Parameters.AddWithValue("HAN_NO", intHan)
+
+        Call Data_Koushin(ncmCommand)
+    End Sub
+
 End Module

@@ -958,7 +958,7 @@ Partial Module Module1
     End Function
 
     ''' <summary>文字列の指定位置（1から）から指定文字数を返す</summary>
-    Friend Function Mid(ByVal str As String, ByVal start As Integer, ByVal length As Integer) As String
+    Friend Function Mid(ByVal str As String, ByVal start As Integer, Optional ByVal length As Integer = Integer.MaxValue) As String
         Return Strings.Mid(str, start, length)
     End Function
 
