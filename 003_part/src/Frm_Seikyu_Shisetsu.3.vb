@@ -885,7 +885,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
 
         If CType(txtTaishouYM1.Text, Date) >= "2022/04/01" And
            CType(txtTaishouYM1.Text, Date) <= "2023/03/31" Then
-            btnHosei_Josei_Keisan.Visible = False
+            btnHosei_Josei_Keisan.Visible = True
         Else
             btnHosei_Josei_Keisan.Visible = False
         End If

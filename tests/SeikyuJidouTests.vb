@@ -1,0 +1,389 @@
+Imports System.Globalization
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Npgsql
+Imports Xunit
+Imports 請求ソフト
+
+''' <summary>
+''' 児童の請求明細（Frm_Seikyu_Jidou）と施設の請求明細（Frm_Seikyu_Shisetsu）のテスト。
+''' 画面を開いてボタンを押し、画面の値とDBの結果を確認する。
+''' 共有DB（localhost:5434）のテスト用施設 SHISETSU のデータだけを作成・削除する。
+''' </summary>
+<Collection("請求ソフト")>
+Public Class SeikyuJidouTests
+    Implements IDisposable
+
+    Private Const SHISETSU As String = "9999900091"   'テスト用施設番号
+    Private Const JIDOU As String = "0000000099091"   'テスト用認定証番号
+    Private Const YM As String = "202404"
+    Private Const NINTEI_2GOU As String = "２号認定" & "                                                  " & "2"
+
+    ''' <summary>表示されたメッセージボックスの見出し</summary>
+    Private ReadOnly lstCaption As New List(Of String)
+    ''' <summary>メッセージボックスで押すボタン（Yes/No）</summary>
+    Private strAnswer As String = "Yes"
+    ''' <summary>モーダル画面が開いた時の操作</summary>
+    Private ReadOnly dicDialog As New Dictionary(Of Type, Action(Of Form))
+    Private WithEvents tmrAuto As New System.Windows.Forms.Timer With {.Interval = 100}
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("ja-JP")
+        Thread.CurrentThread.CurrentUICulture = CultureInfo.GetCultureInfo("ja-JP")
+        strUser_Id = "T091" : strUser_Name = "テスト" : strUser_Pw = "pw091"
+        For Each strTable As String In {"T_SEIKYUM_J_M", "T_SEIKYUM_JS_CODE", "T_SEIKYUM_J_RIYOJ", "T_SEIKYUM_S_M", "T_SEIKYUM_SS_CODE", "T_SEIKYUM_KIHON", "M_JIDOUJOHO", "M_CALENDAR", "M_SHISETSUJOHO", "M_SHISETSUJOHO_DJ"}
+            Sql("DELETE FROM " & strTable & " WHERE SHISETSU_NO = @S")
+        Next
+        '施設（開所・標準・短時間の時刻は平日・土・日とも 07:00～19:00 / 07:00～18:00）
+        Dim dicShisetsu As New Dictionary(Of String, String) From {
+            {"SISETSUKANRI_MASTER_PK", "999091"}, {"SHISETSU_NO", "@S"}, {"SHISETSU_NAME", "'テスト保育園'"}, {"SHISETSU_SBT", "'01'"},
+            {"SHISETSU_TYPE", "'01'"}, {"SHISETSU_TEKIYOU_START", "'202204'"}, {"CHIIKI_KBN", "'01'"}, {"KOURITSU_KBN", "'1'"},
+            {"BUNEN_KBN", "'0'"}, {"BUNEN_UMU", "'0'"}, {"AZUKARI_KBN", "'0'"}, {"KAISHOYOUBI_23_SUT", "'0'"}, {"EIYOUKANRI_KSN", "'0'"},
+            {"SHUNINHOIKUSHISENNIN_KSN", "'0'"}}
+        For Each strDay As String In {"MON", "TUE", "WED", "THU", "FRI", "SUT", "SUN"}
+            dicShisetsu.Add("KAISHOTIME_1_" & strDay & "_START", "'07:00'")
+            dicShisetsu.Add("KAISHOTIME_1_" & strDay & "_END", "'19:00'")
+        Next
+        For Each strDay As String In {"WEEKDAY", "SUT", "SUN"}
+            dicShisetsu.Add("KAISHOTIME_23_" & strDay & "_START_HON", "'07:00'")
+            dicShisetsu.Add("KAISHOTIME_23_" & strDay & "_END_HON", "'19:00'")
+            dicShisetsu.Add("STDTIME_23_" & strDay & "_START_HON", "'07:00'")
+            dicShisetsu.Add("STDTIME_23_" & strDay & "_END_HON", "'18:00'")
+            dicShisetsu.Add("SHORTTIME_23_" & strDay & "_START_HON", "'08:30'")
+            dicShisetsu.Add("SHORTTIME_23_" & strDay & "_END_HON", "'16:30'")
+        Next
+        Sql("INSERT INTO M_SHISETSUJOHO (" & String.Join(",", dicShisetsu.Keys) & ") VALUES (" & String.Join(",", dicShisetsu.Values) & ")")
+        Sql("INSERT INTO M_SHISETSUJOHO_DJ (SHISETSU_NO, SHISETSU_TEKIYOU_START, UKEIRE_SHUNIN_HOIKUSHI_KSN) VALUES (@S, '202204', '0')")
+        ncnShisetsuConn = New NpgsqlConnection(DBCONNECTION)
+        ncnShisetsuConn.Open()
+        ShisetsuInf("WHERE SHISETSU_NO = '" & SHISETSU & "'")
+        intFormCnt = 2
+        aryFormNm(1) = MENU_NM
+        aryFormNm(2) = "請求情報修正"
+        intValivatingFlg = 0
+        tmrAuto.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        tmrAuto.Stop()
+        intValivatingFlg = 1
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
+            frm.Close()
+        Next
+        intValivatingFlg = 0
+        ndrShisetsuData.Close()
+        ncnShisetsuConn.Close()
+    End Sub
+
+    ''' <summary>メッセージボックスに答え、登録されたモーダル画面を操作する</summary>
+    Private Sub tmrAuto_Tick(sender As Object, e As EventArgs) Handles tmrAuto.Tick
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
+            If frm.GetType.Name = "MessageBoxForm" Then
+                lstCaption.Add(frm.Text)
+                Dim btns = frm.Controls.OfType(Of Button).ToList
+                Dim btn = If(btns.FirstOrDefault(Function(b) b.Text = strAnswer), btns.First)
+                btn.PerformClick()
+            ElseIf dicDialog.ContainsKey(frm.GetType) AndAlso frm.Visible Then
+                Dim act = dicDialog(frm.GetType)
+                dicDialog.Remove(frm.GetType)
+                act(frm)
+            End If
+        Next
+    End Sub
+
+    Private Function Sql(ByVal strSql As String, ParamArray prm As Object()) As Object
+        Using cn As New NpgsqlConnection(DBCONNECTION), cmd As New NpgsqlCommand(strSql, cn)
+            cmd.Parameters.AddWithValue("@S", SHISETSU)
+            cmd.Parameters.AddWithValue("@J", JIDOU)
+            cmd.Parameters.AddWithValue("@YM", YM)
+            For i As Integer = 0 To prm.Length - 1
+                cmd.Parameters.AddWithValue("@P" & i, prm(i))
+            Next
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Function Count(ByVal strTable As String, Optional ByVal strWhere As String = "") As Integer
+        Return CInt(Sql("SELECT COUNT(*) FROM " & strTable & " WHERE SHISETSU_NO = @S AND SHIKYUTAISYO_DATE = @YM" & strWhere))
+    End Function
+
+    ''' <summary>児童と、登録済みの版0の請求明細（公定価格・市助成・その他の各1コード）を作成する</summary>
+    Private Sub SeedJidou()
+        Sql("INSERT INTO M_JIDOUJOHO (SISETSUJIDOU_MASTER_PK, SHISETSU_NO, NINTEISHO_NO, JIDOU_TEKIYOU_START, JIDOU_TEKIYOU_END, JIDOU_NAME, JIDOU_KANA_NAME, NINTEI_KBN, JIDOU_SEINEN_DATE, NYUSHO_DATE, SHIGAIJIDOU_FLG, SHOGAIJI_KBN, SHOGAIJIHOIKU_KBN) " &
+            "VALUES (999091, @S, @J, '202304', NULL, 'テスト　花子', 'ﾃｽﾄ ﾊﾅｺ', '2', '2020-05-01', '2023-04-01', '0', '0', '0')")
+        Sql("INSERT INTO T_SEIKYUM_J_M (SEIKYUMEISAI_JIDOU_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, NINTEISHO_NO, RIREKI_NO, SEIKYU_SBT, JIDOU_NAME, JIDOU_SEINEN_DATE, NYUSHO_DATE, NINTEI_KBN, FUTAN_KBN, FUTAN_KBN_KUNI, HOSOKUKYUHU, HOIKUHITSUYORYO_KBN, CLASS_KBN, " &
+            "M_FUTANGAKU_SHI, FUTAN_GAKU, FUTANGAKU_SHI, S_FUTAN_GAKU, KOUTEIKAKAKU_JIDOU, KYUHUGAKU_JIDOU, JYOSEIGAKU_JIDOU, SONOTAGAKU_JIDOU, SEIKYUGOUKEIGAKU_JIDOU, YOBI_02) " &
+            "VALUES (NEXTVAL('t_seikyum_j_m_seikyumeisai_jidou_pk_seq'), @S, @YM, 0, @J, 1, '01', 'テスト　花子', '2020-05-01', '2023-04-01', '2', '01', '01', '0', '00', '03', " &
+            "20000, 20000, 20000, 0, 100000, 80000, 4000, 1000, 84000, '0')")
+        SeedCode("0010100", "01", 100000)
+        SeedCode("8300100", "08", 3000)
+        SeedCode("9160100", "08", 1000)
+    End Sub
+
+    Private Sub SeedCode(ByVal strSeikyuCd As String, ByVal strKyuhuSbt As String, ByVal intKingaku As Integer)
+        Sql("INSERT INTO T_SEIKYUM_JS_CODE (SEIKYUMEISAI_JIDOUCD_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, NINTEISHO_NO, RIREKI_NO, KYUHUSHUBETU, SEIKYUCD, KINGAKU, SHIKYUJISSEKI, SAGAKU) " &
+            "VALUES (NEXTVAL('t_seikyum_js_code_seikyumeisai_jidoucd_pk_seq'), @S, @YM, 0, @J, 1, @P0, @P1, @P2, 0, @P2)", strKyuhuSbt, strSeikyuCd, intKingaku)
+    End Sub
+
+    ''' <summary>児童の請求明細画面を、請求情報画面から開くのと同じ引渡しで作る</summary>
+    Private Function NewJidou(ByVal strTag As String) As Frm_Seikyu_Jidou
+        Dim frm As New Frm_Seikyu_Jidou
+        With frm
+            .txtTaishouYM1.Text = "2024年4月"
+            .txtTaishouYM2.Text = "2024年4月"
+            .txtTaishouYM3.Text = "2024年4月"
+            .txtTaishouYM4.Text = "2024年4月"
+            .lblSeikyuSbt.Text = "当初"
+            .lblSeikyuSbt.Tag = "01"
+            .lblHan.Text = "0"
+            .lblHan.Tag = "0"
+            .lblMax_Han.Text = "0"
+            .lblErr.Text = "0"
+            .lblKago.Text = "0"
+            .lblKakuteiFlg.Text = "0"
+            .lblSaishinsei.Text = "0"
+            .txtJidouCd_Inf.Text = JIDOU
+            .Tag = strTag
+        End With
+        intFormCnt += 1
+        aryFormNm(intFormCnt) = strTag
+        Return frm
+    End Function
+
+    ''' <summary>利用実績の1か月分の行を作る（列16～19は開所・標準時間）</summary>
+    Private Sub AddRiyouRows(ByVal frm As Frm_Seikyu_Jidou)
+        For intDay As Integer = 1 To 30
+            Dim dtm As New Date(2024, 4, intDay)
+            frm.dgvRiyouZisseki.Rows.Add(intDay, WeekdayName(Weekday(dtm), False).Substring(0, 1), 0, 0, 0, 0, "", "", 0, "", "", "", "", "", "", 0, "07:00", "19:00", "07:00", "18:00")
+        Next
+    End Sub
+
+    Private Shared Sub RaiseControlEvent(ByVal ctl As Control, ByVal strMethod As String)
+        GetType(Control).GetMethod(strMethod, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ctl, {EventArgs.Empty})
+    End Sub
+
+    '==================== 児童の請求明細（Frm_Seikyu_Jidou） ====================
+
+    <Fact>
+    Public Sub 参照で登録済みの明細と合計が表示される()
+        SeedJidou()
+        Dim frm = NewJidou("請求（児童明細）情報参照")
+        frm.Show()
+        Assert.False(frm.btnExec.Enabled)
+        Assert.Equal("テスト　花子", frm.txtJidouShimei_Inf.Text)
+        Assert.Equal("0010100", frm.dgvKouteiKakaku(0, 0).Value)
+        Assert.Equal("100,000", frm.dgvKouteiKakaku(2, 0).Value)
+        Assert.Equal("8300100", frm.dgvJosei(0, 0).Value)
+        Assert.Equal("9160100", frm.dgvSonota(0, 0).Value)
+        '給付額 = 公定価格 − 市基準保育料、請求額 = 給付額 + 市助成（助成 + その他）
+        Assert.Equal("80,000", frm.txtKyuhuGaku.Text)
+        Assert.Equal("4,000", frm.txtJoseiSouGaku2.Text)
+        Assert.Equal("84,000", frm.txtSeikyuGaku.Text)
+        Assert.Equal(30, frm.dgvRiyouZisseki.RowCount)
+    End Sub
+
+    <Fact>
+    Public Sub 市基準保育料を変えると給付額と請求額が再計算される()
+        SeedJidou()
+        Dim frm = NewJidou("請求（児童明細）情報参照")
+        frm.Show()
+        frm.txtHutanGaku_Shi.Text = "25000"
+        RaiseControlEvent(frm.txtHutanGaku_Shi, "OnValidated")
+        Assert.Equal("25,000", frm.txtHutanGaku_Shi.Text)
+        Assert.Equal("5,000", frm.txtShisetsuHutanGaku.Text)
+        Assert.Equal("75,000", frm.txtKyuhuGaku.Text)
+        Assert.Equal("79,000", frm.txtSeikyuGaku.Text)
+    End Sub
+
+    <Fact>
+    Public Sub 利用実績一括で選んだ曜日だけに時刻が入る()
+        SeedJidou()
+        Dim frm = NewJidou("請求（児童明細）情報修正")
+        frm.txtNinteiKb_Inf.Text = NINTEI_2GOU
+        frm.txtHoikuHitsuyoryo.Text = "標準時間" & Space(50) & "01"
+        frm.lblJidouMasterPk.Text = "999091"
+        AddRiyouRows(frm)
+        dicDialog(GetType(Frm_Dialog_Encho_Input)) = Sub(dlg)
+                                                        Dim encho = DirectCast(dlg, Frm_Dialog_Encho_Input)
+                                                        encho.chkRiyou_Mon.Checked = True
+                                                        encho.chkRiyou_Wed.Checked = True
+                                                        encho.txtRiyouTime_Day_S.Text = "07:30"
+                                                        encho.txtRiyouTime_Day_E.Text = "18:30"
+                                                        encho.btnExec.PerformClick()
+                                                    End Sub
+        frm.btnIkkatu.PerformClick()
+        Assert.True(frm.enchoTimeInfo.selectFlg)
+        Assert.Equal("2", frm.enchoTimeInfo.sNinteiKbn)
+        '2024/4/1 は月曜、4/3 は水曜、4/2 は火曜
+        Assert.Equal("07:30", frm.dgvRiyouZisseki(6, 0).Value)
+        Assert.Equal("18:30", frm.dgvRiyouZisseki(7, 2).Value)
+        Assert.Equal("", frm.dgvRiyouZisseki(6, 1).Value)
+        '総時間は 7:30～18:30 の 11 時間
+        Assert.Equal("11.0", frm.dgvRiyouZisseki(14, 0).Value)
+        Assert.Equal("", frm.dgvRiyouZisseki(14, 1).Value)
+    End Sub
+
+    <Fact>
+    Public Sub 利用実績一括で時刻が不正なら閉じずに残る()
+        Dim dlg As New Frm_Dialog_Encho_Input
+        dlg.Show()
+        dlg.chkRiyou_Sat.Checked = True
+        dlg.txtRiyouTime_Sat_S.Text = "18:00"
+        dlg.txtRiyouTime_Sat_E.Text = "08:00"
+        dlg.btnExec.PerformClick()
+        Assert.Contains("エラー", lstCaption)
+        Assert.Equal(DialogResult.None, dlg.DialogResult)
+    End Sub
+
+    <Fact>
+    Public Sub 補正で848の行が追加され再度押すと削除される()
+        SeedJidou()
+        Dim frm = NewJidou("請求（児童明細）情報参照")
+        frm.Show()
+        '修正中と同じ状態（登録・補正ボタンが押せる）にする
+        frm.btnExec.Enabled = True
+        frm.btnHosei_Koutei.Enabled = True
+        Dim intRows As Integer = frm.dgvKouteiKakaku.RowCount
+        frm.btnHosei_Koutei.PerformClick()
+        Assert.Equal(intRows + 1, frm.dgvKouteiKakaku.RowCount)
+        Assert.StartsWith("848", CStr(frm.dgvKouteiKakaku(0, intRows).Value))
+        Assert.False(frm.dgvKouteiKakaku(2, intRows).ReadOnly)
+        frm.btnHosei_Koutei.PerformClick()
+        Assert.Equal(intRows, frm.dgvKouteiKakaku.RowCount)
+    End Sub
+
+    <Fact>
+    Public Sub 登録で基本_児童_コード_利用実績が書き込まれ請求情報へ戻る()
+        SeedJidou()
+        Dim frm = NewJidou("請求（児童明細）情報参照")
+        frm.Show()
+        frm.pAutoMode = 1
+        frm.btnBaseExec_Click(Nothing, Nothing)
+        Assert.Equal(1, Count("T_SEIKYUM_KIHON", " AND HAN_NO = 0"))
+        Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND NINTEISHO_NO = '" & JIDOU & "' AND HAN_NO = 0"))
+        Assert.Equal(3, Count("T_SEIKYUM_JS_CODE", " AND NINTEISHO_NO = '" & JIDOU & "'"))
+        Assert.Equal(84000, CInt(Sql("SELECT SEIKYUGOUKEIGAKU_JIDOU FROM T_SEIKYUM_J_M WHERE SHISETSU_NO = @S AND NINTEISHO_NO = @J")))
+        Assert.Equal(1, Count("T_SEIKYUM_J_RIYOJ", " AND NINTEISHO_NO = '" & JIDOU & "'"))
+        Assert.Equal(2, intFormCnt)
+    End Sub
+
+    <Fact>
+    Public Sub 過去版を登録すると新しい版が無効になる()
+        SeedJidou()
+        Sql("INSERT INTO T_SEIKYUM_J_M (SEIKYUMEISAI_JIDOU_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, NINTEISHO_NO, RIREKI_NO, SEIKYU_SBT) VALUES (NEXTVAL('t_seikyum_j_m_seikyumeisai_jidou_pk_seq'), @S, @YM, 2, @J, 1, '02')")
+        Sql("UPDATE T_SEIKYUM_J_M SET HAN_NO = 1 WHERE SHISETSU_NO = @S AND HAN_NO = 0")
+        Sql("UPDATE T_SEIKYUM_JS_CODE SET HAN_NO = 1 WHERE SHISETSU_NO = @S")
+        Dim frm = NewJidou("請求（児童明細）情報参照")
+        frm.lblHan.Text = "1"
+        frm.Show()
+        frm.pAutoMode = 1
+        frm.btnBaseExec_Click(Nothing, Nothing)
+        Assert.Equal("1", CStr(Sql("SELECT DISABLED_FLG FROM T_SEIKYUM_J_M WHERE SHISETSU_NO = @S AND HAN_NO = 2")).Trim)
+    End Sub
+
+    <Fact>
+    Public Sub 戻るで請求情報画面に戻る()
+        SeedJidou()
+        Dim frm = NewJidou("請求（児童明細）情報参照")
+        frm.Show()
+        frm.btnBack.PerformClick()
+        Dim main = Application.OpenForms.OfType(Of Frm_Seikyu_Main).Last
+        Assert.Equal("2024年4月", main.txtTaishouYM.Text)
+        Assert.True(frm.IsDisposed)
+        Assert.Equal(2, intFormCnt)
+    End Sub
+
+    '==================== 施設の請求明細（Frm_Seikyu_Shisetsu） ====================
+
+    Private Function NewShisetsu(ByVal strTag As String, ByVal strYM As String) As Frm_Seikyu_Shisetsu
+        Dim frm As New Frm_Seikyu_Shisetsu
+        With frm
+            .txtTaishouYM1.Text = strYM
+            .txtTaishouYM2.Text = strYM
+            .txtTaishouYM3.Text = strYM
+            .lblSeikyuSbt.Text = "当初"
+            .lblSeikyuSbt.Tag = "01"
+            .lblHan.Text = "0"
+            .lblHan.Tag = "0"
+            .lblKakuteiFlg.Text = "0"
+            .lblSaishinsei.Text = "0"
+        End With
+        intFormCnt += 1
+        aryFormNm(intFormCnt) = strTag
+        Return frm
+    End Function
+
+    Private Sub SeedShisetsu()
+        Sql("INSERT INTO T_SEIKYUM_S_M (SEIKYUMEISAI_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, RIREKI_NO, SEIKYU_SBT, JYOSEIGAKU_SISETSU, SONOTAGAKU_SISETSU, SEIKYUGOUKEIGAKU_SISETU) " &
+            "VALUES (NEXTVAL('t_seikyum_s_m_seikyumeisai_pk_seq'), @S, @YM, 0, 1, '01', 6000, 1000, 7000)")
+        Sql("INSERT INTO T_SEIKYUM_SS_CODE (SEIKYUMEISAI_SHISETSUCD_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, RIREKI_NO, KYUHUSHUBETU, SEIKYUCD, TANKA, SURYO, KINGAKU, SHIKYUJISSEKI, SAGAKU) " &
+            "VALUES (NEXTVAL('t_seikyum_ss_code_seikyumeisai_shisetsucd_pk_seq'), @S, @YM, 0, 1, '08', '8700100', 6000, 1, 6000, 0, 6000)")
+        Sql("INSERT INTO T_SEIKYUM_SS_CODE (SEIKYUMEISAI_SHISETSUCD_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, RIREKI_NO, KYUHUSHUBETU, SEIKYUCD, TANKA, SURYO, KINGAKU, SHIKYUJISSEKI, SAGAKU) " &
+            "VALUES (NEXTVAL('t_seikyum_ss_code_seikyumeisai_shisetsucd_pk_seq'), @S, @YM, 0, 1, '08', '9170100', 0, 0, 1000, 0, 1000)")
+    End Sub
+
+    <Fact>
+    Public Sub 施設参照で登録済みの助成とその他が表示される()
+        SeedShisetsu()
+        Dim frm = NewShisetsu("請求（施設明細）情報参照", "2024年4月")
+        frm.Show()
+        Assert.False(frm.btnExec.Enabled)
+        Assert.Equal("8700100", frm.dgvJosei(0, 0).Value)
+        Assert.Equal("9170100", frm.dgvSonota(0, 0).Value)
+        Assert.Equal("7,000", frm.txtSeikyuGaku.Text)
+    End Sub
+
+    <Fact>
+    Public Sub 施設登録で基本_施設_コードが書き込まれる()
+        SeedShisetsu()
+        Dim frm = NewShisetsu("請求（施設明細）情報参照", "2024年4月")
+        frm.Show()
+        frm.pAutoMode = 1
+        frm.btnBaseExec_Click(Nothing, Nothing)
+        Assert.Equal(1, Count("T_SEIKYUM_KIHON", " AND HAN_NO = 0"))
+        Assert.Equal(1, Count("T_SEIKYUM_S_M", " AND HAN_NO = 0"))
+        Assert.Equal(2, Count("T_SEIKYUM_SS_CODE", " AND HAN_NO = 0"))
+    End Sub
+
+    ''' <summary>物価高騰の調整額を入力する</summary>
+    Private Sub AnswerChoseigaku(ByVal lngKyushoku1 As Long, ByVal lngKyushoku23 As Long, ByVal lngKonetsu As Long)
+        dicDialog(GetType(Frm_Dialog_Choseigaku_Shi_Input)) = Sub(dlg)
+                                                                 Dim chosei = DirectCast(dlg, Frm_Dialog_Choseigaku_Shi_Input)
+                                                                 chosei.txtKyushokuhi1.Text = lngKyushoku1
+                                                                 chosei.txtKyushokuhi23.Text = lngKyushoku23
+                                                                 chosei.txtKonetsuhi.Text = lngKonetsu
+                                                                 chosei.btnExec.PerformClick()
+                                                             End Sub
+    End Sub
+
+    <Fact>
+    Public Sub 物価高騰で給食費と光熱費の行が追加され再計算では上書きされる()
+        Dim frm = NewShisetsu("請求（施設明細）情報参照", "2022年10月")
+        frm.Show()
+        Assert.True(frm.btnHosei_Josei_Keisan.Visible)
+        '修正中と同じ状態（物価高騰ボタンが押せる）にする
+        frm.btnHosei_Josei_Keisan.Enabled = True
+        frm.dgvSonota.Rows.Clear()
+        AnswerChoseigaku(1000, 2000, 500)
+        frm.btnHosei_Josei_Keisan.PerformClick()
+        Dim lstCd = frm.dgvSonota.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToList
+        Assert.Equal(2, lstCd.Count)
+        Assert.StartsWith("916", lstCd(0))
+        Assert.Equal("3,000", frm.dgvSonota(3, 0).Value)
+        Assert.StartsWith("917", lstCd(1))
+        Assert.Equal("500", frm.dgvSonota(3, 1).Value)
+        Assert.Equal("3,500", frm.txtSonotaSouGaku1.Text)
+
+        '既に行があるので再計算の確認が出る
+        strAnswer = "OK"
+        AnswerChoseigaku(0, 800, 0)
+        frm.btnHosei_Josei_Keisan.PerformClick()
+        Assert.Contains("確認", lstCaption)
+        Assert.Equal(2, frm.dgvSonota.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        Assert.Equal("800", frm.dgvSonota(3, 0).Value)
+        Assert.Equal("0", frm.dgvSonota(3, 1).Value)
+    End Sub
+
+End Class
