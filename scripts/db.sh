@@ -24,6 +24,8 @@ if [ "$1" = stop ]; then
 fi
 
 # クラスタの作成と起動
+SOCKDIRS=/tmp
+[ -d /var/run/postgresql ] && SOCKDIRS=/var/run/postgresql,/tmp   # pg_dump / pg_restore の既定の接続先
 if ! "$PGBIN/pg_isready" -q -h localhost -p $PORT; then
   if [ ! -f "$PGDATA/PG_VERSION" ]; then
     mkdir -p "$PGDATA"
@@ -33,7 +35,7 @@ if ! "$PGBIN/pg_isready" -q -h localhost -p $PORT; then
       --auth-local=trust --auth-host=trust >/dev/null
   fi
   as_pg "$PGBIN/pg_ctl" -D "$PGDATA" -l "$PGDATA/server.log" -w -s \
-    -o "-p $PORT -c listen_addresses=localhost -c unix_socket_directories=/tmp" start
+    -o "-p $PORT -c listen_addresses=localhost -c unix_socket_directories=$SOCKDIRS" start
 fi
 
 # ロールとデータベース

@@ -1,0 +1,20 @@
+#!/bin/bash
+# ビルドとテスト（README のテストコマンド）: DB を起動し、全体をビルドし、作業フォルダを並べ、
+# 画面が無ければ Xvfb を起動して tests/Tests.vbproj を実行する。引数は dotnet test に渡す（--filter など）。
+set -e
+ROOT=$(cd "$(dirname "$0")/.." && pwd)
+cd "$ROOT"
+scripts/db.sh
+dotnet build Seikyu.sln -nologo -v q
+scripts/layout.sh
+export MONO_IOMAP=all PGHOST=localhost PATH="$ROOT/out/請求ソフト:$PATH"
+if [ -z "$DISPLAY" ]; then
+  n=90
+  while [ -e /tmp/.X11-unix/X$n ] || [ -e /tmp/.X$n-lock ]; do n=$((n + 1)); done
+  Xvfb :$n -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 &
+  XVFB_PID=$!
+  trap 'kill $XVFB_PID' EXIT
+  export DISPLAY=:$n
+  sleep 1
+fi
+dotnet test tests/Tests.vbproj --no-build -nologo "$@"
