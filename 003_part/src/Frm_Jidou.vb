@@ -1229,7 +1229,7 @@ Public Class Frm_Jidou
         sql.Append("SUT_YU_FLG,")
         sql.Append("MAX_YU_ENCHO,")
         sql.Append("KYUJITSU_SHOUGAIJI_FLG,")
-        sql.Append("8H_OVER_KAISU,")
+        sql.Append("OVER_8H_KAISU,")
         sql.Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "' AS CREATE_TIME,")
         sql.Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "' AS UPDATE_TIME,")
         sql.Append("'" & strUser_Id & "' AS CREATE_USER_ID,")

@@ -44,7 +44,7 @@ Partial Public Class Frm_Seikyu_Main
         sbSQL.Append("SUT_YU_FLG,")
         sbSQL.Append("MAX_YU_ENCHO,")
         sbSQL.Append("KYUJITSU_SHOUGAIJI_FLG,")
-        sbSQL.Append("8H_OVER_KAISU,")
+        sbSQL.Append("OVER_8H_KAISU,")
         sbSQL.Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "' AS CREATE_TIME,")
         sbSQL.Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "' AS UPDATE_TIME,")
         sbSQL.Append("'" & strUser_Id & "' AS CREATE_USER_ID,")
