@@ -1244,7 +1244,7 @@ NEXT_ROOP:
             objExcel1.Quit()
         End If
 
-        Process.GetProcessById(afterExcelId).Kill()
+        If afterExcelId <> 0 Then Process.GetProcessById(afterExcelId).Kill()
 
         'エラーがあればファイル出力
         If Not ErrLine = "" Then

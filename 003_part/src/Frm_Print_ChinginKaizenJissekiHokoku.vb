@@ -563,17 +563,17 @@ Public Class Frm_Print_ChinginKaizenJissekiHokoku
             selectWorksheetExcel_Range.formula = selectWorksheetFormula
             ' The range and corner-cell variables are reused for the right-hand block, so each
             ' wrapper is released and cleared here before it is reassigned.
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(selectWorksheetExcel_Range)
+            ReleaseComObject(selectWorksheetExcel_Range)
             selectWorksheetExcel_Range = Nothing
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(selectWorksheeFrom)
+            ReleaseComObject(selectWorksheeFrom)
             selectWorksheeFrom = Nothing
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(selectWorksheeTo)
+            ReleaseComObject(selectWorksheeTo)
             selectWorksheeTo = Nothing
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(kisoWorksheetExcel_Range)
+            ReleaseComObject(kisoWorksheetExcel_Range)
             kisoWorksheetExcel_Range = Nothing
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(kisoWorksheeFrom)
+            ReleaseComObject(kisoWorksheeFrom)
             kisoWorksheeFrom = Nothing
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(kisoWorksheeTo)
+            ReleaseComObject(kisoWorksheeTo)
             kisoWorksheeTo = Nothing
 
             '基礎データの取得(右側)
@@ -590,17 +590,17 @@ Public Class Frm_Print_ChinginKaizenJissekiHokoku
             selectWorksheeTo = selectWorksheetExcel_Cells.Cells(SHISETSUJOHO_2_ROW_TO, SHISETSUJOHO_2_COLUMN_TO)
             selectWorksheetExcel_Range = selectWorksheetExcel_Cells.Range(selectWorksheeFrom, selectWorksheeTo)
             selectWorksheetExcel_Range.formula = selectWorksheetFormula
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(selectWorksheetExcel_Range)
+            ReleaseComObject(selectWorksheetExcel_Range)
             selectWorksheetExcel_Range = Nothing
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(selectWorksheeFrom)
+            ReleaseComObject(selectWorksheeFrom)
             selectWorksheeFrom = Nothing
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(selectWorksheeTo)
+            ReleaseComObject(selectWorksheeTo)
             selectWorksheeTo = Nothing
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(kisoWorksheetExcel_Range)
+            ReleaseComObject(kisoWorksheetExcel_Range)
             kisoWorksheetExcel_Range = Nothing
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(kisoWorksheeFrom)
+            ReleaseComObject(kisoWorksheeFrom)
             kisoWorksheeFrom = Nothing
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(kisoWorksheeTo)
+            ReleaseComObject(kisoWorksheeTo)
             kisoWorksheeTo = Nothing
 
             kisoWorkbookExcel.Close()

@@ -238,7 +238,6 @@ Partial Public Class Frm_Print_ChinginKaizenKeikaku
 
         Select Case ndrShisetsuData("SHISETSU_SBT")
             Case "02", "03", "04", "05", "06", "10", "11"   '保・幼・こ・放・児、こ・保、こ・園の時は何もしない
-            Case Else
                 MessageBox.Show("対象外の施設種別です。", "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return True
         End Select

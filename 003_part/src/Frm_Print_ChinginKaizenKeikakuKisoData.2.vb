@@ -322,7 +322,7 @@ Partial Public Class Frm_Print_ChinginKaizenKeikakuKisoData
                     ' is 202004 or later, and EIYOUKANRI_KSN is "1". Then a result of "-1" from
                     ' the check means 無. If only EIYOUKANRI_KSN is "1", the stored kbn is used as
                     ' it is. Otherwise the value stays empty and maps to 無 below.
-                    If ndrShisetsuData("SHISETSU_NO").ToString.Left(4) & "0" = strCityCd AndAlso _
+                    If Strings.Left(ndrShisetsuData("SHISETSU_NO").ToString, 4) & "0" = strCityCd AndAlso _
                        ndrShisetsuData("SHISETSU_SBT") = "01" AndAlso _
                        Format(Me.dtpTaisyouYMD.Value, "yyyyMM") >= "202004" AndAlso _
                        ndrShisetsuData("EIYOUKANRI_KSN").ToString = "1" Then

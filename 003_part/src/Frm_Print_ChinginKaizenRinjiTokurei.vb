@@ -501,11 +501,11 @@ Public Class Frm_Print_ChinginKaizenRinjiTokurei
             workRng.Value = cellValue
 
             '参照の開放
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(workRng)
+            ReleaseComObject(workRng)
             workRng = Nothing
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(startRow)
+            ReleaseComObject(startRow)
             startRow = Nothing
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(endRow)
+            ReleaseComObject(endRow)
             endRow = Nothing
 
 
@@ -561,12 +561,12 @@ Public Class Frm_Print_ChinginKaizenRinjiTokurei
 
             ' COM objects are released from innermost to outermost. Quit comes before the final
             ' release so the Excel process can exit.
-            If Not targetSheet2 Is Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(targetSheet2) : targetSheet2 = Nothing
-            If Not targetSheet Is Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(targetSheet) : targetSheet = Nothing
-            If Not xlsSheets Is Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheets) : xlsSheets = Nothing
-            If Not xlsBook Is Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsBook) : xlsBook = Nothing
-            If Not xlsBooks Is Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsBooks) : xlsBooks = Nothing
-            If Not xlsApp Is Nothing Then xlsApp.Quit() : System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsApp) : xlsApp = Nothing
+            If Not targetSheet2 Is Nothing Then ReleaseComObject(targetSheet2) : targetSheet2 = Nothing
+            If Not targetSheet Is Nothing Then ReleaseComObject(targetSheet) : targetSheet = Nothing
+            If Not xlsSheets Is Nothing Then ReleaseComObject(xlsSheets) : xlsSheets = Nothing
+            If Not xlsBook Is Nothing Then ReleaseComObject(xlsBook) : xlsBook = Nothing
+            If Not xlsBooks Is Nothing Then ReleaseComObject(xlsBooks) : xlsBooks = Nothing
+            If Not xlsApp Is Nothing Then xlsApp.Quit() : ReleaseComObject(xlsApp) : xlsApp = Nothing
 
             ' テンポラリファイルの削除
             Try

@@ -196,7 +196,7 @@ Public Class Frm_Print_KoushoList
                 rbook = Nothing
                 excel = Nothing
                 'プロセスを完全に停止する
-                Process.GetProcessById(intTargetId).Kill()
+                If intTargetId <> 0 Then Process.GetProcessById(intTargetId).Kill()
                 Threading.Thread.Sleep(1000)
                 'テンプレートファイルの削除
                 File.Delete(mystrHoldFilePath1)
@@ -360,7 +360,7 @@ Public Class Frm_Print_KoushoList
                         rbook = Nothing
                         excel = Nothing
                         'プロセスを完全に停止する
-                        Process.GetProcessById(intTargetId).Kill()
+                        If intTargetId <> 0 Then Process.GetProcessById(intTargetId).Kill()
                         Threading.Thread.Sleep(1000)
                         'テンプレートファイルの削除
                         File.Delete(mystrHoldFilePath1)
@@ -405,7 +405,7 @@ Public Class Frm_Print_KoushoList
                         excel.Quit()
                         ' Only the PID found to be new after CreateObject is killed. The pause
                         ' lets the file be released before deletion.
-                        Process.GetProcessById(intTargetId).Kill()
+                        If intTargetId <> 0 Then Process.GetProcessById(intTargetId).Kill()
                         Threading.Thread.Sleep(1000)
                         'テンプレートファイルの削除
                         File.Delete(mystrHoldFilePath1)
@@ -527,7 +527,7 @@ Public Class Frm_Print_KoushoList
                 rbook = Nothing
                 excel = Nothing
                 'プロセスを完全に停止する
-                Process.GetProcessById(intTargetId).Kill()
+                If intTargetId <> 0 Then Process.GetProcessById(intTargetId).Kill()
                 Threading.Thread.Sleep(1000)
                 'テンプレートファイルの削除
                 File.Delete(mystrHoldFilePath1)
@@ -831,7 +831,7 @@ Public Class Frm_Print_KoushoList
                         rbook = Nothing
                         excel = Nothing
                         'プロセスを完全に停止する
-                        Process.GetProcessById(intTargetId).Kill()
+                        If intTargetId <> 0 Then Process.GetProcessById(intTargetId).Kill()
                         Threading.Thread.Sleep(1000)
                         'テンプレートファイルの削除
                         File.Delete(mystrHoldFilePath1)
@@ -921,7 +921,7 @@ Public Class Frm_Print_KoushoList
 
                     If Not excel Is Nothing Then
                         excel.Quit()
-                        Process.GetProcessById(intTargetId).Kill()
+                        If intTargetId <> 0 Then Process.GetProcessById(intTargetId).Kill()
                         ' The pause gives the killed process time to release the temporary file
                         ' before File.Delete.
                         Threading.Thread.Sleep(1000)

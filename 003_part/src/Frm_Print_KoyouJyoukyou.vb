@@ -213,13 +213,13 @@ Public Class Frm_Print_KoyouJyoukyou
         index = work_time_db.IndexOf(".")
         If index = 1 Then
             ' 小数点の位置が一桁のとき(0～9)
-            time = Left(CStr(work_time_db), 4)
+            time = Strings.Left(CStr(work_time_db), 4)
         ElseIf index = 2 Then
             ' 小数点の位置が二桁のとき(10～99)
-            time = Left(CStr(work_time_db), 5)
+            time = Strings.Left(CStr(work_time_db), 5)
         ElseIf index = 3 Then
             ' 小数点の位置が三桁のとき(100～999)
-            time = Left(CStr(work_time_db), 6)
+            time = Strings.Left(CStr(work_time_db), 6)
         End If
         Return time
     End Function

@@ -287,7 +287,7 @@ Public Class Frm_Print_SeikyuUchiwake
             '存在しなければ終了
             If existFlg = False Then
                 oBook.Save()   'Excel上書き保存
-                oExcel.Close   'Excelを閉じる
+                oBook.Close   'Excelを閉じる
                 MessageBox.Show("請求金額内訳の作成に失敗しました。" + vbCrLf, "テンプレートファイルが不正なため、請求金額内訳の出力を中止しました。", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return
             End If

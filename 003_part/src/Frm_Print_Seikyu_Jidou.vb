@@ -628,6 +628,59 @@ Public Class Frm_Print_Seikyu_Jidou
 
 
     ''' <summary>
+    ''' 仮の0版分（未送信データ）が存在しているか否かをチェックする
+    ''' </summary>
+    ''' <param name="strShisetsuNo">施設番号</param>
+    ''' <param name="strNinteishoNo">認定証番号</param>
+    ''' <param name="strTaishouYM">対象年月（yyyyMM）：請求明細書のとき</param>
+    ''' <param name="strTaishouNendo">対象年度（yyyy）：給付額通知書のとき（4月～翌3月）</param>
+    ''' <returns>存在する時はFalse、しない時はTrue</returns>
+    Public Function check_ZeroHan_Data(ByVal strShisetsuNo As String, ByVal strNinteishoNo As String, ByVal strTaishouYM As String, ByVal strTaishouNendo As String) As Boolean
+
+        Dim cnn As New NpgsqlConnection(DBCONNECTION)
+        Dim cmd As New NpgsqlCommand()
+        Dim sql As New StringBuilder
+
+        ' 対象年月の指定がなければ年度（4月～翌3月）で見る
+        Dim strFromYM As String = strTaishouYM
+        Dim strToYM As String = strTaishouYM
+        If strTaishouYM = "" Then
+            strFromYM = strTaishouNendo & "04"
+            strToYM = (CInt(strTaishouNendo) + 1).ToString & "03"
+        End If
+
+        Try
+            cnn.Open()
+
+            sql.Append("SELECT COUNT(*) FROM t_seikyum_j_m ")
+            sql.Append("WHERE HAN_NO = 0 AND shisetsu_no = @shisetsu_no AND ninteisho_no = @ninteisho_no AND ")
+            sql.Append("shikyutaisyo_date BETWEEN @from_ym AND @to_ym")
+
+            cmd = New NpgsqlCommand(sql.ToString, cnn)
+            cmd.Parameters.Add(New NpgsqlParameter("shisetsu_no", strShisetsuNo))
+            cmd.Parameters.Add(New NpgsqlParameter("ninteisho_no", strNinteishoNo))
+            cmd.Parameters.Add(New NpgsqlParameter("from_ym", strFromYM))
+            cmd.Parameters.Add(New NpgsqlParameter("to_ym", strToYM))
+
+            If CInt(cmd.ExecuteScalar()) > 0 Then
+                Return False
+            End If
+
+            Return True
+
+        Catch ex As Exception
+            MessageBox.Show("エラーが発生しました。" + vbCrLf + ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            LogClass.OutDebugLog(strUser_Id + " " + ex.Message, "")
+            Return True
+
+        Finally
+            cmd.Dispose()
+            cnn.Close()
+        End Try
+
+    End Function
+
+    ''' <summary>
     ''' Excel出力
     ''' </summary>
     ''' <param name="strShisetsuCd">施設番号</param>
@@ -738,7 +791,7 @@ Public Class Frm_Print_Seikyu_Jidou
                 obj_Book = Nothing
                 obj_Excel = Nothing
 
-                Process.GetProcessById(ExcelProcessID).Kill()
+                If ExcelProcessID <> 0 Then Process.GetProcessById(ExcelProcessID).Kill()
                 ' The pause lets the ended process release the file before it is deleted; the same
                 ' order is used in Finally.
                 Thread.Sleep(1000)
@@ -1148,7 +1201,7 @@ Public Class Frm_Print_Seikyu_Jidou
                 If obj_Excel IsNot Nothing Then
                     obj_Excel.Quit()
                     ' The process found by the snapshot comparison is ended by its ID after Quit.
-                    Process.GetProcessById(ExcelProcessID).Kill()
+                    If ExcelProcessID <> 0 Then Process.GetProcessById(ExcelProcessID).Kill()
 
 
                     Thread.Sleep(1000)

@@ -152,7 +152,7 @@ Partial Module Module1
             If flgQuit Then
                 obj.Quit()
             End If
-            Runtime.InteropServices.Marshal.ReleaseComObject(obj)
+            ReleaseComObject(obj)
             obj = Nothing
         End If
     End Sub

@@ -656,11 +656,11 @@ Partial Public Class Frm_Print_ChinginKaizenKeikaku
             ' per cell.
             rng.Value = vArray
             ' Range objects are released at once so they do not keep Excel alive after Quit.
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(rng)
+            ReleaseComObject(rng)
             rng = Nothing
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(rng1)
+            ReleaseComObject(rng1)
             rng1 = Nothing
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(rng2)
+            ReleaseComObject(rng2)
             rng2 = Nothing
 
             ' Activates the base sheet and saves the working copy before Save As, so the saved
@@ -725,28 +725,28 @@ Partial Public Class Frm_Print_ChinginKaizenKeikaku
             ' Releases children before parents and quits Excel before releasing the application,
             ' so no Excel process is left running.
             If excelSheet_roster IsNot Nothing Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(excelSheet_roster)  ' オブジェクト解放
+                ReleaseComObject(excelSheet_roster)  ' オブジェクト解放
                 excelSheet_roster = Nothing
             End If
             If excelSheet IsNot Nothing Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(excelSheet)  ' オブジェクト解放
+                ReleaseComObject(excelSheet)  ' オブジェクト解放
                 excelSheet = Nothing
             End If
             If excelSheets IsNot Nothing Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(excelSheets)  ' オブジェクト解放
+                ReleaseComObject(excelSheets)  ' オブジェクト解放
                 excelSheets = Nothing
             End If
             If excelBook IsNot Nothing Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(excelBook)  ' オブジェクト解放
+                ReleaseComObject(excelBook)  ' オブジェクト解放
                 excelBook = Nothing
             End If
             If excelBooks IsNot Nothing Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(excelBooks)  ' オブジェクト解放
+                ReleaseComObject(excelBooks)  ' オブジェクト解放
                 excelBooks = Nothing
             End If
             If excelApp IsNot Nothing Then
                 excelApp.Quit()                                                     ' アプリケーションの終了
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(excelApp)   ' オブジェクト解放
+                ReleaseComObject(excelApp)   ' オブジェクト解放
                 excelApp = Nothing
             End If
 
