@@ -488,6 +488,10 @@ Namespace Excel
                 cell.Clear(XLClearOptions.Contents)
             ElseIf TypeOf v Is String AndAlso CStr(v).StartsWith("=") AndAlso CStr(v).Length > 1 Then
                 cell.FormulaA1 = CStr(v).Substring(1)
+            ElseIf TypeOf v Is String AndAlso CStr(v).StartsWith("'") Then
+                ' 先頭の ' は文字列として入れる印（値には含めない）
+                cell.SetValue(CStr(v).Substring(1))
+                cell.Style.IncludeQuotePrefix = True
             ElseIf TypeOf v Is String Then
                 ' Excel と同じく、数値・日付として読める文字列は数値・日付になる
                 Dim s As String = CStr(v), d As Double, dt As Date
