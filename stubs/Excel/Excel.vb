@@ -25,8 +25,6 @@ Namespace Excel
     Public Class Application
         Public Property DisplayAlerts As Boolean = True
         Public Property EnableEvents As Boolean = True
-        Public Property Visible As Boolean = False
-        Public Property ScreenUpdating As Boolean = True
         Public ReadOnly Property Workbooks As Workbooks
 
         Public Sub New()
@@ -48,7 +46,6 @@ Namespace Excel
     End Class
 
     Public Class Workbooks
-        Implements IEnumerable
         Friend ReadOnly Books As New List(Of Workbook)
         Private ReadOnly _app As Application
 
@@ -70,22 +67,6 @@ Namespace Excel
             Return book
         End Function
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Books.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal Index As Object) As Workbook
-            Get
-                If TypeOf Index Is String Then Return Books.First(Function(b) String.Equals(b.Name, Index, StringComparison.OrdinalIgnoreCase))
-                Return Books(CInt(Index) - 1)
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Books.ToArray().GetEnumerator()
-        End Function
     End Class
 
     Public Class Workbook
@@ -102,24 +83,6 @@ Namespace Excel
         Public ReadOnly Property Worksheets As Sheets
             Get
                 Return New Sheets(Me)
-            End Get
-        End Property
-
-        Public ReadOnly Property Sheets As Sheets
-            Get
-                Return New Sheets(Me)
-            End Get
-        End Property
-
-        Public ReadOnly Property Name As String
-            Get
-                Return If(_path Is Nothing, "Book1", IO.Path.GetFileName(_path))
-            End Get
-        End Property
-
-        Public ReadOnly Property FullName As String
-            Get
-                Return If(_path, Name)
             End Get
         End Property
 
@@ -165,15 +128,6 @@ Namespace Excel
             End Get
         End Property
 
-        Public Function Add(Optional ByVal Before As Object = Nothing, Optional ByVal After As Object = Nothing) As Worksheet
-            Dim pos As Integer = If(After IsNot Nothing, CType(After, Worksheet).Xl.Position + 1, If(Before IsNot Nothing, CType(Before, Worksheet).Xl.Position, 1))
-            Dim no As Integer = Count + 1
-            Do While _book.Xl.Worksheets.Contains("Sheet" & no)
-                no += 1
-            Loop
-            Return New Worksheet(_book, _book.Xl.Worksheets.Add("Sheet" & no, pos))
-        End Function
-
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return _book.Xl.Worksheets.Select(Function(ws) New Worksheet(_book, ws)).ToArray().GetEnumerator()
         End Function
@@ -195,24 +149,6 @@ Namespace Excel
             Set(value As String)
                 Xl.Name = value
             End Set
-        End Property
-
-        Public ReadOnly Property Index As Integer
-            Get
-                Return Xl.Position
-            End Get
-        End Property
-
-        Public ReadOnly Property Parent As Workbook
-            Get
-                Return _book
-            End Get
-        End Property
-
-        Public ReadOnly Property Application As Application
-            Get
-                Return _book.Application
-            End Get
         End Property
 
         ''' <summary>Cells(行, 列)。引数なしはシート全体。</summary>
@@ -320,7 +256,6 @@ Namespace Excel
     End Class
 
     Public Class Range
-        Implements IEnumerable
         Friend ReadOnly Xl As IXLRange
         Private ReadOnly _sheet As Worksheet
 
@@ -328,12 +263,6 @@ Namespace Excel
             _sheet = sheet
             Xl = range
         End Sub
-
-        Public ReadOnly Property Worksheet As Worksheet
-            Get
-                Return _sheet
-            End Get
-        End Property
 
         Public ReadOnly Property Row As Integer
             Get
@@ -359,15 +288,6 @@ Namespace Excel
         Public Property Value As Object
             Get
                 Return Read(AddressOf CellValue)
-            End Get
-            Set(value As Object)
-                Write(value, False)
-            End Set
-        End Property
-
-        Public Property Value2 As Object
-            Get
-                Return Value
             End Get
             Set(value As Object)
                 Write(value, False)
@@ -419,10 +339,6 @@ Namespace Excel
                 Return New Interior(Xl)
             End Get
         End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Xl.Cells().Select(Function(c) New Range(_sheet, c.AsRange())).ToArray().GetEnumerator()
-        End Function
 
         Private Function Read(getCell As Func(Of IXLCell, Object)) As Object
             Dim rows As Integer = Xl.RowCount(), cols As Integer = Xl.ColumnCount()
