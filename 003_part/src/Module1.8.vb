@@ -159,7 +159,7 @@ Partial Module Module1
 
     Friend Function Get_Gessho_NendoGentei_JidouSu(ByVal iKijunDT As DateTime, ByVal ishisetsu_no As String) As Integer()
         'データベース接続用オブジェクト生成
-        Dim DBConnection As New NpgsqlConnection(DBCONNECTION)
+        Dim DBConnection As New NpgsqlConnection(Module1.DBCONNECTION)
 
         'SQL文保持用オブジェクト生成
         Dim strSQL As New StringBuilder
@@ -256,6 +256,103 @@ Partial Module Module1
         End Try
     End Function
 
+    ''' <summary>
+    ''' 月初児童数（月別入力 input_sbt '01'、分類１＝認定区分）を取得する
+    ''' </summary>
+    Friend Function Get_Gessho_JidouSu(ByVal iKijunDT As DateTime, ByVal ishisetsu_no As String, ByVal iNinteiKbn As String) As Integer
+        Return Get_Gessho_InputSu(iKijunDT, ishisetsu_no, iNinteiKbn, "01")
+    End Function
+
+    ''' <summary>
+    ''' 月初の市外児童数（月別入力 input_sbt '02'、分類１＝認定区分）を取得する
+    ''' </summary>
+    Friend Function Get_Gessho_SHIGAI_JidouSu(ByVal iKijunDT As DateTime, ByVal ishisetsu_no As String, ByVal iNinteiKbn As String) As Integer
+        Return Get_Gessho_InputSu(iKijunDT, ishisetsu_no, iNinteiKbn, "02")
+    End Function
+
+    ''' <summary>
+    ''' 月別入力(m_monthly_input_s)の基準月の値。年度は4月始まり、月の列は m1～m12。
+    ''' </summary>
+    Private Function Get_Gessho_InputSu(ByVal iKijunDT As DateTime, ByVal ishisetsu_no As String, ByVal iBunrui1 As String, ByVal iInputSbt As String) As Integer
+        Return Val(Get_Gessho_Scalar(" SELECT m" & iKijunDT.Month & " FROM m_monthly_input_s WHERE shisetsu_no = @p0 AND calendar_year = @p1 AND input_sbt = @p2 AND bunrui1 = @p3 ",
+                                     ishisetsu_no, iKijunDT.AddMonths(-3).Year, iInputSbt, iBunrui1).ToString)
+    End Function
+
+    ''' <summary>
+    ''' 月初の市外児童数を、指定版の児童別請求（t_seikyum_j_m）から数える（月初在籍で市外児童フラグ '1' の児童）
+    ''' </summary>
+    Friend Function Get_Gessho_SHIGAI_JidouSu_t_seikyum_j_m(ByVal iKijunDT As DateTime, ByVal ishisetsu_no As String, ByVal iHan_No As String) As Integer
+        Return Val(Get_Gessho_Scalar(" SELECT COUNT(*) FROM t_seikyum_j_m A WHERE A.shisetsu_no = @p0 AND A.shikyutaisyo_date = @p1 AND A.han_no = @p2 AND A.nyusho_date <= @p3 " &
+                                     " AND EXISTS (SELECT 1 FROM m_jidoujoho J WHERE J.shisetsu_no = A.shisetsu_no AND J.ninteisho_no = A.ninteisho_no AND J.shigaijidou_flg = '1') ",
+                                     ishisetsu_no, iKijunDT.ToString("yyyyMM"), iHan_No, iKijunDT.ToString("yyyy/MM/01")).ToString)
+    End Function
+
+    ''' <summary>
+    ''' 土曜閉所：開所カレンダー（2・3号）で当月の土曜日がすべて休所なら "1"、それ以外（カレンダーなしを含む）は "0"
+    ''' </summary>
+    Friend Function Get_DOYOU_HEISHO(ByVal iKijunDT As DateTime, ByVal ishisetsu_no As String) As String
+        Dim dsCalendar As New DataSet
+        マスタカレンダー.Get_calendar_Info(iKijunDT.ToString("yyyyMM"), ishisetsu_no, "2", 1, dsCalendar)
+        If dsCalendar.Tables(0).Rows.Count = 0 Then
+            Return "0"
+        End If
+        For intDay As Integer = 1 To Date.DaysInMonth(iKijunDT.Year, iKijunDT.Month)
+            If New Date(iKijunDT.Year, iKijunDT.Month, intDay).DayOfWeek = DayOfWeek.Saturday AndAlso
+               dsCalendar.Tables(0).Rows(0)("day" & intDay.ToString("00")).ToString.Trim = "1" Then
+                Return "0"
+            End If
+        Next
+        Return "1"
+    End Function
+
+    ''' <summary>
+    ''' 延長利用時間登録（t_pre_enchoutime）から、当月に延長（短時間分を除く）のある児童数を数える（kbn 1：朝、2：夕）
+    ''' </summary>
+    Friend Function Get_NINZU_ENCHO(ByVal iKijunDT As DateTime, ByVal ishisetsu_no As String, ByVal kbn As Integer) As Long
+        Return Val(Get_Gessho_Scalar(" SELECT COUNT(*) FROM t_pre_enchoutime WHERE shisetsu_no = @p0 AND taisyo_date = @p1 AND " & Get_ENCHO_Column(kbn, False) & " > 0 ",
+                                     ishisetsu_no, iKijunDT.ToString("yyyyMM")).ToString)
+    End Function
+
+    ''' <summary>
+    ''' 延長利用時間登録から、当月の最大延長時間（時間、短時間分を除く）を取得する（kbn 1：朝、2：夕）
+    ''' </summary>
+    Friend Function Get_MAX_ENCHO(ByVal iKijunDT As DateTime, ByVal ishisetsu_no As String, ByVal kbn As Integer) As Decimal
+        Return Val(Get_Gessho_Scalar(" SELECT MAX(" & Get_ENCHO_Column(kbn, False) & ") FROM t_pre_enchoutime WHERE shisetsu_no = @p0 AND taisyo_date = @p1 ",
+                                     ishisetsu_no, iKijunDT.ToString("yyyyMM")).ToString)
+    End Function
+
+    ''' <summary>
+    ''' 延長利用時間登録から、当月の短時間利用延長の合計時間を取得する（kbn 1：朝、2：夕）
+    ''' </summary>
+    Friend Function Get_TANJIKAN_ENCHO(ByVal iKijunDT As DateTime, ByVal ishisetsu_no As String, ByVal kbn As Integer) As Decimal
+        Return Val(Get_Gessho_Scalar(" SELECT SUM(" & Get_ENCHO_Column(kbn, True) & ") FROM t_pre_enchoutime WHERE shisetsu_no = @p0 AND taisyo_date = @p1 ",
+                                     ishisetsu_no, iKijunDT.ToString("yyyyMM")).ToString)
+    End Function
+
+    ''' <summary>
+    ''' t_pre_enchoutime の延長時間の式（朝/夕、延長＝利用時間－短時間分、または短時間分）
+    ''' </summary>
+    Private Function Get_ENCHO_Column(ByVal kbn As Integer, ByVal blnShort As Boolean) As String
+        Dim strAsaYu As String = If(kbn = 1, "asa", "yu")
+        If blnShort Then
+            Return "COALESCE(short_enchou_time_" & strAsaYu & ", 0)"
+        End If
+        Return "(COALESCE(enchouriyou_time_" & strAsaYu & ", 0) - COALESCE(short_enchou_time_" & strAsaYu & ", 0))"
+    End Function
+
+    ''' <summary>
+    ''' 値をパラメータ @p0, @p1 ... で渡して、1行1列目の値を返す（行がなければ ""）
+    ''' </summary>
+    Private Function Get_Gessho_Scalar(ByVal strSQL As String, ParamArray iValues() As Object) As Object
+        Using con As New NpgsqlConnection(DBCONNECTION), cmd As New NpgsqlCommand(strSQL, con)
+            For i As Integer = 0 To iValues.Length - 1
+                cmd.Parameters.Add(New NpgsqlParameter("p" & i, NpgsqlTypes.NpgsqlDbType.Unknown) With {.Value = CStr(iValues(i))})
+            Next
+            con.Open()
+            Return If(cmd.ExecuteScalar(), "")
+        End Using
+    End Function
+
     Friend Sub DeleteDBHozonData(Optional ByVal fileName As String = "")
         '******自動バックアップファイルの容量が大きくなることで
         '******バックアップがCドライブを圧迫するため
@@ -340,7 +437,7 @@ Partial Module Module1
     ''' </summary>
     Friend Function GetToshoEnchoTorokuUmu(ByVal shisetsuNo As String, ByVal ninteishoNo As String, ByVal tekiyoStart As String, ByVal tekiyoEnd As String) As Integer
         'データベース接続用オブジェクト生成
-        Dim DBConnection As New NpgsqlConnection(DBCONNECTION)
+        Dim DBConnection As New NpgsqlConnection(Module1.DBCONNECTION)
 
         'SQL文保持用オブジェクト生成
         Dim strSQL As New StringBuilder

@@ -15,16 +15,16 @@ Module 単価取得
                         ByVal p_str区分01 As String, _
                         ByVal p_str区分02 As String, _
                         ByVal p_str区分03 As String, _
-                        ByVal p_str区分04 As String, _
-                        ByVal p_str区分05 As String, _
-                        ByVal p_str区分06 As String, _
-                        ByVal p_str区分07 As String, _
-                        ByVal p_str区分08 As String, _
-                        ByVal p_str区分09 As String, _
-                        ByVal p_str区分10 As String, _
-                        ByVal p_str区分11 As String, _
-                        ByVal p_str適用年月 As String, _
-                        ByRef p_eoFZ事業変数情報 As 請求ソフト.単価取得ロジック.eo.EOFZJigyoYokenJohou _
+                        Optional ByVal p_str区分04 As String = "", _
+                        Optional ByVal p_str区分05 As String = "", _
+                        Optional ByVal p_str区分06 As String = "", _
+                        Optional ByVal p_str区分07 As String = "", _
+                        Optional ByVal p_str区分08 As String = "", _
+                        Optional ByVal p_str区分09 As String = "", _
+                        Optional ByVal p_str区分10 As String = "", _
+                        Optional ByVal p_str区分11 As String = "", _
+                        Optional ByVal p_str適用年月 As String = "", _
+                        Optional ByRef p_eoFZ事業変数情報 As 請求ソフト.単価取得ロジック.eo.EOFZJigyoYokenJohou = Nothing _
                      ) As Integer
 
         LogClass.OutDebugLog("単価取得 開始 " & p_str分類コード, "")
@@ -258,16 +258,16 @@ Module 単価取得
                            ByVal p_str区分01 As String, _
                            ByVal p_str区分02 As String, _
                            ByVal p_str区分03 As String, _
-                           ByVal p_str区分04 As String, _
-                           ByVal p_str区分05 As String, _
-                           ByVal p_str区分06 As String, _
-                           ByVal p_str区分07 As String, _
-                           ByVal p_str区分08 As String, _
-                           ByVal p_str区分09 As String, _
-                           ByVal p_str区分10 As String, _
-                           ByVal p_str区分11 As String, _
-                           ByVal p_str適用年月 As String, _
-                           ByRef p_eoFZ事業変数情報 As 請求ソフト.単価取得ロジック.eo.EOFZJigyoYokenJohou _
+                           Optional ByVal p_str区分04 As String = "", _
+                           Optional ByVal p_str区分05 As String = "", _
+                           Optional ByVal p_str区分06 As String = "", _
+                           Optional ByVal p_str区分07 As String = "", _
+                           Optional ByVal p_str区分08 As String = "", _
+                           Optional ByVal p_str区分09 As String = "", _
+                           Optional ByVal p_str区分10 As String = "", _
+                           Optional ByVal p_str区分11 As String = "", _
+                           Optional ByVal p_str適用年月 As String = "", _
+                           Optional ByRef p_eoFZ事業変数情報 As 請求ソフト.単価取得ロジック.eo.EOFZJigyoYokenJohou = Nothing _
                         ) As Integer
 
         LogClass.OutDebugLog("単価取得 開始 " & p_str分類コード, "")
@@ -474,6 +474,41 @@ Module 単価取得
         LogClass.OutDebugLog("単価取得2 終了/ " & rtn単価取得2, "")
         単価取得2 = rtn単価取得2
 
+    End Function
+    ''' <summary>
+    ''' 事業実施条件情報取得：単価取得2 と同じキーで "FZ事業要件情報" から1件を取得する。
+    ''' 空の区分は条件にせず、区分１２が適用年月以前の最新行を採る。取得できれば 0、なければ -1。
+    ''' </summary>
+    Public Function get事業実施条件情報(ByVal p_str事業コード As String, ByVal p_str分類コード As String, ByVal p_str年度 As String,
+                                  ByVal p_str区分01 As String, ByVal p_str区分02 As String, ByVal p_str区分03 As String, ByVal p_str区分04 As String,
+                                  ByVal p_str区分05 As String, ByVal p_str区分06 As String, ByVal p_str区分07 As String, ByVal p_str区分08 As String,
+                                  ByVal p_str区分09 As String, ByVal p_str区分10 As String, ByVal p_str区分11 As String, ByVal p_str適用年月 As String,
+                                  ByRef p_eoFZ事業要件情報 As 請求ソフト.単価取得ロジック.eo.EOFZJigyoYokenJohou) As Integer
+
+        LogClass.OutDebugLog("事業実施条件情報取得 開始 " & p_str分類コード, "")
+        Dim lst As List(Of 請求ソフト.単価取得ロジック.eo.EOFZJigyoYokenJohou) = Nothing
+        If "" <> p_str事業コード AndAlso "" <> p_str分類コード AndAlso IsNumeric(p_str年度) Then
+            lst = FZ事業要件情報.get事業要件351(p_str事業コード, p_str分類コード, CInt(p_str年度), p_str区分01, p_str区分02)
+        End If
+        If lst Is Nothing Then
+            LogClass.OutDebugLog("事業実施条件情報取得 終了/ -1", "")
+            Return -1
+        End If
+
+        '区分０３～１１の絞り込みと、適用年月以前で最新の区分１２
+        Dim keys() As String = {p_str区分03, p_str区分04, p_str区分05, p_str区分06, p_str区分07, p_str区分08, p_str区分09, p_str区分10, p_str区分11}
+        Dim hit = lst.Where(Function(e)
+                                Dim vals() As String = {e.get区分０３(), e.get区分０４(), e.get区分０５(), e.get区分０６(), e.get区分０７(), e.get区分０８(), e.get区分０９(), e.get区分１０(), e.get区分１１()}
+                                Return Enumerable.Range(0, 9).All(Function(i) "" = keys(i) OrElse keys(i) = vals(i)) AndAlso ("" = p_str適用年月 OrElse e.get区分１２() <= p_str適用年月)
+                            End Function).OrderByDescending(Function(e) e.get区分１２()).FirstOrDefault()
+        If hit Is Nothing Then
+            LogClass.OutDebugLog("事業実施条件情報取得 終了/ -1", "")
+            Return -1
+        End If
+
+        p_eoFZ事業要件情報 = hit
+        LogClass.OutDebugLog("事業実施条件情報取得 終了/ 0", "")
+        Return 0
     End Function
     ''' <summary>
     ''' Prorates a monthly fee iKINGK by the facility's working days in the month of iKijunDT. It

@@ -4,6 +4,12 @@ Imports Npgsql
 Imports NpgsqlTypes
 Module 請求明細
     ''' <summary>
+    ''' 流用元区分。Get_Max_HAN_NO_JIDOU_COPYMOTO に版の上限として渡す（0：上限なし＝最新版）。
+    ''' </summary>
+    Enum get流用元_区分
+        東京都独自統合請求 = 0
+    End Enum
+    ''' <summary>
     ''' Unknown sends the value as text and lets the server infer its type from the column it is
     ''' compared with. This lets one helper serve text and numeric keys.
     ''' </summary>

@@ -393,4 +393,77 @@ Partial Module メイン処理
         LogClass.OutDebugLog("市助成_施設データ作成 終了/ 0", "")
         Return 0
     End Function
+
+    '*****************************************************************************
+    '機能: 市助成用児童データ作成
+    '
+    '返り値: 0=正常終了 -1=異常終了
+    '
+    '引数:input  iKijunDT - 処理基準日
+    '            iShisetsu_No - 施設_No
+    '            iNinteisho_No - 認定証_No
+    '            i認定証番号 - 市内外区分（1:市内施設・市内児童、3:市内施設・市外児童）
+    '*****************************************************************************
+    Public Function 市助成_児童データ作成(
+                    ByVal iSEIKYU_SBT As Integer,
+                    ByVal iKijunDT As Date,
+                    ByVal iShisetsu_No As String,
+                    ByVal iNinteisho_No As String,
+                    ByVal iHan_No As String,
+                    ByRef oDataTable As DataTable,
+                    ByRef iParam As DataTable,
+                    ByVal i認定証番号 As String
+                    ) As String
+
+        LogClass.OutDebugLog("市助成_児童データ作成 開始：" & i認定証番号, "")
+
+        Dim dsShisetsuInfo As New DataSet
+        Dim dsShisetsuInfoJiki As New DataSet
+        Dim dsJidouInfoJiki As New DataSet
+        '施設・児童が取得できなければエラー終了
+        If マスタ事業所情報.Get_SHISETSU_Info(iKijunDT, iShisetsu_No, dsShisetsuInfo, dsShisetsuInfoJiki) = False OrElse
+           dsShisetsuInfo.Tables(0).Rows.Count() <= 0 OrElse dsShisetsuInfoJiki.Tables(0).Rows.Count() <= 0 OrElse
+           マスタ児童情報.Get_JIDOU_Info(iKijunDT, iShisetsu_No, iNinteisho_No, dsJidouInfoJiki) = False OrElse
+           dsJidouInfoJiki.Tables(0).Rows.Count() <= 0 Then
+            LogClass.OutDebugLog("市助成_児童データ作成 終了/ -1", "")
+            Return -1
+        End If
+
+        Dim strShisetsu_No As String = dsShisetsuInfo.Tables(0).Rows(0)("SHISETSU_NO")
+        Dim strNINTEISHO_NO As String = dsJidouInfoJiki.Tables(0).Rows(0)("NINTEISHO_NO").ToString.Trim
+
+        Dim EOFZJigyoYokenJohou1 As New 単価取得ロジック.eo.EOFZJigyoYokenJohou
+        Dim EOFNBKoteiShisetsuJoho As New 単価取得ロジック.eo.EOFNBKoteiShisetsuJoho
+        Dim myEOFNBKoteiKakakuJoho2 As New 単価取得ロジック.eo.EOFNBKoteiKakakuJoho
+        EOFNBKoteiShisetsuJoho.set給食実施日数(If(IsNumeric(iParam.Rows(0)(5)), iParam.Rows(0)(5), 0L))
+        EOFNBKoteiShisetsuJoho.set土曜閉所日数区分(iParam.Rows(0)(6).ToString)
+        EOFNBKoteiShisetsuJoho.set栄養士の配置等の形態(iParam.Rows(0)(7).ToString)
+        EOFNBKoteiShisetsuJoho.set衛生管理加算の初日児童数(iParam.Rows(0)(8).ToString)
+        EOFNBKoteiShisetsuJoho.set地域活動事業費実費(iParam.Rows(0)(9))
+        FNB公定施設情報編集市助成用(iKijunDT, iShisetsu_No, iNinteisho_No, dsShisetsuInfo, dsShisetsuInfoJiki, dsJidouInfoJiki, EOFZJigyoYokenJohou1, EOFNBKoteiShisetsuJoho)
+        FNB公定価格情報編集１市助成用(iKijunDT, iShisetsu_No, iNinteisho_No, dsShisetsuInfo, dsShisetsuInfoJiki, dsJidouInfoJiki,
+                                   EOFZJigyoYokenJohou1, New 単価取得ロジック.eo.EOFZJigyoYokenJohou, EOFNBKoteiShisetsuJoho, myEOFNBKoteiKakakuJoho2)
+
+        'FNB市助成児童情報編集で児童の市助成項目を算定する
+        Dim lstShiJoseiJoho As New List(Of 単価取得ロジック.eo.ShiJoseiJoho)
+        If FNB市助成児童情報編集(iSEIKYU_SBT, iKijunDT, iShisetsu_No, iNinteisho_No, iHan_No, dsShisetsuInfo, dsShisetsuInfoJiki, dsJidouInfoJiki,
+                                EOFNBKoteiShisetsuJoho, myEOFNBKoteiKakakuJoho2, lstShiJoseiJoho, iParam) = -1 Then
+            LogClass.OutDebugLog("市助成_児童データ作成 終了/ -1", "")
+            Return -1
+        End If
+
+        '項目ごとに上乗せ（給付種別 08）の行を出力する。請求コードは 変数種別＋公定価格算定種別＋"00"
+        For Each lvShiJoseiJoho As 単価取得ロジック.eo.ShiJoseiJoho In lstShiJoseiJoho
+            Dim strseikyusaki_code As String = lvShiJoseiJoho.get保育所変数種別() & lvShiJoseiJoho.get公定価格算定種別() & "00"
+            oDataTable.Rows.Add(strShisetsu_No, strNINTEISHO_NO, KYUHU_SONOTA, strseikyusaki_code, lvShiJoseiJoho.get加算名(),
+                                Val(lvShiJoseiJoho.get結果単価()), Val(lvShiJoseiJoho.get結果数量()), lvShiJoseiJoho.get加算額(), "0", "0", "1",
+                                lvShiJoseiJoho.get公定価格算定種別(), lvShiJoseiJoho.get根拠内容０５(),
+                                Long.Parse(Val(lvShiJoseiJoho.get結果単価())), Long.Parse(Val(lvShiJoseiJoho.get結果処遇改善等単価())),
+                                Long.Parse(Val(lvShiJoseiJoho.get結果加算率())), Decimal.Parse(Val(lvShiJoseiJoho.get結果数量())),
+                                Decimal.Parse(Val(lvShiJoseiJoho.get根拠内容０５())), lvShiJoseiJoho.get保育所変数種別())
+        Next
+
+        LogClass.OutDebugLog("市助成_児童データ作成 終了/ 0", "")
+        Return 0
+    End Function
 End Module

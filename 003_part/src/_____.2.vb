@@ -890,4 +890,63 @@ Partial Module メイン処理
         Return 0
     End Function
 
+    ''' <summary>
+    ''' 公定価格情報編集２：その回の加算１・調整・加算２の結果を、公定価格情報の部分額と合計額に集計する
+    ''' 加算１・加算２は初日加算区分 "1" を初日加算、それ以外を通常加算に振り分ける。
+    ''' 合計額１＝基本部分＋加算部分１＋調整部分加算－調整部分減算、合計額２＝合計額１＋加算部分２。
+    ''' </summary>
+    Public Function FNB公定価格情報編集２(ByVal iKijunDT As Date, ByVal iShisetsu_No As String, ByVal iNinteisho_No As String,
+                                        ByRef npgDataSet_s As DataSet, ByRef npgDataSet_d As DataSet, ByRef npgDataSet_j As DataSet,
+                                        ByVal p_eoFNB公定価格情報 As 単価取得ロジック.eo.EOFNBKoteiKakakuJoho,
+                                        ByVal p_listEOFNB公定加算１情報 As List(Of 単価取得ロジック.eo.EOFNBKoteiKasan1Joho),
+                                        ByVal p_listEOFNB公定調整情報 As List(Of 単価取得ロジック.eo.EOFNBKoteiChoseiJoho),
+                                        ByVal p_listEOFNB公定加算２情報 As List(Of 単価取得ロジック.eo.EOFNBKoteiKasan2Joho),
+                                        ByVal p_eoFZ事業要件情報351 As 単価取得ロジック.eo.EOFZJigyoYokenJohou,
+                                        ByVal p_eoFNB公定施設情報 As 単価取得ロジック.eo.EOFNBKoteiShisetsuJoho) As Integer
+        LogClass.OutDebugLog("公定価格情報編集２ 開始", "")
+        With p_eoFNB公定価格情報
+            .set加算部分１初日加算(p_listEOFNB公定加算１情報.Where(Function(e) e.get初日加算区分() = "1").Sum(Function(e) e.get最終加算額()))
+            .set加算部分１通常加算(p_listEOFNB公定加算１情報.Where(Function(e) e.get初日加算区分() <> "1").Sum(Function(e) e.get最終加算額()))
+            .set加算部分１(.get加算部分１初日加算() + .get加算部分１通常加算())
+            .set調整部分加算(p_listEOFNB公定調整情報.Sum(Function(e) e.get加算調整額()))
+            .set調整部分減算(p_listEOFNB公定調整情報.Sum(Function(e) e.get減算調整額()))
+            .set加算部分２初日加算(p_listEOFNB公定加算２情報.Where(Function(e) e.get初日加算区分() = "1").Sum(Function(e) e.get加算額()))
+            .set加算部分２通常加算(p_listEOFNB公定加算２情報.Where(Function(e) e.get初日加算区分() <> "1").Sum(Function(e) e.get加算額()))
+            .set合計額１(.get基本部分() + .get加算部分１() + .get調整部分加算() - .get調整部分減算())
+            .set合計額２(.get合計額１() + .get加算部分２初日加算() + .get加算部分２通常加算())
+        End With
+        LogClass.OutDebugLog("公定価格情報編集２ 終了/ 0", "")
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' 定員超過減算：初日の利用子ども数から求めた定員区分（i定員区分）で基本部分を算定し直し、
+    ''' 金額（基本部分・加算１・調整額の合計）の基本部分をその額に置き換えた減算後の額を返す。
+    ''' 例：金額 500000、基本部分 300000、超過後の定員区分での基本部分 250000 → 450000
+    ''' </summary>
+    Public Function CalcTeiinChokaGensan(ByVal i金額 As Long, ByRef npgDataSet_s As DataSet, ByRef npgDataSet_d As DataSet, ByRef npgDataSet_j As DataSet,
+                                         ByVal p_eoFZ事業要件情報351 As 単価取得ロジック.eo.EOFZJigyoYokenJohou,
+                                         ByVal p_eoFNB公定施設情報 As 単価取得ロジック.eo.EOFNBKoteiShisetsuJoho,
+                                         ByVal p_eoFNB公定価格情報 As 単価取得ロジック.eo.EOFNBKoteiKakakuJoho,
+                                         ByVal i定員区分 As String) As Long
+        LogClass.OutDebugLog("定員超過減算 開始：" & i定員区分, "")
+        '基本額だけまとめて返還（ＰＫＧ予備０１）がある場合はその額が基本部分
+        Dim fn基本部分 = Function(eo As 単価取得ロジック.eo.EOFNBKoteiKakakuJoho) If(Val(eo.getＰＫＧ予備０１()) <> 0, CLng(Val(eo.getＰＫＧ予備０１())), eo.get基本部分())
+
+        Dim eo超過施設 As 単価取得ロジック.eo.EOFNBKoteiShisetsuJoho = p_eoFNB公定施設情報.Clone
+        eo超過施設.set定員区分(i定員区分)
+        eo超過施設.set本分園定員区分(i定員区分)
+        Dim eo超過価格 As 単価取得ロジック.eo.EOFNBKoteiKakakuJoho = p_eoFNB公定価格情報.Clone
+
+        '基準日は公定価格情報の年度（4月始まり）と月から求める
+        Dim intMonth As Integer = CInt(p_eoFNB公定価格情報.get月())
+        Dim dtKijun As New Date(CInt(p_eoFNB公定価格情報.get年度()) + If(intMonth < 4, 1, 0), intMonth, 1)
+        FNB公定価格情報編集１(dtKijun, npgDataSet_s.Tables(0).Rows(0)("SHISETSU_NO").ToString, npgDataSet_j.Tables(0).Rows(0)("NINTEISHO_NO").ToString,
+                            npgDataSet_s, npgDataSet_d, npgDataSet_j, p_eoFZ事業要件情報351, New 単価取得ロジック.eo.EOFZJigyoYokenJohou, eo超過施設, eo超過価格)
+
+        Dim lng減算後 As Long = i金額 - fn基本部分(p_eoFNB公定価格情報) + fn基本部分(eo超過価格)
+        LogClass.OutDebugLog("定員超過減算 終了/ " & lng減算後, "")
+        Return lng減算後
+    End Function
+
 End Module

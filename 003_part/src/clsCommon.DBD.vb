@@ -1,7 +1,7 @@
 Partial Public Class eoT_SEIKYUM_J_RIYOJ
     Implements ICloneable
     ''' <summary>利用実績_開始時間_20</summary>
-    Private JISSEKI_RIYOU_ST_TIME_20 As String
+    Public JISSEKI_RIYOU_ST_TIME_20 As String
     ''' <summary>
     ''' Each day slot holds eight values: a weekday, an opening or closing type, start and end times
     ''' as text, and morning, evening, other and care amounts as Long. These accessors only read the
@@ -15,7 +15,7 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>利用実績_終了時間_20</summary>
-    Private JISSEKI_RIYOU_ED_TIME_20 As String
+    Public JISSEKI_RIYOU_ED_TIME_20 As String
     ''' <summary>
     ''' The end time is kept apart from the start time. Nothing here rejects an end earlier than the
     ''' start, or a slot where only one of the two is filled.
@@ -25,7 +25,7 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>利用_朝時間_20</summary>
-    Private JISSEKI_ASA_20 As Long
+    Public JISSEKI_ASA_20 As Long
     ''' <summary>
     ''' A Long field that was never assigned reads as 0. A zero morning amount therefore cannot tell
     ''' "no morning use" apart from "never loaded".
@@ -35,7 +35,7 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>利用_夕時間_20</summary>
-    Private JISSEKI_YUU_20 As Long
+    Public JISSEKI_YUU_20 As Long
     ''' <summary>
     ''' The morning, evening, other and care amounts are independent fields. No total is kept here,
     ''' and none of them is checked against the day's start and end times.
@@ -45,13 +45,13 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>利用_その他時間_20</summary>
-    Private JISSEKI_HOKA_20 As Long
+    Public JISSEKI_HOKA_20 As Long
     Public Function get_JISSEKI_HOKA_20() As Long
         Return JISSEKI_HOKA_20
     End Function
 
     ''' <summary>利用_預かり時間_20</summary>
-    Private JISSEKI_AZUKARI_20 As Long
+    Public JISSEKI_AZUKARI_20 As Long
     ''' <summary>
     ''' The care amount is returned as stored. It is not derived from the other three amounts, so a
     ''' sum of them may differ from it.
@@ -61,7 +61,7 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>利用実績_曜日_21</summary>
-    Private JISSEKI_YOUBI_21 As String
+    Public JISSEKI_YOUBI_21 As String
     ''' <summary>
     ''' The weekday text is neither derived from the slot number nor checked against the calendar.
     ''' The caller supplies it.
@@ -71,7 +71,7 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>利用実績_開締区分_21</summary>
-    Private JISSEKI_KAISHOKBN_21 As String
+    Public JISSEKI_KAISHOKBN_21 As String
     ''' <summary>
     ''' The opening or closing type is free text here, and no list of allowed codes is enforced.
     ''' </summary>
@@ -80,475 +80,475 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>利用実績_開始時間_21</summary>
-    Private JISSEKI_RIYOU_ST_TIME_21 As String
+    Public JISSEKI_RIYOU_ST_TIME_21 As String
     Public Function get_JISSEKI_RIYOU_ST_TIME_21() As String
         Return JISSEKI_RIYOU_ST_TIME_21
     End Function
 
     ''' <summary>利用実績_終了時間_21</summary>
-    Private JISSEKI_RIYOU_ED_TIME_21 As String
+    Public JISSEKI_RIYOU_ED_TIME_21 As String
     Public Function get_JISSEKI_RIYOU_ED_TIME_21() As String
         Return JISSEKI_RIYOU_ED_TIME_21
     End Function
 
     ''' <summary>利用_朝時間_21</summary>
-    Private JISSEKI_ASA_21 As Long
+    Public JISSEKI_ASA_21 As Long
     Public Function get_JISSEKI_ASA_21() As Long
         Return JISSEKI_ASA_21
     End Function
 
     ''' <summary>利用_夕時間_21</summary>
-    Private JISSEKI_YUU_21 As Long
+    Public JISSEKI_YUU_21 As Long
     Public Function get_JISSEKI_YUU_21() As Long
         Return JISSEKI_YUU_21
     End Function
 
     ''' <summary>利用_その他時間_21</summary>
-    Private JISSEKI_HOKA_21 As Long
+    Public JISSEKI_HOKA_21 As Long
     Public Function get_JISSEKI_HOKA_21() As Long
         Return JISSEKI_HOKA_21
     End Function
 
     ''' <summary>利用_預かり時間_21</summary>
-    Private JISSEKI_AZUKARI_21 As Long
+    Public JISSEKI_AZUKARI_21 As Long
     Public Function get_JISSEKI_AZUKARI_21() As Long
         Return JISSEKI_AZUKARI_21
     End Function
 
     ''' <summary>利用実績_曜日_22</summary>
-    Private JISSEKI_YOUBI_22 As String
+    Public JISSEKI_YOUBI_22 As String
     Public Function get_JISSEKI_YOUBI_22() As String
         Return JISSEKI_YOUBI_22
     End Function
 
     ''' <summary>利用実績_開締区分_22</summary>
-    Private JISSEKI_KAISHOKBN_22 As String
+    Public JISSEKI_KAISHOKBN_22 As String
     Public Function get_JISSEKI_KAISHOKBN_22() As String
         Return JISSEKI_KAISHOKBN_22
     End Function
 
     ''' <summary>利用実績_開始時間_22</summary>
-    Private JISSEKI_RIYOU_ST_TIME_22 As String
+    Public JISSEKI_RIYOU_ST_TIME_22 As String
     Public Function get_JISSEKI_RIYOU_ST_TIME_22() As String
         Return JISSEKI_RIYOU_ST_TIME_22
     End Function
 
     ''' <summary>利用実績_終了時間_22</summary>
-    Private JISSEKI_RIYOU_ED_TIME_22 As String
+    Public JISSEKI_RIYOU_ED_TIME_22 As String
     Public Function get_JISSEKI_RIYOU_ED_TIME_22() As String
         Return JISSEKI_RIYOU_ED_TIME_22
     End Function
 
     ''' <summary>利用_朝時間_22</summary>
-    Private JISSEKI_ASA_22 As Long
+    Public JISSEKI_ASA_22 As Long
     Public Function get_JISSEKI_ASA_22() As Long
         Return JISSEKI_ASA_22
     End Function
 
     ''' <summary>利用_夕時間_22</summary>
-    Private JISSEKI_YUU_22 As Long
+    Public JISSEKI_YUU_22 As Long
     Public Function get_JISSEKI_YUU_22() As Long
         Return JISSEKI_YUU_22
     End Function
 
     ''' <summary>利用_その他時間_22</summary>
-    Private JISSEKI_HOKA_22 As Long
+    Public JISSEKI_HOKA_22 As Long
     Public Function get_JISSEKI_HOKA_22() As Long
         Return JISSEKI_HOKA_22
     End Function
 
     ''' <summary>利用_預かり時間_22</summary>
-    Private JISSEKI_AZUKARI_22 As Long
+    Public JISSEKI_AZUKARI_22 As Long
     Public Function get_JISSEKI_AZUKARI_22() As Long
         Return JISSEKI_AZUKARI_22
     End Function
 
     ''' <summary>利用実績_曜日_23</summary>
-    Private JISSEKI_YOUBI_23 As String
+    Public JISSEKI_YOUBI_23 As String
     Public Function get_JISSEKI_YOUBI_23() As String
         Return JISSEKI_YOUBI_23
     End Function
 
     ''' <summary>利用実績_開締区分_23</summary>
-    Private JISSEKI_KAISHOKBN_23 As String
+    Public JISSEKI_KAISHOKBN_23 As String
     Public Function get_JISSEKI_KAISHOKBN_23() As String
         Return JISSEKI_KAISHOKBN_23
     End Function
 
     ''' <summary>利用実績_開始時間_23</summary>
-    Private JISSEKI_RIYOU_ST_TIME_23 As String
+    Public JISSEKI_RIYOU_ST_TIME_23 As String
     Public Function get_JISSEKI_RIYOU_ST_TIME_23() As String
         Return JISSEKI_RIYOU_ST_TIME_23
     End Function
 
     ''' <summary>利用実績_終了時間_23</summary>
-    Private JISSEKI_RIYOU_ED_TIME_23 As String
+    Public JISSEKI_RIYOU_ED_TIME_23 As String
     Public Function get_JISSEKI_RIYOU_ED_TIME_23() As String
         Return JISSEKI_RIYOU_ED_TIME_23
     End Function
 
     ''' <summary>利用_朝時間_23</summary>
-    Private JISSEKI_ASA_23 As Long
+    Public JISSEKI_ASA_23 As Long
     Public Function get_JISSEKI_ASA_23() As Long
         Return JISSEKI_ASA_23
     End Function
 
     ''' <summary>利用_夕時間_23</summary>
-    Private JISSEKI_YUU_23 As Long
+    Public JISSEKI_YUU_23 As Long
     Public Function get_JISSEKI_YUU_23() As Long
         Return JISSEKI_YUU_23
     End Function
 
     ''' <summary>利用_その他時間_23</summary>
-    Private JISSEKI_HOKA_23 As Long
+    Public JISSEKI_HOKA_23 As Long
     Public Function get_JISSEKI_HOKA_23() As Long
         Return JISSEKI_HOKA_23
     End Function
 
     ''' <summary>利用_預かり時間_23</summary>
-    Private JISSEKI_AZUKARI_23 As Long
+    Public JISSEKI_AZUKARI_23 As Long
     Public Function get_JISSEKI_AZUKARI_23() As Long
         Return JISSEKI_AZUKARI_23
     End Function
 
     ''' <summary>利用実績_曜日_24</summary>
-    Private JISSEKI_YOUBI_24 As String
+    Public JISSEKI_YOUBI_24 As String
     Public Function get_JISSEKI_YOUBI_24() As String
         Return JISSEKI_YOUBI_24
     End Function
 
     ''' <summary>利用実績_開締区分_24</summary>
-    Private JISSEKI_KAISHOKBN_24 As String
+    Public JISSEKI_KAISHOKBN_24 As String
     Public Function get_JISSEKI_KAISHOKBN_24() As String
         Return JISSEKI_KAISHOKBN_24
     End Function
 
     ''' <summary>利用実績_開始時間_24</summary>
-    Private JISSEKI_RIYOU_ST_TIME_24 As String
+    Public JISSEKI_RIYOU_ST_TIME_24 As String
     Public Function get_JISSEKI_RIYOU_ST_TIME_24() As String
         Return JISSEKI_RIYOU_ST_TIME_24
     End Function
 
     ''' <summary>利用実績_終了時間_24</summary>
-    Private JISSEKI_RIYOU_ED_TIME_24 As String
+    Public JISSEKI_RIYOU_ED_TIME_24 As String
     Public Function get_JISSEKI_RIYOU_ED_TIME_24() As String
         Return JISSEKI_RIYOU_ED_TIME_24
     End Function
 
     ''' <summary>利用_朝時間_24</summary>
-    Private JISSEKI_ASA_24 As Long
+    Public JISSEKI_ASA_24 As Long
     Public Function get_JISSEKI_ASA_24() As Long
         Return JISSEKI_ASA_24
     End Function
 
     ''' <summary>利用_夕時間_24</summary>
-    Private JISSEKI_YUU_24 As Long
+    Public JISSEKI_YUU_24 As Long
     Public Function get_JISSEKI_YUU_24() As Long
         Return JISSEKI_YUU_24
     End Function
 
     ''' <summary>利用_その他時間_24</summary>
-    Private JISSEKI_HOKA_24 As Long
+    Public JISSEKI_HOKA_24 As Long
     Public Function get_JISSEKI_HOKA_24() As Long
         Return JISSEKI_HOKA_24
     End Function
 
     ''' <summary>利用_預かり時間_24</summary>
-    Private JISSEKI_AZUKARI_24 As Long
+    Public JISSEKI_AZUKARI_24 As Long
     Public Function get_JISSEKI_AZUKARI_24() As Long
         Return JISSEKI_AZUKARI_24
     End Function
 
     ''' <summary>利用実績_曜日_25</summary>
-    Private JISSEKI_YOUBI_25 As String
+    Public JISSEKI_YOUBI_25 As String
     Public Function get_JISSEKI_YOUBI_25() As String
         Return JISSEKI_YOUBI_25
     End Function
 
     ''' <summary>利用実績_開締区分_25</summary>
-    Private JISSEKI_KAISHOKBN_25 As String
+    Public JISSEKI_KAISHOKBN_25 As String
     Public Function get_JISSEKI_KAISHOKBN_25() As String
         Return JISSEKI_KAISHOKBN_25
     End Function
 
     ''' <summary>利用実績_開始時間_25</summary>
-    Private JISSEKI_RIYOU_ST_TIME_25 As String
+    Public JISSEKI_RIYOU_ST_TIME_25 As String
     Public Function get_JISSEKI_RIYOU_ST_TIME_25() As String
         Return JISSEKI_RIYOU_ST_TIME_25
     End Function
 
     ''' <summary>利用実績_終了時間_25</summary>
-    Private JISSEKI_RIYOU_ED_TIME_25 As String
+    Public JISSEKI_RIYOU_ED_TIME_25 As String
     Public Function get_JISSEKI_RIYOU_ED_TIME_25() As String
         Return JISSEKI_RIYOU_ED_TIME_25
     End Function
 
     ''' <summary>利用_朝時間_25</summary>
-    Private JISSEKI_ASA_25 As Long
+    Public JISSEKI_ASA_25 As Long
     Public Function get_JISSEKI_ASA_25() As Long
         Return JISSEKI_ASA_25
     End Function
 
     ''' <summary>利用_夕時間_25</summary>
-    Private JISSEKI_YUU_25 As Long
+    Public JISSEKI_YUU_25 As Long
     Public Function get_JISSEKI_YUU_25() As Long
         Return JISSEKI_YUU_25
     End Function
 
     ''' <summary>利用_その他時間_25</summary>
-    Private JISSEKI_HOKA_25 As Long
+    Public JISSEKI_HOKA_25 As Long
     Public Function get_JISSEKI_HOKA_25() As Long
         Return JISSEKI_HOKA_25
     End Function
 
     ''' <summary>利用_預かり時間_25</summary>
-    Private JISSEKI_AZUKARI_25 As Long
+    Public JISSEKI_AZUKARI_25 As Long
     Public Function get_JISSEKI_AZUKARI_25() As Long
         Return JISSEKI_AZUKARI_25
     End Function
 
     ''' <summary>利用実績_曜日_26</summary>
-    Private JISSEKI_YOUBI_26 As String
+    Public JISSEKI_YOUBI_26 As String
     Public Function get_JISSEKI_YOUBI_26() As String
         Return JISSEKI_YOUBI_26
     End Function
 
     ''' <summary>利用実績_開締区分_26</summary>
-    Private JISSEKI_KAISHOKBN_26 As String
+    Public JISSEKI_KAISHOKBN_26 As String
     Public Function get_JISSEKI_KAISHOKBN_26() As String
         Return JISSEKI_KAISHOKBN_26
     End Function
 
     ''' <summary>利用実績_開始時間_26</summary>
-    Private JISSEKI_RIYOU_ST_TIME_26 As String
+    Public JISSEKI_RIYOU_ST_TIME_26 As String
     Public Function get_JISSEKI_RIYOU_ST_TIME_26() As String
         Return JISSEKI_RIYOU_ST_TIME_26
     End Function
 
     ''' <summary>利用実績_終了時間_26</summary>
-    Private JISSEKI_RIYOU_ED_TIME_26 As String
+    Public JISSEKI_RIYOU_ED_TIME_26 As String
     Public Function get_JISSEKI_RIYOU_ED_TIME_26() As String
         Return JISSEKI_RIYOU_ED_TIME_26
     End Function
 
     ''' <summary>利用_朝時間_26</summary>
-    Private JISSEKI_ASA_26 As Long
+    Public JISSEKI_ASA_26 As Long
     Public Function get_JISSEKI_ASA_26() As Long
         Return JISSEKI_ASA_26
     End Function
 
     ''' <summary>利用_夕時間_26</summary>
-    Private JISSEKI_YUU_26 As Long
+    Public JISSEKI_YUU_26 As Long
     Public Function get_JISSEKI_YUU_26() As Long
         Return JISSEKI_YUU_26
     End Function
 
     ''' <summary>利用_その他時間_26</summary>
-    Private JISSEKI_HOKA_26 As Long
+    Public JISSEKI_HOKA_26 As Long
     Public Function get_JISSEKI_HOKA_26() As Long
         Return JISSEKI_HOKA_26
     End Function
 
     ''' <summary>利用_預かり時間_26</summary>
-    Private JISSEKI_AZUKARI_26 As Long
+    Public JISSEKI_AZUKARI_26 As Long
     Public Function get_JISSEKI_AZUKARI_26() As Long
         Return JISSEKI_AZUKARI_26
     End Function
 
     ''' <summary>利用実績_曜日_27</summary>
-    Private JISSEKI_YOUBI_27 As String
+    Public JISSEKI_YOUBI_27 As String
     Public Function get_JISSEKI_YOUBI_27() As String
         Return JISSEKI_YOUBI_27
     End Function
 
     ''' <summary>利用実績_開締区分_27</summary>
-    Private JISSEKI_KAISHOKBN_27 As String
+    Public JISSEKI_KAISHOKBN_27 As String
     Public Function get_JISSEKI_KAISHOKBN_27() As String
         Return JISSEKI_KAISHOKBN_27
     End Function
 
     ''' <summary>利用実績_開始時間_27</summary>
-    Private JISSEKI_RIYOU_ST_TIME_27 As String
+    Public JISSEKI_RIYOU_ST_TIME_27 As String
     Public Function get_JISSEKI_RIYOU_ST_TIME_27() As String
         Return JISSEKI_RIYOU_ST_TIME_27
     End Function
 
     ''' <summary>利用実績_終了時間_27</summary>
-    Private JISSEKI_RIYOU_ED_TIME_27 As String
+    Public JISSEKI_RIYOU_ED_TIME_27 As String
     Public Function get_JISSEKI_RIYOU_ED_TIME_27() As String
         Return JISSEKI_RIYOU_ED_TIME_27
     End Function
 
     ''' <summary>利用_朝時間_27</summary>
-    Private JISSEKI_ASA_27 As Long
+    Public JISSEKI_ASA_27 As Long
     Public Function get_JISSEKI_ASA_27() As Long
         Return JISSEKI_ASA_27
     End Function
 
     ''' <summary>利用_夕時間_27</summary>
-    Private JISSEKI_YUU_27 As Long
+    Public JISSEKI_YUU_27 As Long
     Public Function get_JISSEKI_YUU_27() As Long
         Return JISSEKI_YUU_27
     End Function
 
     ''' <summary>利用_その他時間_27</summary>
-    Private JISSEKI_HOKA_27 As Long
+    Public JISSEKI_HOKA_27 As Long
     Public Function get_JISSEKI_HOKA_27() As Long
         Return JISSEKI_HOKA_27
     End Function
 
     ''' <summary>利用_預かり時間_27</summary>
-    Private JISSEKI_AZUKARI_27 As Long
+    Public JISSEKI_AZUKARI_27 As Long
     Public Function get_JISSEKI_AZUKARI_27() As Long
         Return JISSEKI_AZUKARI_27
     End Function
 
     ''' <summary>利用実績_曜日_28</summary>
-    Private JISSEKI_YOUBI_28 As String
+    Public JISSEKI_YOUBI_28 As String
     Public Function get_JISSEKI_YOUBI_28() As String
         Return JISSEKI_YOUBI_28
     End Function
 
     ''' <summary>利用実績_開締区分_28</summary>
-    Private JISSEKI_KAISHOKBN_28 As String
+    Public JISSEKI_KAISHOKBN_28 As String
     Public Function get_JISSEKI_KAISHOKBN_28() As String
         Return JISSEKI_KAISHOKBN_28
     End Function
 
     ''' <summary>利用実績_開始時間_28</summary>
-    Private JISSEKI_RIYOU_ST_TIME_28 As String
+    Public JISSEKI_RIYOU_ST_TIME_28 As String
     Public Function get_JISSEKI_RIYOU_ST_TIME_28() As String
         Return JISSEKI_RIYOU_ST_TIME_28
     End Function
 
     ''' <summary>利用実績_終了時間_28</summary>
-    Private JISSEKI_RIYOU_ED_TIME_28 As String
+    Public JISSEKI_RIYOU_ED_TIME_28 As String
     Public Function get_JISSEKI_RIYOU_ED_TIME_28() As String
         Return JISSEKI_RIYOU_ED_TIME_28
     End Function
 
     ''' <summary>利用_朝時間_28</summary>
-    Private JISSEKI_ASA_28 As Long
+    Public JISSEKI_ASA_28 As Long
     Public Function get_JISSEKI_ASA_28() As Long
         Return JISSEKI_ASA_28
     End Function
 
     ''' <summary>利用_夕時間_28</summary>
-    Private JISSEKI_YUU_28 As Long
+    Public JISSEKI_YUU_28 As Long
     Public Function get_JISSEKI_YUU_28() As Long
         Return JISSEKI_YUU_28
     End Function
 
     ''' <summary>利用_その他時間_28</summary>
-    Private JISSEKI_HOKA_28 As Long
+    Public JISSEKI_HOKA_28 As Long
     Public Function get_JISSEKI_HOKA_28() As Long
         Return JISSEKI_HOKA_28
     End Function
 
     ''' <summary>利用_預かり時間_28</summary>
-    Private JISSEKI_AZUKARI_28 As Long
+    Public JISSEKI_AZUKARI_28 As Long
     Public Function get_JISSEKI_AZUKARI_28() As Long
         Return JISSEKI_AZUKARI_28
     End Function
 
     ''' <summary>利用実績_曜日_29</summary>
-    Private JISSEKI_YOUBI_29 As String
+    Public JISSEKI_YOUBI_29 As String
     Public Function get_JISSEKI_YOUBI_29() As String
         Return JISSEKI_YOUBI_29
     End Function
 
     ''' <summary>利用実績_開締区分_29</summary>
-    Private JISSEKI_KAISHOKBN_29 As String
+    Public JISSEKI_KAISHOKBN_29 As String
     Public Function get_JISSEKI_KAISHOKBN_29() As String
         Return JISSEKI_KAISHOKBN_29
     End Function
 
     ''' <summary>利用実績_開始時間_29</summary>
-    Private JISSEKI_RIYOU_ST_TIME_29 As String
+    Public JISSEKI_RIYOU_ST_TIME_29 As String
     Public Function get_JISSEKI_RIYOU_ST_TIME_29() As String
         Return JISSEKI_RIYOU_ST_TIME_29
     End Function
 
     ''' <summary>利用実績_終了時間_29</summary>
-    Private JISSEKI_RIYOU_ED_TIME_29 As String
+    Public JISSEKI_RIYOU_ED_TIME_29 As String
     Public Function get_JISSEKI_RIYOU_ED_TIME_29() As String
         Return JISSEKI_RIYOU_ED_TIME_29
     End Function
 
     ''' <summary>利用_朝時間_29</summary>
-    Private JISSEKI_ASA_29 As Long
+    Public JISSEKI_ASA_29 As Long
     Public Function get_JISSEKI_ASA_29() As Long
         Return JISSEKI_ASA_29
     End Function
 
     ''' <summary>利用_夕時間_29</summary>
-    Private JISSEKI_YUU_29 As Long
+    Public JISSEKI_YUU_29 As Long
     Public Function get_JISSEKI_YUU_29() As Long
         Return JISSEKI_YUU_29
     End Function
 
     ''' <summary>利用_その他時間_29</summary>
-    Private JISSEKI_HOKA_29 As Long
+    Public JISSEKI_HOKA_29 As Long
     Public Function get_JISSEKI_HOKA_29() As Long
         Return JISSEKI_HOKA_29
     End Function
 
     ''' <summary>利用_預かり時間_29</summary>
-    Private JISSEKI_AZUKARI_29 As Long
+    Public JISSEKI_AZUKARI_29 As Long
     Public Function get_JISSEKI_AZUKARI_29() As Long
         Return JISSEKI_AZUKARI_29
     End Function
 
     ''' <summary>利用実績_曜日_30</summary>
-    Private JISSEKI_YOUBI_30 As String
+    Public JISSEKI_YOUBI_30 As String
     Public Function get_JISSEKI_YOUBI_30() As String
         Return JISSEKI_YOUBI_30
     End Function
 
     ''' <summary>利用実績_開締区分_30</summary>
-    Private JISSEKI_KAISHOKBN_30 As String
+    Public JISSEKI_KAISHOKBN_30 As String
     Public Function get_JISSEKI_KAISHOKBN_30() As String
         Return JISSEKI_KAISHOKBN_30
     End Function
 
     ''' <summary>利用実績_開始時間_30</summary>
-    Private JISSEKI_RIYOU_ST_TIME_30 As String
+    Public JISSEKI_RIYOU_ST_TIME_30 As String
     Public Function get_JISSEKI_RIYOU_ST_TIME_30() As String
         Return JISSEKI_RIYOU_ST_TIME_30
     End Function
 
     ''' <summary>利用実績_終了時間_30</summary>
-    Private JISSEKI_RIYOU_ED_TIME_30 As String
+    Public JISSEKI_RIYOU_ED_TIME_30 As String
     Public Function get_JISSEKI_RIYOU_ED_TIME_30() As String
         Return JISSEKI_RIYOU_ED_TIME_30
     End Function
 
     ''' <summary>利用_朝時間_30</summary>
-    Private JISSEKI_ASA_30 As Long
+    Public JISSEKI_ASA_30 As Long
     Public Function get_JISSEKI_ASA_30() As Long
         Return JISSEKI_ASA_30
     End Function
 
     ''' <summary>利用_夕時間_30</summary>
-    Private JISSEKI_YUU_30 As Long
+    Public JISSEKI_YUU_30 As Long
     Public Function get_JISSEKI_YUU_30() As Long
         Return JISSEKI_YUU_30
     End Function
 
     ''' <summary>利用_その他時間_30</summary>
-    Private JISSEKI_HOKA_30 As Long
+    Public JISSEKI_HOKA_30 As Long
     Public Function get_JISSEKI_HOKA_30() As Long
         Return JISSEKI_HOKA_30
     End Function
 
     ''' <summary>利用_預かり時間_30</summary>
-    Private JISSEKI_AZUKARI_30 As Long
+    Public JISSEKI_AZUKARI_30 As Long
     Public Function get_JISSEKI_AZUKARI_30() As Long
         Return JISSEKI_AZUKARI_30
     End Function
 
     ''' <summary>利用実績_曜日_31</summary>
-    Private JISSEKI_YOUBI_31 As String
+    Public JISSEKI_YOUBI_31 As String
     ''' <summary>
     ''' Slot 31 exists on every record. Nothing here blocks data in slots 29 to 31 for months with
     ''' fewer days, so whether those slots stay blank depends on the caller.
@@ -558,43 +558,43 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>利用実績_開締区分_31</summary>
-    Private JISSEKI_KAISHOKBN_31 As String
+    Public JISSEKI_KAISHOKBN_31 As String
     Public Function get_JISSEKI_KAISHOKBN_31() As String
         Return JISSEKI_KAISHOKBN_31
     End Function
 
     ''' <summary>利用実績_開始時間_31</summary>
-    Private JISSEKI_RIYOU_ST_TIME_31 As String
+    Public JISSEKI_RIYOU_ST_TIME_31 As String
     Public Function get_JISSEKI_RIYOU_ST_TIME_31() As String
         Return JISSEKI_RIYOU_ST_TIME_31
     End Function
 
     ''' <summary>利用実績_終了時間_31</summary>
-    Private JISSEKI_RIYOU_ED_TIME_31 As String
+    Public JISSEKI_RIYOU_ED_TIME_31 As String
     Public Function get_JISSEKI_RIYOU_ED_TIME_31() As String
         Return JISSEKI_RIYOU_ED_TIME_31
     End Function
 
     ''' <summary>利用_朝時間_31</summary>
-    Private JISSEKI_ASA_31 As Long
+    Public JISSEKI_ASA_31 As Long
     Public Function get_JISSEKI_ASA_31() As Long
         Return JISSEKI_ASA_31
     End Function
 
     ''' <summary>利用_夕時間_31</summary>
-    Private JISSEKI_YUU_31 As Long
+    Public JISSEKI_YUU_31 As Long
     Public Function get_JISSEKI_YUU_31() As Long
         Return JISSEKI_YUU_31
     End Function
 
     ''' <summary>利用_その他時間_31</summary>
-    Private JISSEKI_HOKA_31 As Long
+    Public JISSEKI_HOKA_31 As Long
     Public Function get_JISSEKI_HOKA_31() As Long
         Return JISSEKI_HOKA_31
     End Function
 
     ''' <summary>利用_預かり時間_31</summary>
-    Private JISSEKI_AZUKARI_31 As Long
+    Public JISSEKI_AZUKARI_31 As Long
     Public Function get_JISSEKI_AZUKARI_31() As Long
         ' Slot 31's care amount is read like every other slot. Any monthly total must skip slots
         ' beyond the month's length itself, because values placed there are not cleared.
@@ -602,7 +602,7 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>無効FLG</summary>
-    Private DISABLED_FLG As String
+    Public DISABLED_FLG As String
     ''' <summary>
     ''' This flag is a String while DEL_FLG is a Long. A test on this flag compares text and a test
     ''' on DEL_FLG compares a number, so each must be checked in its own type.
@@ -612,7 +612,7 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>基準超過フラグ</summary>
-    Private STD_FLG As String
+    Public STD_FLG As String
     ''' <summary>
     ''' The over-standard flag is text, with no accepted values defined here. It is not recomputed
     ''' from the daily amounts.
@@ -622,7 +622,7 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>朝シミュレーション発生フラグ</summary>
-    Private SUT_ASA_FLG As String
+    Public SUT_ASA_FLG As String
     ''' <summary>
     ''' The morning simulation flag and the maximum morning extension time are separate fields with
     ''' separate setters. Nothing here keeps them consistent, so a flag can be set while the time
@@ -633,7 +633,7 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>最大延長時刻（朝）</summary>
-    Private MAX_ASA_ENCHO As String
+    Public MAX_ASA_ENCHO As String
     ''' <summary>
     ''' The extension time is held as text and never parsed here. Any comparison with start or end
     ''' times is text comparison unless the caller converts it.
@@ -643,7 +643,7 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>夕シミュレーション発生フラグ</summary>
-    Private SUT_YU_FLG As String
+    Public SUT_YU_FLG As String
     ''' <summary>
     ''' As with the morning pair, this evening flag and its maximum evening extension time are set
     ''' independently. Nothing here ties them together.
@@ -653,13 +653,13 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>最大延長時刻（夕）</summary>
-    Private MAX_YU_ENCHO As String
+    Public MAX_YU_ENCHO As String
     Public Function get_MAX_YU_ENCHO() As String
         Return MAX_YU_ENCHO
     End Function
 
     ''' <summary>休日障害時FLG</summary>
-    Private KYUJITSU_SHOUGAIJI_FLG As String
+    Public KYUJITSU_SHOUGAIJI_FLG As String
     ''' <summary>
     ''' The holiday flag is stored as given. No day slot refers to it, so it applies to the record
     ''' as a whole.
@@ -669,7 +669,7 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>8時間超過回数</summary>
-    Private OVER_8H_KAISU As String
+    Public OVER_8H_KAISU As String
     ''' <summary>
     ''' The count of times over eight hours is held as a String, not a number, so any arithmetic
     ''' needs a parse first. For example, Long.Parse("3") gives 3, but Long.Parse("") throws
@@ -681,7 +681,7 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>作成時間</summary>
-    Private CREATE_TIME As String
+    Public CREATE_TIME As String
     ''' <summary>
     ''' Creation time is a String, not a date. Ordering records by it is text ordering, which only
     ''' gives time order when every value uses the same fixed-width format; for example, "9:00"
@@ -692,7 +692,7 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>更新時間</summary>
-    Private UPDATE_TIME As String
+    Public UPDATE_TIME As String
     ''' <summary>
     ''' Changing a day's values through the setters here does not refresh this field or the updating
     ''' user. The caller has to set them along with the change.
@@ -702,7 +702,7 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>作成ユーザーID</summary>
-    Private CREATE_USER_ID As String
+    Public CREATE_USER_ID As String
     ''' <summary>
     ''' The creating user's ID and name are separate strings. Nothing keeps them matched, so a
     ''' changed name does not follow the ID.
@@ -712,25 +712,25 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>作成ユーザー名</summary>
-    Private CREATE_USER_NAME As String
+    Public CREATE_USER_NAME As String
     Public Function get_CREATE_USER_NAME() As String
         Return CREATE_USER_NAME
     End Function
 
     ''' <summary>更新ユーザーID</summary>
-    Private UPDATE_USER_ID As String
+    Public UPDATE_USER_ID As String
     Public Function get_UPDATE_USER_ID() As String
         Return UPDATE_USER_ID
     End Function
 
     ''' <summary>更新ユーザー名</summary>
-    Private UPDATE_USER_NAME As String
+    Public UPDATE_USER_NAME As String
     Public Function get_UPDATE_USER_NAME() As String
         Return UPDATE_USER_NAME
     End Function
 
     ''' <summary>世代管理番号</summary>
-    Private VERSION As String
+    Public VERSION As String
     ''' <summary>
     ''' The generation number is a String, so comparing generations as text gives the wrong order
     ''' once the lengths differ. For example, "10" sorts before "9" as text, although 10 is the
@@ -741,7 +741,7 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>世代管理親番号</summary>
-    Private S_VERSION As String
+    Public S_VERSION As String
     ''' <summary>
     ''' The parent generation number is stored with no check. It is not required to match an
     ''' existing generation number or to differ from this record's own one.
@@ -751,7 +751,7 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>予備01</summary>
-    Private YOBI_01 As String
+    Public YOBI_01 As String
     ''' <summary>
     ''' The spare columns carry no meaning in this class. Their text is returned exactly as stored,
     ''' and Nothing when never assigned.
@@ -761,55 +761,55 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     End Function
 
     ''' <summary>予備02</summary>
-    Private YOBI_02 As String
+    Public YOBI_02 As String
     Public Function get_YOBI_02() As String
         Return YOBI_02
     End Function
 
     ''' <summary>予備03</summary>
-    Private YOBI_03 As String
+    Public YOBI_03 As String
     Public Function get_YOBI_03() As String
         Return YOBI_03
     End Function
 
     ''' <summary>予備04</summary>
-    Private YOBI_04 As String
+    Public YOBI_04 As String
     Public Function get_YOBI_04() As String
         Return YOBI_04
     End Function
 
     ''' <summary>予備05</summary>
-    Private YOBI_05 As String
+    Public YOBI_05 As String
     Public Function get_YOBI_05() As String
         Return YOBI_05
     End Function
 
     ''' <summary>予備06</summary>
-    Private YOBI_06 As String
+    Public YOBI_06 As String
     Public Function get_YOBI_06() As String
         Return YOBI_06
     End Function
 
     ''' <summary>予備07</summary>
-    Private YOBI_07 As String
+    Public YOBI_07 As String
     Public Function get_YOBI_07() As String
         Return YOBI_07
     End Function
 
     ''' <summary>予備08</summary>
-    Private YOBI_08 As String
+    Public YOBI_08 As String
     Public Function get_YOBI_08() As String
         Return YOBI_08
     End Function
 
     ''' <summary>予備09</summary>
-    Private YOBI_09 As String
+    Public YOBI_09 As String
     Public Function get_YOBI_09() As String
         Return YOBI_09
     End Function
 
     ''' <summary>予備10</summary>
-    Private YOBI_10 As String
+    Public YOBI_10 As String
     Public Function get_YOBI_10() As String
         Return YOBI_10
     End Function

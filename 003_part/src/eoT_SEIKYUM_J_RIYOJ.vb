@@ -7,187 +7,187 @@ Partial Public Class eoT_SEIKYUM_J_RIYOJ
     ''' Strings cannot be changed in place, so a copy shares no changeable state with its source.
     ''' </summary>
     Private SEIKYUMEISAI_JISSEKI_CD_PK As Long 'bigint
-    Private SHISETSU_NO As String 'Ver4 未設定項目
-    Private RIREKI_NO As Long 'Ver4 未設定項目
-    Private SEIKYU_DATE As String 'Ver4 未設定項目
-    Private SHIKYUTAISYO_DATE As String 'Ver4 未設定項目
-    Private HAN_NO As Long 'Ver4 未設定項目
-    Private NINTEISHO_NO As String '無し
-    Private JIDOU_NO As Long 'Ver4 未設定項目
+    Public SHISETSU_NO As String 'Ver4 未設定項目
+    Public RIREKI_NO As Long 'Ver4 未設定項目
+    Public SEIKYU_DATE As String 'Ver4 未設定項目
+    Public SHIKYUTAISYO_DATE As String 'Ver4 未設定項目
+    Public HAN_NO As Long 'Ver4 未設定項目
+    Public NINTEISHO_NO As String '無し
+    Public JIDOU_NO As Long 'Ver4 未設定項目
     ''' <summary>
     ''' DEL_FLG is a Long, while DISABLED_FLG, STD_FLG and the other flags further down are Strings.
     ''' Tests on it compare numbers, not text.
     ''' </summary>
-    Private DEL_FLG As Long '無し
-    Private AZUKARI_SBT As String 'Ver4 未設定項目
+    Public DEL_FLG As Long '無し
+    Public AZUKARI_SBT As String 'Ver4 未設定項目
     ''' <summary>
     ''' Each day slot n, from 1 to 31, has eight fields in the same order: YOUBI, KAISHOKBN, start
     ''' time and end time as String, then ASA, YUU, HOKA and AZUKARI as Long. For example, slot 5's
     ''' end time is JISSEKI_RIYOU_ED_TIME_5. Keep all 31 groups the same shape, because callers
     ''' reach each value only through its own numbered accessor.
     ''' </summary>
-    Private JISSEKI_YOUBI_1 As String
-    Private JISSEKI_KAISHOKBN_1 As String
+    Public JISSEKI_YOUBI_1 As String
+    Public JISSEKI_KAISHOKBN_1 As String
     ''' <summary>
     ''' Start and end times are kept as text. Nothing in this class parses or checks them, so an end
     ''' earlier than the start, or a malformed value, is stored and returned unchanged.
     ''' </summary>
-    Private JISSEKI_RIYOU_ST_TIME_1 As String
-    Private JISSEKI_RIYOU_ED_TIME_1 As String
+    Public JISSEKI_RIYOU_ST_TIME_1 As String
+    Public JISSEKI_RIYOU_ED_TIME_1 As String
     ''' <summary>
     ''' The counts are returned exactly as stored. No check on range or sign is made here, so a
     ''' negative value passes through.
     ''' </summary>
-    Private JISSEKI_ASA_1 As Long
-    Private JISSEKI_YUU_1 As Long
-    Private JISSEKI_HOKA_1 As Long
-    Private JISSEKI_AZUKARI_1 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_2 As String
-    Private JISSEKI_KAISHOKBN_2 As String
-    Private JISSEKI_RIYOU_ST_TIME_2 As String
-    Private JISSEKI_RIYOU_ED_TIME_2 As String
-    Private JISSEKI_ASA_2 As Long
-    Private JISSEKI_YUU_2 As Long
-    Private JISSEKI_HOKA_2 As Long
-    Private JISSEKI_AZUKARI_2 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_3 As String
-    Private JISSEKI_KAISHOKBN_3 As String
-    Private JISSEKI_RIYOU_ST_TIME_3 As String
-    Private JISSEKI_RIYOU_ED_TIME_3 As String
-    Private JISSEKI_ASA_3 As Long
-    Private JISSEKI_YUU_3 As Long
-    Private JISSEKI_HOKA_3 As Long
-    Private JISSEKI_AZUKARI_3 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_4 As String
-    Private JISSEKI_KAISHOKBN_4 As String
-    Private JISSEKI_RIYOU_ST_TIME_4 As String
-    Private JISSEKI_RIYOU_ED_TIME_4 As String
-    Private JISSEKI_ASA_4 As Long
-    Private JISSEKI_YUU_4 As Long
-    Private JISSEKI_HOKA_4 As Long
-    Private JISSEKI_AZUKARI_4 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_5 As String
-    Private JISSEKI_KAISHOKBN_5 As String
-    Private JISSEKI_RIYOU_ST_TIME_5 As String
-    Private JISSEKI_RIYOU_ED_TIME_5 As String
-    Private JISSEKI_ASA_5 As Long
-    Private JISSEKI_YUU_5 As Long
-    Private JISSEKI_HOKA_5 As Long
-    Private JISSEKI_AZUKARI_5 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_6 As String
-    Private JISSEKI_KAISHOKBN_6 As String
-    Private JISSEKI_RIYOU_ST_TIME_6 As String
-    Private JISSEKI_RIYOU_ED_TIME_6 As String
-    Private JISSEKI_ASA_6 As Long
-    Private JISSEKI_YUU_6 As Long
-    Private JISSEKI_HOKA_6 As Long
-    Private JISSEKI_AZUKARI_6 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_7 As String
-    Private JISSEKI_KAISHOKBN_7 As String
-    Private JISSEKI_RIYOU_ST_TIME_7 As String
-    Private JISSEKI_RIYOU_ED_TIME_7 As String
-    Private JISSEKI_ASA_7 As Long
-    Private JISSEKI_YUU_7 As Long
-    Private JISSEKI_HOKA_7 As Long
-    Private JISSEKI_AZUKARI_7 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_8 As String
-    Private JISSEKI_KAISHOKBN_8 As String
-    Private JISSEKI_RIYOU_ST_TIME_8 As String
-    Private JISSEKI_RIYOU_ED_TIME_8 As String
-    Private JISSEKI_ASA_8 As Long
-    Private JISSEKI_YUU_8 As Long
-    Private JISSEKI_HOKA_8 As Long
-    Private JISSEKI_AZUKARI_8 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_9 As String
-    Private JISSEKI_KAISHOKBN_9 As String
-    Private JISSEKI_RIYOU_ST_TIME_9 As String
-    Private JISSEKI_RIYOU_ED_TIME_9 As String
-    Private JISSEKI_ASA_9 As Long
-    Private JISSEKI_YUU_9 As Long
-    Private JISSEKI_HOKA_9 As Long
-    Private JISSEKI_AZUKARI_9 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_10 As String
-    Private JISSEKI_KAISHOKBN_10 As String
-    Private JISSEKI_RIYOU_ST_TIME_10 As String
-    Private JISSEKI_RIYOU_ED_TIME_10 As String
-    Private JISSEKI_ASA_10 As Long
-    Private JISSEKI_YUU_10 As Long
-    Private JISSEKI_HOKA_10 As Long
-    Private JISSEKI_AZUKARI_10 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_11 As String
-    Private JISSEKI_KAISHOKBN_11 As String
-    Private JISSEKI_RIYOU_ST_TIME_11 As String
-    Private JISSEKI_RIYOU_ED_TIME_11 As String
-    Private JISSEKI_ASA_11 As Long
-    Private JISSEKI_YUU_11 As Long
-    Private JISSEKI_HOKA_11 As Long
-    Private JISSEKI_AZUKARI_11 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_12 As String
-    Private JISSEKI_KAISHOKBN_12 As String
-    Private JISSEKI_RIYOU_ST_TIME_12 As String
-    Private JISSEKI_RIYOU_ED_TIME_12 As String
-    Private JISSEKI_ASA_12 As Long
-    Private JISSEKI_YUU_12 As Long
-    Private JISSEKI_HOKA_12 As Long
-    Private JISSEKI_AZUKARI_12 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_13 As String
-    Private JISSEKI_KAISHOKBN_13 As String
-    Private JISSEKI_RIYOU_ST_TIME_13 As String
-    Private JISSEKI_RIYOU_ED_TIME_13 As String
-    Private JISSEKI_ASA_13 As Long
-    Private JISSEKI_YUU_13 As Long
-    Private JISSEKI_HOKA_13 As Long
-    Private JISSEKI_AZUKARI_13 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_14 As String
-    Private JISSEKI_KAISHOKBN_14 As String
-    Private JISSEKI_RIYOU_ST_TIME_14 As String
-    Private JISSEKI_RIYOU_ED_TIME_14 As String
-    Private JISSEKI_ASA_14 As Long
-    Private JISSEKI_YUU_14 As Long
-    Private JISSEKI_HOKA_14 As Long
-    Private JISSEKI_AZUKARI_14 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_15 As String
-    Private JISSEKI_KAISHOKBN_15 As String
-    Private JISSEKI_RIYOU_ST_TIME_15 As String
-    Private JISSEKI_RIYOU_ED_TIME_15 As String
-    Private JISSEKI_ASA_15 As Long
-    Private JISSEKI_YUU_15 As Long
-    Private JISSEKI_HOKA_15 As Long
-    Private JISSEKI_AZUKARI_15 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_16 As String
-    Private JISSEKI_KAISHOKBN_16 As String
-    Private JISSEKI_RIYOU_ST_TIME_16 As String
-    Private JISSEKI_RIYOU_ED_TIME_16 As String
-    Private JISSEKI_ASA_16 As Long
-    Private JISSEKI_YUU_16 As Long
-    Private JISSEKI_HOKA_16 As Long
-    Private JISSEKI_AZUKARI_16 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_17 As String
-    Private JISSEKI_KAISHOKBN_17 As String
-    Private JISSEKI_RIYOU_ST_TIME_17 As String
-    Private JISSEKI_RIYOU_ED_TIME_17 As String
-    Private JISSEKI_ASA_17 As Long
-    Private JISSEKI_YUU_17 As Long
-    Private JISSEKI_HOKA_17 As Long
-    Private JISSEKI_AZUKARI_17 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_18 As String
-    Private JISSEKI_KAISHOKBN_18 As String
-    Private JISSEKI_RIYOU_ST_TIME_18 As String
-    Private JISSEKI_RIYOU_ED_TIME_18 As String
-    Private JISSEKI_ASA_18 As Long
-    Private JISSEKI_YUU_18 As Long
-    Private JISSEKI_HOKA_18 As Long
-    Private JISSEKI_AZUKARI_18 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_19 As String
-    Private JISSEKI_KAISHOKBN_19 As String
-    Private JISSEKI_RIYOU_ST_TIME_19 As String
-    Private JISSEKI_RIYOU_ED_TIME_19 As String
-    Private JISSEKI_ASA_19 As Long
-    Private JISSEKI_YUU_19 As Long
-    Private JISSEKI_HOKA_19 As Long
-    Private JISSEKI_AZUKARI_19 As Long 'Ver4 追加項目
-    Private JISSEKI_YOUBI_20 As String
-    Private JISSEKI_KAISHOKBN_20 As String
+    Public JISSEKI_ASA_1 As Long
+    Public JISSEKI_YUU_1 As Long
+    Public JISSEKI_HOKA_1 As Long
+    Public JISSEKI_AZUKARI_1 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_2 As String
+    Public JISSEKI_KAISHOKBN_2 As String
+    Public JISSEKI_RIYOU_ST_TIME_2 As String
+    Public JISSEKI_RIYOU_ED_TIME_2 As String
+    Public JISSEKI_ASA_2 As Long
+    Public JISSEKI_YUU_2 As Long
+    Public JISSEKI_HOKA_2 As Long
+    Public JISSEKI_AZUKARI_2 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_3 As String
+    Public JISSEKI_KAISHOKBN_3 As String
+    Public JISSEKI_RIYOU_ST_TIME_3 As String
+    Public JISSEKI_RIYOU_ED_TIME_3 As String
+    Public JISSEKI_ASA_3 As Long
+    Public JISSEKI_YUU_3 As Long
+    Public JISSEKI_HOKA_3 As Long
+    Public JISSEKI_AZUKARI_3 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_4 As String
+    Public JISSEKI_KAISHOKBN_4 As String
+    Public JISSEKI_RIYOU_ST_TIME_4 As String
+    Public JISSEKI_RIYOU_ED_TIME_4 As String
+    Public JISSEKI_ASA_4 As Long
+    Public JISSEKI_YUU_4 As Long
+    Public JISSEKI_HOKA_4 As Long
+    Public JISSEKI_AZUKARI_4 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_5 As String
+    Public JISSEKI_KAISHOKBN_5 As String
+    Public JISSEKI_RIYOU_ST_TIME_5 As String
+    Public JISSEKI_RIYOU_ED_TIME_5 As String
+    Public JISSEKI_ASA_5 As Long
+    Public JISSEKI_YUU_5 As Long
+    Public JISSEKI_HOKA_5 As Long
+    Public JISSEKI_AZUKARI_5 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_6 As String
+    Public JISSEKI_KAISHOKBN_6 As String
+    Public JISSEKI_RIYOU_ST_TIME_6 As String
+    Public JISSEKI_RIYOU_ED_TIME_6 As String
+    Public JISSEKI_ASA_6 As Long
+    Public JISSEKI_YUU_6 As Long
+    Public JISSEKI_HOKA_6 As Long
+    Public JISSEKI_AZUKARI_6 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_7 As String
+    Public JISSEKI_KAISHOKBN_7 As String
+    Public JISSEKI_RIYOU_ST_TIME_7 As String
+    Public JISSEKI_RIYOU_ED_TIME_7 As String
+    Public JISSEKI_ASA_7 As Long
+    Public JISSEKI_YUU_7 As Long
+    Public JISSEKI_HOKA_7 As Long
+    Public JISSEKI_AZUKARI_7 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_8 As String
+    Public JISSEKI_KAISHOKBN_8 As String
+    Public JISSEKI_RIYOU_ST_TIME_8 As String
+    Public JISSEKI_RIYOU_ED_TIME_8 As String
+    Public JISSEKI_ASA_8 As Long
+    Public JISSEKI_YUU_8 As Long
+    Public JISSEKI_HOKA_8 As Long
+    Public JISSEKI_AZUKARI_8 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_9 As String
+    Public JISSEKI_KAISHOKBN_9 As String
+    Public JISSEKI_RIYOU_ST_TIME_9 As String
+    Public JISSEKI_RIYOU_ED_TIME_9 As String
+    Public JISSEKI_ASA_9 As Long
+    Public JISSEKI_YUU_9 As Long
+    Public JISSEKI_HOKA_9 As Long
+    Public JISSEKI_AZUKARI_9 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_10 As String
+    Public JISSEKI_KAISHOKBN_10 As String
+    Public JISSEKI_RIYOU_ST_TIME_10 As String
+    Public JISSEKI_RIYOU_ED_TIME_10 As String
+    Public JISSEKI_ASA_10 As Long
+    Public JISSEKI_YUU_10 As Long
+    Public JISSEKI_HOKA_10 As Long
+    Public JISSEKI_AZUKARI_10 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_11 As String
+    Public JISSEKI_KAISHOKBN_11 As String
+    Public JISSEKI_RIYOU_ST_TIME_11 As String
+    Public JISSEKI_RIYOU_ED_TIME_11 As String
+    Public JISSEKI_ASA_11 As Long
+    Public JISSEKI_YUU_11 As Long
+    Public JISSEKI_HOKA_11 As Long
+    Public JISSEKI_AZUKARI_11 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_12 As String
+    Public JISSEKI_KAISHOKBN_12 As String
+    Public JISSEKI_RIYOU_ST_TIME_12 As String
+    Public JISSEKI_RIYOU_ED_TIME_12 As String
+    Public JISSEKI_ASA_12 As Long
+    Public JISSEKI_YUU_12 As Long
+    Public JISSEKI_HOKA_12 As Long
+    Public JISSEKI_AZUKARI_12 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_13 As String
+    Public JISSEKI_KAISHOKBN_13 As String
+    Public JISSEKI_RIYOU_ST_TIME_13 As String
+    Public JISSEKI_RIYOU_ED_TIME_13 As String
+    Public JISSEKI_ASA_13 As Long
+    Public JISSEKI_YUU_13 As Long
+    Public JISSEKI_HOKA_13 As Long
+    Public JISSEKI_AZUKARI_13 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_14 As String
+    Public JISSEKI_KAISHOKBN_14 As String
+    Public JISSEKI_RIYOU_ST_TIME_14 As String
+    Public JISSEKI_RIYOU_ED_TIME_14 As String
+    Public JISSEKI_ASA_14 As Long
+    Public JISSEKI_YUU_14 As Long
+    Public JISSEKI_HOKA_14 As Long
+    Public JISSEKI_AZUKARI_14 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_15 As String
+    Public JISSEKI_KAISHOKBN_15 As String
+    Public JISSEKI_RIYOU_ST_TIME_15 As String
+    Public JISSEKI_RIYOU_ED_TIME_15 As String
+    Public JISSEKI_ASA_15 As Long
+    Public JISSEKI_YUU_15 As Long
+    Public JISSEKI_HOKA_15 As Long
+    Public JISSEKI_AZUKARI_15 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_16 As String
+    Public JISSEKI_KAISHOKBN_16 As String
+    Public JISSEKI_RIYOU_ST_TIME_16 As String
+    Public JISSEKI_RIYOU_ED_TIME_16 As String
+    Public JISSEKI_ASA_16 As Long
+    Public JISSEKI_YUU_16 As Long
+    Public JISSEKI_HOKA_16 As Long
+    Public JISSEKI_AZUKARI_16 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_17 As String
+    Public JISSEKI_KAISHOKBN_17 As String
+    Public JISSEKI_RIYOU_ST_TIME_17 As String
+    Public JISSEKI_RIYOU_ED_TIME_17 As String
+    Public JISSEKI_ASA_17 As Long
+    Public JISSEKI_YUU_17 As Long
+    Public JISSEKI_HOKA_17 As Long
+    Public JISSEKI_AZUKARI_17 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_18 As String
+    Public JISSEKI_KAISHOKBN_18 As String
+    Public JISSEKI_RIYOU_ST_TIME_18 As String
+    Public JISSEKI_RIYOU_ED_TIME_18 As String
+    Public JISSEKI_ASA_18 As Long
+    Public JISSEKI_YUU_18 As Long
+    Public JISSEKI_HOKA_18 As Long
+    Public JISSEKI_AZUKARI_18 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_19 As String
+    Public JISSEKI_KAISHOKBN_19 As String
+    Public JISSEKI_RIYOU_ST_TIME_19 As String
+    Public JISSEKI_RIYOU_ED_TIME_19 As String
+    Public JISSEKI_ASA_19 As Long
+    Public JISSEKI_YUU_19 As Long
+    Public JISSEKI_HOKA_19 As Long
+    Public JISSEKI_AZUKARI_19 As Long 'Ver4 追加項目
+    Public JISSEKI_YOUBI_20 As String
+    Public JISSEKI_KAISHOKBN_20 As String
 
     ''' <summary>
     ''' This is a shallow copy made with MemberwiseClone. It is complete only because every field is

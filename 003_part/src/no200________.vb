@@ -49,7 +49,7 @@ Module no200_処遇改善等加算
         Dim p_eoFZ事業用途情報 As New 請求ソフト.単価取得ロジック.eo.EOFZJigyoYokenJohou
         ' The key includes 認定区分 and 年齢区分 from the add-on record as well as the capacity class
         ' chosen above.
-        If 単価取得.get単価(p_eoFNB公定加算１情報.get事業コード(), "200", p_eoFNB公定加算１情報.get年度(), p_eoFNB公定加算１情報.get改正区分(), p_eoFNB公定加算１情報.get公定価格算定種別(), p_eoFNB公定施設情報.get地域区分(), strTKY定員区分, p_eoFNB公定加算１情報.get認定区分, p_eoFNB公定加算１情報.get年齢区分, Nothing, Nothing, Nothing, Nothing, Nothing, strTKY適用年月, p_eoFZ事業用途情報) = -1 Then
+        If 単価取得.単価取得2(p_eoFNB公定加算１情報.get事業コード(), "200", p_eoFNB公定加算１情報.get年度(), p_eoFNB公定加算１情報.get改正区分(), p_eoFNB公定加算１情報.get公定価格算定種別(), p_eoFNB公定施設情報.get地域区分(), strTKY定員区分, p_eoFNB公定加算１情報.get認定区分, p_eoFNB公定加算１情報.get年齢区分, Nothing, Nothing, Nothing, Nothing, Nothing, strTKY適用年月, p_eoFZ事業用途情報) = -1 Then
             LogClass.OutDebugLog("処遇改善等加算001 終了/ -1", "")
             Return -1
         End If
@@ -210,7 +210,7 @@ Module no200_処遇改善等加算
         'パラメータ：事業ｺｰﾄﾞ:200
         Dim p_eoFZ事業用途情報 As New 請求ソフト.単価取得ロジック.eo.EOFZJigyoYokenJohou
         ' Same lookup key as 001. On failure the add-on record is still untouched.
-        If 単価取得.get単価(p_eoFNB公定加算１情報.get事業コード(), "200", p_eoFNB公定加算１情報.get年度(), p_eoFNB公定加算１情報.get改正区分(), p_eoFNB公定加算１情報.get公定価格算定種別(), p_eoFNB公定施設情報.get地域区分(), strTKY定員区分, p_eoFNB公定加算１情報.get認定区分, p_eoFNB公定加算１情報.get年齢区分, Nothing, Nothing, Nothing, Nothing, Nothing, strTKY適用年月, p_eoFZ事業用途情報) = -1 Then
+        If 単価取得.単価取得2(p_eoFNB公定加算１情報.get事業コード(), "200", p_eoFNB公定加算１情報.get年度(), p_eoFNB公定加算１情報.get改正区分(), p_eoFNB公定加算１情報.get公定価格算定種別(), p_eoFNB公定施設情報.get地域区分(), strTKY定員区分, p_eoFNB公定加算１情報.get認定区分, p_eoFNB公定加算１情報.get年齢区分, Nothing, Nothing, Nothing, Nothing, Nothing, strTKY適用年月, p_eoFZ事業用途情報) = -1 Then
             LogClass.OutDebugLog("処遇改善等加算002 終了/ -1", "")
             Return -1
         End If

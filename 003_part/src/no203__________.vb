@@ -32,7 +32,7 @@ Module no203_三歳児配置改善加算
         ' 2024/10/31 add -E-
         Dim w_eoFZJigyoYokenJohou As New 単価取得ロジック.eo.EOFZJigyoYokenJohou
         ' 事業情報取得
-        If 単価取得.get単価(p_eoFNB公定加算１情報.get事業コード(), "203", p_eoFNB公定加算１情報.get年度(), p_eoFNB公定加算１情報.get改正区分(), _
+        If 単価取得.単価取得2(p_eoFNB公定加算１情報.get事業コード(), "203", p_eoFNB公定加算１情報.get年度(), p_eoFNB公定加算１情報.get改正区分(), _
                p_eoFNB公定加算１情報.get公定価格算定種別(), p_eoFNB公定施設情報.get地域区分(), w_strTeiinKubun, p_eoFNB公定加算１情報.get認定区分(), p_eoFNB公定加算１情報.get年齢区分(), Nothing, Nothing, Nothing, _
                Nothing, Nothing, w_strTekiyoYM, w_eoFZJigyoYokenJohou) = -1 Then
             LogClass.OutDebugLog("三歳児配置改善加算001 終了/ -1", "")
@@ -123,7 +123,7 @@ Module no203_三歳児配置改善加算
         ' 2024/10/31 add -E-
         Dim w_eoFZJigyoYokenJohou As New 単価取得ロジック.eo.EOFZJigyoYokenJohou
         ' 事業情報取得
-        If 単価取得.get単価(p_eoFNB公定加算１情報.get事業コード(), "203", p_eoFNB公定加算１情報.get年度(), p_eoFNB公定加算１情報.get改正区分(), _
+        If 単価取得.単価取得2(p_eoFNB公定加算１情報.get事業コード(), "203", p_eoFNB公定加算１情報.get年度(), p_eoFNB公定加算１情報.get改正区分(), _
                p_eoFNB公定加算１情報.get公定価格算定種別(), p_eoFNB公定施設情報.get地域区分(), w_strTeiinKubun, p_eoFNB公定加算１情報.get認定区分(), p_eoFNB公定加算１情報.get年齢区分(), Nothing, Nothing, Nothing, _
                Nothing, Nothing, w_strTekiyoYM, w_eoFZJigyoYokenJohou) = -1 Then
             LogClass.OutDebugLog("三歳児配置改善加算002 終了/ -1", "")

@@ -47,7 +47,7 @@ Module no209_外部監査費加算
 
         '事業単価マスタＴ（項目）の年度(項目コード102)が「年度」AND加算コード(項目コード002)が「209」、招集年月日(項目コード031)が適用年月 AND 地域区分(項目コード011)が｛公定施設情報.地域区分 OR 0 ｝
         '抽出条件に上記の地域区分を含む場合は2回処理を行う。
-        If s事業データ設定(p_eoFNB公定加算１情報.get事業コード(), "209", p_eoFNB公定加算１情報.get年度(), _
+        If 単価取得2(p_eoFNB公定加算１情報.get事業コード(), "209", p_eoFNB公定加算１情報.get年度(), _
                         p_eoFNB公定加算１情報.get改正区分(), p_eoFNB公定加算１情報.get公定価格算定種別(), _
                         p_eoFNB公定施設情報.get地域区分(), s管理区分, _
                         Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, sTEKIYO_YM, p事業) = -1 Then

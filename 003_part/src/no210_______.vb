@@ -52,7 +52,7 @@ Module no210_所長設置加算
         Dim p事業 As New 単価取得ロジック.eo.EOFZJigyoYokenJohou 'nullで検索項目数を確保、その際に確保した件数をセット
 
         ' The chosen flag fills the capacity key position in the lookup.
-        If 単価取得.s事業データ設定(p_eoFNB公定加算１情報.get事業コード(), "210", p_eoFNB公定加算１情報.get年度(), _
+        If 単価取得.単価取得2(p_eoFNB公定加算１情報.get事業コード(), "210", p_eoFNB公定加算１情報.get年度(), _
                         p_eoFNB公定加算１情報.get改正区分(), p_eoFNB公定加算１情報.get公定価格算定種別(), _
                         p_eoFNB公定施設情報.get地域区分(), s本分園フラグ, _
                         Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, sTEKIYO_YM, p事業) = -1 Then

@@ -46,7 +46,7 @@ Module no214_賃借料加算
         '事業用途ﾃｰﾌﾞﾙｴｲﾘｱｽ（EOFZJigyoYokenJohou)を取得する
         'パラメータ：事業ｺｰﾄﾞ:214
         Dim p_eoFZ事業用途情報 As New 請求ソフト.単価取得ロジック.eo.EOFZJigyoYokenJohou
-        If 単価取得.get単価(p_eoFNB公定加算１情報.get事業コード(), "214", p_eoFNB公定加算１情報.get年度(), p_eoFNB公定加算１情報.get改正区分(), p_eoFNB公定加算１情報.get公定価格算定種別(), p_eoFNB公定施設情報.get地域区分(), strTKY定員区分, strTKY地域区分, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, strTKY適用年月, p_eoFZ事業用途情報) = -1 Then
+        If 単価取得.単価取得2(p_eoFNB公定加算１情報.get事業コード(), "214", p_eoFNB公定加算１情報.get年度(), p_eoFNB公定加算１情報.get改正区分(), p_eoFNB公定加算１情報.get公定価格算定種別(), p_eoFNB公定施設情報.get地域区分(), strTKY定員区分, strTKY地域区分, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, strTKY適用年月, p_eoFZ事業用途情報) = -1 Then
             LogClass.OutDebugLog("賃借料加算001 終了/ -1", "")
             Return -1
         End If

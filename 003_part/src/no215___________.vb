@@ -35,7 +35,7 @@ Module no215_学級編制調整加配加算
         '事業用途単価情報（EOFZJigyoYokenJohou)を取得する
         'パラメータ：事業ｺｰﾄﾞ:215
         Dim p_eoFZ事業用途情報 As New 請求ソフト.単価取得ロジック.eo.EOFZJigyoYokenJohou
-        If 単価取得.get単価(p_eoFNB公定加算１情報.get事業コード(), "215", p_eoFNB公定加算１情報.get年度(), p_eoFNB公定加算１情報.get改正区分(), p_eoFNB公定加算１情報.get公定価格算定種別(), p_eoFNB公定施設情報.get地域区分(), strTKY定員区分, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, strTKY適用年月, p_eoFZ事業用途情報) = -1 Then
+        If 単価取得.単価取得2(p_eoFNB公定加算１情報.get事業コード(), "215", p_eoFNB公定加算１情報.get年度(), p_eoFNB公定加算１情報.get改正区分(), p_eoFNB公定加算１情報.get公定価格算定種別(), p_eoFNB公定施設情報.get地域区分(), strTKY定員区分, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, strTKY適用年月, p_eoFZ事業用途情報) = -1 Then
             LogClass.OutDebugLog("学級編制調整加配加算001 終了/ -1", "")
             Return -1
         End If
@@ -114,7 +114,7 @@ Module no215_学級編制調整加配加算
         '事業用途単価情報（EOFZJigyoYokenJohou)を取得する
         'パラメータ：事業ｺｰﾄﾞ:215
         Dim p_eoFZ事業用途情報 As New 請求ソフト.単価取得ロジック.eo.EOFZJigyoYokenJohou
-        If 単価取得.get単価(p_eoFNB公定加算１情報.get事業コード(), "215", p_eoFNB公定加算１情報.get年度(), p_eoFNB公定加算１情報.get改正区分(), p_eoFNB公定加算１情報.get公定価格算定種別(), p_eoFNB公定施設情報.get地域区分(), strTKY定員区分, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, strTKY適用年月, p_eoFZ事業用途情報) = -1 Then
+        If 単価取得.単価取得2(p_eoFNB公定加算１情報.get事業コード(), "215", p_eoFNB公定加算１情報.get年度(), p_eoFNB公定加算１情報.get改正区分(), p_eoFNB公定加算１情報.get公定価格算定種別(), p_eoFNB公定施設情報.get地域区分(), strTKY定員区分, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, strTKY適用年月, p_eoFZ事業用途情報) = -1 Then
             LogClass.OutDebugLog("学級編制調整加配加算002 終了/ -1", "")
             Return -1
         End If

@@ -41,7 +41,7 @@ Module no220_管理者設置加算
 
         '事業単価マスタＴ（項目）の年度(項目コード102)が「年度」AND加算コード(項目コード002)が「220」、招集年月日(項目コード031)が適用年月 AND 地域区分(項目コード011)が｛公定施設情報.地域区分 OR 0 ｝
         '抽出条件に上記の地域区分を含む場合は2回処理を行う。
-        If s事業データ設定(p_eoFNB公定加算１情報.get事業コード(), sADD_CODE, p_eoFNB公定加算１情報.get年度(),
+        If 単価取得2(p_eoFNB公定加算１情報.get事業コード(), sADD_CODE, p_eoFNB公定加算１情報.get年度(),
                     p_eoFNB公定加算１情報.get改正区分(), p_eoFNB公定加算１情報.get公定価格算定種別(),
                     p_eoFNB公定施設情報.get地域区分(), s管理区分,
                     Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, sTEKIYO_YM, p事業) = -1 Then

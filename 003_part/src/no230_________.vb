@@ -23,7 +23,7 @@ Module no230_加算部２固定金額
         Dim keisanyousuu As Integer = CType(p_eoFNB公定施設情報.get計算用パラメータ２.ToString.Trim, Integer)
 
         Dim YoukenJyouhou As New 単価取得ロジック.eo.EOFZJigyoYokenJohou
-        Dim RtnCode As Integer = 単価取得.単価取得(p_eoFNB公定加算２情報.get事業コード, "230", p_eoFNB公定加算２情報.get年度, p_eoFNB公定加算２情報.get改正区分, p_eoFNB公定加算２情報.get公定価格算定種別, p_eoFNB公定加算２情報.get保育所変数種別, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, SetteiKijunYMD, YoukenJyouhou)
+        Dim RtnCode As Integer = 単価取得.単価取得2(p_eoFNB公定加算２情報.get事業コード, "230", p_eoFNB公定加算２情報.get年度, p_eoFNB公定加算２情報.get改正区分, p_eoFNB公定加算２情報.get公定価格算定種別, p_eoFNB公定加算２情報.get保育所変数種別, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, SetteiKijunYMD, YoukenJyouhou)
         ' Only -1 stops the calculation, and the addition record is then left unchanged. Any other
         ' code carries on and is returned at the end.
         If RtnCode = -1 Then
@@ -87,7 +87,7 @@ Module no230_加算部２固定金額
         SetteiKijunYMD = メイン処理.get適用年月(iKijunDT)
 
         Dim YoukenJyouhou As New 単価取得ロジック.eo.EOFZJigyoYokenJohou
-        Dim RtnCode As Integer = 単価取得.単価取得(p_eoFNB公定加算２情報.get事業コード, "230", p_eoFNB公定加算２情報.get年度, p_eoFNB公定加算２情報.get改正区分, p_eoFNB公定加算２情報.get公定価格算定種別, p_eoFNB公定加算２情報.get保育所変数種別, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, SetteiKijunYMD, YoukenJyouhou)
+        Dim RtnCode As Integer = 単価取得.単価取得2(p_eoFNB公定加算２情報.get事業コード, "230", p_eoFNB公定加算２情報.get年度, p_eoFNB公定加算２情報.get改正区分, p_eoFNB公定加算２情報.get公定価格算定種別, p_eoFNB公定加算２情報.get保育所変数種別, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, SetteiKijunYMD, YoukenJyouhou)
         If RtnCode = -1 Then
             LogClass.OutDebugLog("加算部２固定金額002 終了/ " & CStr(RtnCode), "")
             Return RtnCode
@@ -151,7 +151,7 @@ Module no230_加算部２固定金額
         SetteiKijunYMD = メイン処理.get適用年月(iKijunDT)
 
         Dim YoukenJyouhou As New 単価取得ロジック.eo.EOFZJigyoYokenJohou
-        Dim RtnCode As Integer = 単価取得.単価取得(p_eoFNB公定加算２情報.get事業コード, "230", p_eoFNB公定加算２情報.get年度, p_eoFNB公定加算２情報.get改正区分, p_eoFNB公定加算２情報.get公定価格算定種別, p_eoFNB公定加算２情報.get保育所変数種別, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, SetteiKijunYMD, YoukenJyouhou)
+        Dim RtnCode As Integer = 単価取得.単価取得2(p_eoFNB公定加算２情報.get事業コード, "230", p_eoFNB公定加算２情報.get年度, p_eoFNB公定加算２情報.get改正区分, p_eoFNB公定加算２情報.get公定価格算定種別, p_eoFNB公定加算２情報.get保育所変数種別, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, SetteiKijunYMD, YoukenJyouhou)
         If RtnCode = -1 Then
             LogClass.OutDebugLog("加算部２固定金額003 終了/ " & CStr(RtnCode), "")
             Return RtnCode
@@ -179,7 +179,7 @@ Module no230_加算部２固定金額
         Dim kubun As String = p_eoFNB公定施設情報.get計算用パラメータ１.ToString.Trim
 
         Dim YoukenJyouhou As New 単価取得ロジック.eo.EOFZJigyoYokenJohou
-        Dim RtnCode As Integer = 単価取得.単価取得(p_eoFNB公定加算２情報.get事業コード, "230", p_eoFNB公定加算２情報.get年度, p_eoFNB公定加算２情報.get改正区分, p_eoFNB公定加算２情報.get公定価格算定種別, p_eoFNB公定加算２情報.get保育所変数種別, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, SetteiKijunYMD, YoukenJyouhou)
+        Dim RtnCode As Integer = 単価取得.単価取得2(p_eoFNB公定加算２情報.get事業コード, "230", p_eoFNB公定加算２情報.get年度, p_eoFNB公定加算２情報.get改正区分, p_eoFNB公定加算２情報.get公定価格算定種別, p_eoFNB公定加算２情報.get保育所変数種別, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, SetteiKijunYMD, YoukenJyouhou)
         If RtnCode = -1 Then
             LogClass.OutDebugLog("加算部２固定金額005 終了/ " & CStr(RtnCode), "")
             Return RtnCode
@@ -261,7 +261,7 @@ Module no230_加算部２固定金額
         Dim keisanyousuu As Integer = CType(p_eoFNB公定施設情報.get計算用パラメータ２.ToString.Trim, Integer)
 
         Dim YoukenJyouhou As New 単価取得ロジック.eo.EOFZJigyoYokenJohou
-        Dim RtnCode As Integer = 単価取得.単価取得(p_eoFNB公定加算２情報.get事業コード, "230", p_eoFNB公定加算２情報.get年度, p_eoFNB公定加算２情報.get改正区分, p_eoFNB公定加算２情報.get公定価格算定種別, p_eoFNB公定加算２情報.get保育所変数種別, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, SetteiKijunYMD, YoukenJyouhou)
+        Dim RtnCode As Integer = 単価取得.単価取得2(p_eoFNB公定加算２情報.get事業コード, "230", p_eoFNB公定加算２情報.get年度, p_eoFNB公定加算２情報.get改正区分, p_eoFNB公定加算２情報.get公定価格算定種別, p_eoFNB公定加算２情報.get保育所変数種別, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, SetteiKijunYMD, YoukenJyouhou)
         If RtnCode = -1 Then
             LogClass.OutDebugLog("加算部２固定金額006 終了/ " & CStr(RtnCode), "")
             Return RtnCode
@@ -333,7 +333,7 @@ Module no230_加算部２固定金額
         SetteiKijunYMD = メイン処理.get適用年月(iKijunDT)
 
         Dim YoukenJyouhou As New 単価取得ロジック.eo.EOFZJigyoYokenJohou
-        Dim RtnCode As Integer = 単価取得.単価取得(p_eoFNB公定加算２情報.get事業コード, "230", p_eoFNB公定加算２情報.get年度, p_eoFNB公定加算２情報.get改正区分, p_eoFNB公定加算２情報.get公定価格算定種別, p_eoFNB公定加算２情報.get保育所変数種別, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, SetteiKijunYMD, YoukenJyouhou)
+        Dim RtnCode As Integer = 単価取得.単価取得2(p_eoFNB公定加算２情報.get事業コード, "230", p_eoFNB公定加算２情報.get年度, p_eoFNB公定加算２情報.get改正区分, p_eoFNB公定加算２情報.get公定価格算定種別, p_eoFNB公定加算２情報.get保育所変数種別, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, SetteiKijunYMD, YoukenJyouhou)
         If RtnCode = -1 Then
             LogClass.OutDebugLog("加算部２固定金額007 終了/ " & CStr(RtnCode), "")
             Return RtnCode
@@ -415,7 +415,7 @@ Module no230_加算部２固定金額
         Dim kubun As String = p_eoFNB公定施設情報.get計算用パラメータ１.ToString.Trim
 
         Dim YoukenJyouhou As New 単価取得ロジック.eo.EOFZJigyoYokenJohou
-        Dim RtnCode As Integer = 単価取得.単価取得(p_eoFNB公定加算２情報.get事業コード, "230", p_eoFNB公定加算２情報.get年度, p_eoFNB公定加算２情報.get改正区分, p_eoFNB公定加算２情報.get公定価格算定種別, p_eoFNB公定加算２情報.get保育所変数種別, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, SetteiKijunYMD, YoukenJyouhou)
+        Dim RtnCode As Integer = 単価取得.単価取得2(p_eoFNB公定加算２情報.get事業コード, "230", p_eoFNB公定加算２情報.get年度, p_eoFNB公定加算２情報.get改正区分, p_eoFNB公定加算２情報.get公定価格算定種別, p_eoFNB公定加算２情報.get保育所変数種別, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, SetteiKijunYMD, YoukenJyouhou)
         If RtnCode = -1 Then
             LogClass.OutDebugLog("加算部２固定金額008 終了/ " & CStr(RtnCode), "")
             Return RtnCode

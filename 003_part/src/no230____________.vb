@@ -46,7 +46,7 @@ Module no230_施設機能強化推進費加算
         '=============================================================================================================
         Dim eoFZJigyoYokenJohou As EOFZJigyoYokenJohou = New EOFZJigyoYokenJohou
         ' The nursery variable type fills the slot the other add-ons use for parameter 1.
-        iRet = 単価取得.単価取得_利用定員区分はめ込みVer(p_eoFNB公定加算２情報.get事業コード(), "230", p_eoFNB公定加算２情報.get年度(), p_eoFNB公定加算２情報.get改正区分(),
+        iRet = 単価取得.単価取得2(p_eoFNB公定加算２情報.get事業コード(), "230", p_eoFNB公定加算２情報.get年度(), p_eoFNB公定加算２情報.get改正区分(),
                                     p_eoFNB公定加算２情報.get公定価格算定種別(), p_eoFNB公定加算２情報.get保育所変数種別(), Nothing, Nothing, Nothing, Nothing, Nothing,
                                     Nothing, Nothing, Nothing, w_Key, eoFZJigyoYokenJohou)
 

@@ -47,7 +47,7 @@ Module no231_療育支援加算
         Dim eoFZJigyoYokenJohou As EOFZJigyoYokenJohou = New EOFZJigyoYokenJohou
         ' Parameter 1 fills the capacity-band slot of the lookup and is recorded later as the 区分
         ' basis.
-        iRet = 単価取得.単価取得_利用定員区分はめ込みVer(p_eoFNB公定加算２情報.get事業コード(), "231", p_eoFNB公定加算２情報.get年度(), p_eoFNB公定加算２情報.get改正区分(),
+        iRet = 単価取得.単価取得2(p_eoFNB公定加算２情報.get事業コード(), "231", p_eoFNB公定加算２情報.get年度(), p_eoFNB公定加算２情報.get改正区分(),
                                     p_eoFNB公定加算２情報.get公定価格算定種別(), stKeisanYoParam1, Nothing, Nothing, Nothing, Nothing, Nothing,
                                     Nothing, Nothing, Nothing, w_Key, eoFZJigyoYokenJohou)
 
@@ -162,7 +162,7 @@ Module no231_療育支援加算
         '単価取得
         '=============================================================================================================
         Dim eoFZJigyoYokenJohou As EOFZJigyoYokenJohou = New EOFZJigyoYokenJohou
-        iRet = 単価取得.単価取得_利用定員区分はめ込みVer(p_eoFNB公定加算２情報.get事業コード(), "231", p_eoFNB公定加算２情報.get年度(), p_eoFNB公定加算２情報.get改正区分(),
+        iRet = 単価取得.単価取得2(p_eoFNB公定加算２情報.get事業コード(), "231", p_eoFNB公定加算２情報.get年度(), p_eoFNB公定加算２情報.get改正区分(),
                            p_eoFNB公定加算２情報.get公定価格算定種別(), stKeisanYoParam1, Nothing, Nothing, Nothing, Nothing, Nothing,
                            Nothing, Nothing, Nothing, w_Key, eoFZJigyoYokenJohou)
         If iRet = -1 Then

@@ -43,7 +43,7 @@ Module no232_冷暖房費加算
         Dim eoFZJigyoYokenJohou As EOFZJigyoYokenJohou = New EOFZJigyoYokenJohou
         ' Parameter 1 goes in the fifth argument, where the other add-ons pass the pricing type.
         ' The pricing type is not passed here.
-        iRet = 単価取得.単価取得_利用定員区分はめ込みVer(p_eoFNB公定加算２情報.get事業コード(), "232", p_eoFNB公定加算２情報.get年度(), p_eoFNB公定加算２情報.get改正区分(),
+        iRet = 単価取得.単価取得2(p_eoFNB公定加算２情報.get事業コード(), "232", p_eoFNB公定加算２情報.get年度(), p_eoFNB公定加算２情報.get改正区分(),
                            stKeisanYoParam1, Nothing, Nothing, Nothing, Nothing, Nothing,
                            Nothing, Nothing, Nothing, Nothing, w_Key, eoFZJigyoYokenJohou)
         If iRet = -1 Then

@@ -35,7 +35,7 @@ Module no234_処遇改善等加算２
         Dim eo処遇改善等加算JJ１ As New 単価取得ロジック.eo.EOFZJigyoYokenJohou
         ' Looks up the unit prices for code "230" in the applicable month. A return of -1 means
         ' the lookup failed.
-        rtn = 単価取得.単価取得1(p_eoFNB公定加算２情報.get事業コード(), "230", p_eoFNB公定加算２情報.get年度(), p_eoFNB公定加算２情報.get改正区分(), p_eoFNB公定加算２情報.get公定価格算定種別(), p_eoFNB公定加算２情報.get保育所変数種別(), Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, wTekiyouYM, eo処遇改善等加算JJ１)
+        rtn = 単価取得.単価取得2(p_eoFNB公定加算２情報.get事業コード(), "230", p_eoFNB公定加算２情報.get年度(), p_eoFNB公定加算２情報.get改正区分(), p_eoFNB公定加算２情報.get公定価格算定種別(), p_eoFNB公定加算２情報.get保育所変数種別(), Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, wTekiyouYM, eo処遇改善等加算JJ１)
 
         ' On failure the add-on info is returned with no amount or basis set.
         If rtn = -1 Then

@@ -29,7 +29,7 @@ Module no240_職員配置基準調整
 
         '事業定義マスタより事業要件・単位数情報を取得
         Dim tmpEoFZJigyoYoken As New 単価取得ロジック.eo.EOFZJigyoYokenJohou
-        Dim iRtn As Integer = 単価取得.単価取得ロジック基本(p_eoFNB公定調整情報.get事業コード, "240", p_eoFNB公定調整情報.get年度, p_eoFNB公定調整情報.get改正区分, _
+        Dim iRtn As Integer = 単価取得.単価取得2(p_eoFNB公定調整情報.get事業コード, "240", p_eoFNB公定調整情報.get年度, p_eoFNB公定調整情報.get改正区分, _
                                                     p_eoFNB公定調整情報.get公定価格算定種別, _
                                                     p_eoFNB公定施設情報.get地域区分, _
                                                     strTeiinKbn, Nothing, Nothing, Nothing, _

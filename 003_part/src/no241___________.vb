@@ -39,7 +39,7 @@ Module no241_一号認定設定なし調整
 
     ' Unit prices are fetched for adjustment 241. Key positions this adjustment does not use are
     ' passed as vbNullString.
-    RtnCd = 単価取得.事業用途別の公定単価取得(p_eoFNB公定調整情報.get事業コード(),
+    RtnCd = 単価取得.単価取得2(p_eoFNB公定調整情報.get事業コード(),
                                  "241",
                                  p_eoFNB公定調整情報.get年度(),
                                  p_eoFNB公定調整情報.get改正区分(),
@@ -127,7 +127,7 @@ Module no241_一号認定設定なし調整
     '***** 3.事業用途別の公定単価取得 *****
     Dim eoJigyoYokenJohou As EOFZJigyoYokenJohou = New EOFZJigyoYokenJohou
 
-    RtnCd = 単価取得.事業用途別の公定単価取得(p_eoFNB公定調整情報.get事業コード(),
+    RtnCd = 単価取得.単価取得2(p_eoFNB公定調整情報.get事業コード(),
                                  "241",
                                  p_eoFNB公定調整情報.get年度(),
                                  p_eoFNB公定調整情報.get改正区分(),

@@ -36,7 +36,7 @@ Module no242_連携施設設定なし調整
     '***** 3.事業用途別の公定単価取得 *****
     Dim eoJigyoYokenJohou As EOFZJigyoYokenJohou = New EOFZJigyoYokenJohou
 
-    RtnCd = 単価取得.事業用途別の公定単価取得(p_eoFNB公定調整情報.get事業コード(),
+    RtnCd = 単価取得.単価取得2(p_eoFNB公定調整情報.get事業コード(),
                                  "242",
                                  p_eoFNB公定調整情報.get年度(),
                                  p_eoFNB公定調整情報.get改正区分(),

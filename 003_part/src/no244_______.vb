@@ -48,7 +48,7 @@ Module no244_連携施設加算
         Dim p事業 As New 単価取得ロジック.eo.EOFZJigyoYokenJohou 'nullで検索項目数を確保、その際に確保した件数をセット
 
         '事業単価マスタＴ（項目）の年度(項目コード102)が「年度」AND加算コード(項目コード002)が「244」、招集年月日(項目コード031)が適用年月
-        If s事業データ設定(p_eoFNB公定加算１情報.get事業コード(), "244", p_eoFNB公定加算１情報.get年度(), _
+        If 単価取得2(p_eoFNB公定加算１情報.get事業コード(), "244", p_eoFNB公定加算１情報.get年度(), _
                         p_eoFNB公定加算１情報.get改正区分(), p_eoFNB公定加算１情報.get公定価格算定種別(), _
                         Nothing, Nothing, Nothing, _
                         Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, _

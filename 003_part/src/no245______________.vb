@@ -37,7 +37,7 @@ Module no245_施設長経過措置調整設定加算
     '***** 3.事業用途別の公定単価取得 *****
     Dim eoJigyoYokenJohou As EOFZJigyoYokenJohou = New EOFZJigyoYokenJohou
 
-    RtnCd = 単価取得.事業用途別の公定単価取得(p_eoFNB公定調整情報.get事業コード(),
+    RtnCd = 単価取得.単価取得2(p_eoFNB公定調整情報.get事業コード(),
                                  "245",
                                  p_eoFNB公定調整情報.get年度(),
                                  p_eoFNB公定調整情報.get改正区分(),
