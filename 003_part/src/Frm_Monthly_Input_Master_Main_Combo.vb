@@ -60,7 +60,7 @@ Public Class Frm_Monthly_Input_Master_Main_Combo
         txtCALENDAR_YEAR.Text = Today.AddMonths(-3).Year.ToString
 
         '入力種別
-        txtINPUT_SBT.Text = DSet(lblSOURCE_INPUT_SBT.Text, CStr(lblSOURCE_INPUT_SBT.Tag))
+        txtINPUT_SBT.Text = DSet(lblSOURCE_INPUT_SBT.Text, CStr(lblSOURCE_INPUT_SBT.Tag), True)
 
         txtINPUT_SBT.Enabled = False
         txtINPUT_SBT.ForeColor = Color.DimGray
@@ -70,7 +70,7 @@ Public Class Frm_Monthly_Input_Master_Main_Combo
         'Label9999が非表示なら、コンボボックスにデータがある可能性があるので、生成する。
         If lblLabel1.Text <> "" Then
             '加算のヘッダ
-            CSet(cboLabel1, lblLABEL1CODE.Text, "")
+            CSet(cboLabel1, lblLABEL1CODE.Text, "", False)
             'デフォルト先頭にする（空にしたかったら０に-1を代入すれば空行になる）
             Me.cboLabel1.SelectedIndex = 0
 
