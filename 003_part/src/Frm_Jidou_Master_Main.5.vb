@@ -719,4 +719,19 @@ Partial Public Class Frm_Jidou_Master_Main
         Call Control_Location()
     End Sub
 
+    ''' <summary>
+    ''' 障害認定区分・障害児保育加算区分：選択が無い時は先頭の区分にする
+    ''' </summary>
+    Private Sub cboShogaininteiKbn_Leave(sender As Object, e As EventArgs) Handles cboShogaininteiKbn.Leave
+        If cboShogaininteiKbn.SelectedIndex = -1 AndAlso cboShogaininteiKbn.Items.Count > 0 Then
+            cboShogaininteiKbn.SelectedIndex = 0
+        End If
+    End Sub
+
+    Private Sub cboShogaijihoikuKbn_Leave(sender As Object, e As EventArgs) Handles cboShogaijihoikuKbn.Leave
+        If cboShogaijihoikuKbn.SelectedIndex = -1 AndAlso cboShogaijihoikuKbn.Items.Count > 0 Then
+            cboShogaijihoikuKbn.SelectedIndex = 0
+        End If
+    End Sub
+
 End Class
