@@ -381,15 +381,15 @@ Public Class SeikyuTests
         Dim main = OpenMain(0)
         main.dgvJidou.CurrentCell = main.dgvJidou(1, 0)
         main.btnJidouSyusei.PerformClick()
-        Dim jidou = OpenForm(Of Frm_Seikyu_Jidou)()
-        Assert.Equal(SEIKYU_JIDOU_SYUSEI_NM, jidou.Tag)
-        Assert.Equal(JIDOU, jidou.txtJidouCd_Inf.Text)
-        Assert.Equal("0", jidou.lblHan.Text)
+        Dim frmJidou = OpenForm(Of Frm_Seikyu_Jidou)()
+        Assert.Equal(SEIKYU_JIDOU_SYUSEI_NM, frmJidou.Tag)
+        Assert.Equal(JIDOU, frmJidou.txtJidouCd_Inf.Text)
+        Assert.Equal("0", frmJidou.lblHan.Text)
         Dim main2 = OpenMain(0)
         main2.btnShisetsuMeisai.PerformClick()
-        Dim shisetsu = OpenForm(Of Frm_Seikyu_Shisetsu)()
+        Dim frmShisetsu = OpenForm(Of Frm_Seikyu_Shisetsu)()
         Assert.Equal(SEIKYU_SHISETSU_TOUROKU_NM, aryFormNm(intFormCnt))
-        Assert.Equal("2024年4月", shisetsu.txtTaishouYM1.Text)
+        Assert.Equal("2024年4月", frmShisetsu.txtTaishouYM1.Text)
     End Sub
 
     <Fact>
@@ -428,9 +428,9 @@ Public Class SeikyuTests
         SeedJidou(0)
         Dim frm = OpenJidou()
         frm.btnJidouSyusei.PerformClick()
-        Dim jidou = OpenForm(Of Frm_Seikyu_Jidou)()
-        Assert.Equal(SEIKYU_JIDOU_SYUSEI_NM, jidou.Tag)
-        Assert.Equal(JIDOU, jidou.txtJidouCd_Inf.Text)
+        Dim frmJidou = OpenForm(Of Frm_Seikyu_Jidou)()
+        Assert.Equal(SEIKYU_JIDOU_SYUSEI_NM, frmJidou.Tag)
+        Assert.Equal(JIDOU, frmJidou.txtJidouCd_Inf.Text)
     End Sub
 
     <Fact>
