@@ -985,9 +985,9 @@ CREATE TABLE t_seikyum_s_m (
     s_version text,
     yobi_01 text,
     yobi_02 text,
-    yobi_03 text,
-    yobi_04 text,
-    yobi_05 text
+    yobi_03 numeric,
+    yobi_04 numeric,
+    yobi_05 numeric
 );
 
 CREATE TABLE t_seikyum_ss_code (

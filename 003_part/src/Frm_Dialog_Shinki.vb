@@ -18,7 +18,7 @@ Public Class Frm_Dialog_Shinki
 
     Private Sub Frm_Dialog_Shinki_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The ValueChanged handler then moves today's date to the 1st of its month.
-        Me.dtpTaishouYM.Text = Now
+        Me.dtpTaishouYM.Value = Now
     End Sub
 
 

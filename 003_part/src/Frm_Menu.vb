@@ -131,8 +131,8 @@ Public Class Frm_Menu
 
             Form_Location()
 
-            ChiCntrl.dtpKaishiYM.Text = Now
-            ChiCntrl.dtpSyuryoYM.Text = Now
+            ChiCntrl.dtpKaishiYM.Value = Now
+            ChiCntrl.dtpSyuryoYM.Value = Now
 
             ChiCntrl.Show()
             Me.Close()

@@ -31,8 +31,8 @@ Public Class Frm_Seikyu
 
         Me.Location = New Point(intLocationX, intLocationY)
 
-        dtpKaishiYM.Text = Now
-        dtpSyuryoYM.Text = Now
+        dtpKaishiYM.Value = Now
+        dtpSyuryoYM.Value = Now
         txtShisetsuCd.Text = ndrShisetsuData("SHISETSU_NO").ToString
         txtShisetsuNm.Text = ndrShisetsuData("SHISETSU_NAME").ToString
         txtShisetsuKb.Text = DSet("020405", ndrShisetsuData("SHISETSU_SBT").ToString, False, 0)
@@ -163,7 +163,7 @@ Public Class Frm_Seikyu
         strDialogTitle = "一括登録"
 
         Frm.lblSHISETSU_NO_arg.Text = txtShisetsuCd.Text
-        Frm.dtpInyouSaki.Text = Today
+        Frm.dtpInyouSaki.Value = Today
         If Frm.ShowDialog(Me) = DialogResult.OK Then
 
             Search_Kikan(0)
@@ -1107,7 +1107,7 @@ Public Class Frm_Seikyu
         strDialogTitle = "一括登録"
 
         Frm.lblSHISETSU_NO_arg.Text = txtShisetsuCd.Text
-        Frm.dtpInyouSaki.Text = Today
+        Frm.dtpInyouSaki.Value = Today
 
         If Me.DesignMode = False AndAlso DefaultCalendarName = "和暦" Then
             Frm.dtpInyouSaki.CustomFormat = "gg y年M月"
