@@ -728,6 +728,7 @@ Public Class Frm_Seikyu
 
     Private Sub dgvSeikyu_SelectionChanged(sender As Object, e As EventArgs) Handles dgvSeikyu.SelectionChanged
 
+        If intSeikyuFlg = 1 Then Exit Sub
         If Me.dgvSeikyu.RowCount = 0 Then
             Exit Sub
         End If
