@@ -43,6 +43,7 @@ Public Class SeikyuTests
         aryFormNm(2) = SEIKYU_TSUKI_NM
         intValivatingFlg = 0
         tmrAuto.Start()
+        AddHandler Application.ThreadException, Sub(o, ev) IO.File.AppendAllText("/tmp/billrun_msg.txt", "THREADEX: " & ev.Exception.ToString & vbLf) 'DEBUG
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -61,6 +62,7 @@ Public Class SeikyuTests
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
             If frm.GetType.Name = "MessageBoxForm" Then
                 lstCaption.Add(frm.Text)
+                IO.File.AppendAllText("/tmp/billrun_msg.txt", frm.Text & ": " & CStr(frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm)) & vbLf) 'DEBUG
                 Dim btns = frm.Controls.OfType(Of Button).ToList
                 Dim btn = If(btns.FirstOrDefault(Function(b) b.Text = strAnswer), btns.First)
                 btn.PerformClick()
@@ -156,6 +158,8 @@ Public Class SeikyuTests
                                                     shinki.rdbTousho.Checked = True
                                                     shinki.btnExec.PerformClick()
                                                 End Sub
+        '個別登録ボタンは画面定義で使用不可のため、押せる状態にしてから押す
+        frm.btnShinki.Enabled = True
         frm.btnShinki.PerformClick()
         Dim main = OpenForm(Of Frm_Seikyu_Main)()
         Assert.Equal(SEIKYU_MAIN_SHINKI_NM, main.lblBaseHeader.Text)

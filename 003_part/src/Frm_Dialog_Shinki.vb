@@ -5,7 +5,7 @@ Public Class Frm_Dialog_Shinki
     Public ReadOnly Property TaishouYM() As String
         Get
             ' Returns the text shown by the custom format, not a Date; July 2014 gives "2014年7月".
-            Return Me.dtpTaishouYM.Text
+            Return Format(Me.dtpTaishouYM.Value, Me.dtpTaishouYM.CustomFormat)
         End Get
     End Property
 
