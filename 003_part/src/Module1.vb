@@ -959,7 +959,7 @@ Partial Module Module1
 
     ''' <summary>文字列の指定位置（1から）から指定文字数を返す</summary>
     Friend Function Mid(ByVal str As String, ByVal start As Integer, Optional ByVal length As Integer = Integer.MaxValue) As String
-        Return Strings.Mid(str, start, length)
+        Return If(length = Integer.MaxValue, Strings.Mid(str, start), Strings.Mid(str, start, length))
     End Function
 
     ''' <summary>Shift_JISのバイト数で文字列の先頭から切り出す</summary>
