@@ -35,12 +35,29 @@ Public Class SeikyuJidouTests
         For Each strTable As String In {"T_SEIKYUM_J_M", "T_SEIKYUM_JS_CODE", "T_SEIKYUM_J_RIYOJ", "T_SEIKYUM_S_M", "T_SEIKYUM_SS_CODE", "T_SEIKYUM_KIHON", "M_JIDOUJOHO", "M_CALENDAR", "M_SHISETSUJOHO", "M_SHISETSUJOHO_DJ"}
             Sql("DELETE FROM " & strTable & " WHERE SHISETSU_NO = @S")
         Next
-        '施設（開所・標準・短時間の時刻は平日・土・日とも 07:00～19:00 / 07:00～18:00）
+        Sql(ShisetsuInsert("999091"))
+        Sql("INSERT INTO M_SHISETSUJOHO_DJ (SHISETSU_NO, SHISETSU_TEKIYOU_START, UKEIRE_SHUNIN_HOIKUSHI_KSN) VALUES (@S, '202204', '0')")
+        ncnShisetsuConn = New NpgsqlConnection(DBCONNECTION)
+        ncnShisetsuConn.Open()
+        ShisetsuInf("WHERE SHISETSU_NO = '" & SHISETSU & "'")
+        intFormCnt = 2
+        aryFormNm(1) = MENU_NM
+        aryFormNm(2) = "請求情報修正"
+        intValivatingFlg = 0
+        tmrAuto.Start()
+    End Sub
+
+    ''' <summary>テスト用施設 @S の登録SQL（開所・標準・短時間の時刻は平日・土・日とも 07:00～19:00 / 07:00～18:00 / 08:30～16:30）</summary>
+    Friend Shared Function ShisetsuInsert(ByVal strPk As String) As String
         Dim dicShisetsu As New Dictionary(Of String, String) From {
-            {"SISETSUKANRI_MASTER_PK", "999091"}, {"SHISETSU_NO", "@S"}, {"SHISETSU_NAME", "'テスト保育園'"}, {"SHISETSU_SBT", "'01'"},
+            {"SISETSUKANRI_MASTER_PK", strPk}, {"SHISETSU_NO", "@S"}, {"SHISETSU_NAME", "'テスト保育園'"}, {"SHISETSU_SBT", "'01'"},
             {"SHISETSU_TYPE", "'01'"}, {"SHISETSU_TEKIYOU_START", "'202204'"}, {"CHIIKI_KBN", "'01'"}, {"KOURITSU_KBN", "'1'"},
             {"BUNEN_KBN", "'0'"}, {"BUNEN_UMU", "'0'"}, {"AZUKARI_KBN", "'0'"}, {"KAISHOYOUBI_23_SUT", "'0'"}, {"EIYOUKANRI_KSN", "'0'"},
             {"SHUNINHOIKUSHISENNIN_KSN", "'0'"}}
+        For Each strGou As String In {"1", "2", "3"}
+            dicShisetsu.Add("RIYOTEIINN_" & strGou & "_SHOUKEI_HON", "20")
+            dicShisetsu.Add("RIYOTEIINN_" & strGou & "_SHOUKEI_BUN", "0")
+        Next
         For Each strDay As String In {"MON", "TUE", "WED", "THU", "FRI", "SUT", "SUN"}
             dicShisetsu.Add("KAISHOTIME_1_" & strDay & "_START", "'07:00'")
             dicShisetsu.Add("KAISHOTIME_1_" & strDay & "_END", "'19:00'")
@@ -53,17 +70,8 @@ Public Class SeikyuJidouTests
             dicShisetsu.Add("SHORTTIME_23_" & strDay & "_START_HON", "'08:30'")
             dicShisetsu.Add("SHORTTIME_23_" & strDay & "_END_HON", "'16:30'")
         Next
-        Sql("INSERT INTO M_SHISETSUJOHO (" & String.Join(",", dicShisetsu.Keys) & ") VALUES (" & String.Join(",", dicShisetsu.Values) & ")")
-        Sql("INSERT INTO M_SHISETSUJOHO_DJ (SHISETSU_NO, SHISETSU_TEKIYOU_START, UKEIRE_SHUNIN_HOIKUSHI_KSN) VALUES (@S, '202204', '0')")
-        ncnShisetsuConn = New NpgsqlConnection(DBCONNECTION)
-        ncnShisetsuConn.Open()
-        ShisetsuInf("WHERE SHISETSU_NO = '" & SHISETSU & "'")
-        intFormCnt = 2
-        aryFormNm(1) = MENU_NM
-        aryFormNm(2) = "請求情報修正"
-        intValivatingFlg = 0
-        tmrAuto.Start()
-    End Sub
+        Return "INSERT INTO M_SHISETSUJOHO (" & String.Join(",", dicShisetsu.Keys) & ") VALUES (" & String.Join(",", dicShisetsu.Values) & ")"
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         tmrAuto.Stop()
@@ -87,7 +95,8 @@ Public Class SeikyuJidouTests
             ElseIf dicDialog.ContainsKey(frm.GetType) AndAlso frm.Visible Then
                 Dim act = dicDialog(frm.GetType)
                 dicDialog.Remove(frm.GetType)
-                act(frm)
+                'タイマー処理の外で操作する（Mono はタイマー処理中に次のタイマーを起こさない）
+                frm.BeginInvoke(act, frm)
             End If
         Next
     End Sub

@@ -30,10 +30,14 @@ Public Class SeikyuTests
         Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("ja-JP")
         Thread.CurrentThread.CurrentUICulture = CultureInfo.GetCultureInfo("ja-JP")
         strUser_Id = "T081" : strUser_Name = "テスト" : strUser_Pw = "pw081"
-        For Each strTable As String In {"T_SEIKYUM_J_M", "T_SEIKYUM_JS_CODE", "T_SEIKYUM_J_RIYOJ", "T_SEIKYUM_S_M", "T_SEIKYUM_SS_CODE", "T_SEIKYUM_KIHON", "M_JIDOUJOHO", "M_CALENDAR", "M_SHISETSUJOHO"}
+        For Each strTable As String In {"T_SEIKYUM_J_M", "T_SEIKYUM_JS_CODE", "T_SEIKYUM_J_RIYOJ", "T_SEIKYUM_S_M", "T_SEIKYUM_SS_CODE", "T_SEIKYUM_KIHON", "M_JIDOUJOHO", "M_CALENDAR", "M_SHISETSUJOHO", "M_SHISETSUJOHO_DJ"}
             Sql("DELETE FROM " & strTable & " WHERE SHISETSU_NO = @S")
         Next
-        Sql("INSERT INTO M_SHISETSUJOHO (SHISETSU_NO, SHISETSU_NAME, SHISETSU_SBT, SHISETSU_TYPE, SHISETSU_TEKIYOU_START, SHISETSU_TEKIYOU_END) VALUES (@S, 'テスト保育園', '01', '01', '202304', NULL)")
+        Sql(SeikyuJidouTests.ShisetsuInsert("999081"))
+        Sql("INSERT INTO M_SHISETSUJOHO_DJ (SHISETSU_NO, SHISETSU_TEKIYOU_START, UKEIRE_SHUNIN_HOIKUSHI_KSN) VALUES (@S, '202204', '0')")
+        '在籍児童（標準時間・2号）
+        Sql("INSERT INTO M_JIDOUJOHO (SHISETSU_NO, NINTEISHO_NO, JIDOU_TEKIYOU_START, JIDOU_NAME, JIDOU_KANA_NAME, NINTEI_KBN, HOIKUHITSUYORYO_KBN, JIDOU_SEINEN_DATE, NYUSHO_DATE, RIYOUSHAFUTANGAKU, SHIKIJUN_HOIKURYO, SHIGAIJIDOU_FLG, SHOGAIJI_KBN, SHOGAIJIHOIKU_KBN) " &
+            "VALUES (@S, @J, '202404', 'テスト　太郎', 'ﾃｽﾄ ﾀﾛｳ', '2', '01', '2020-05-01', '2023-04-01', 20000, 20000, '0', '0', '0')")
         ncnShisetsuConn = New NpgsqlConnection(DBCONNECTION)
         ncnShisetsuConn.Open()
         ShisetsuInf("WHERE SHISETSU_NO = '" & SHISETSU & "'")
@@ -43,7 +47,6 @@ Public Class SeikyuTests
         aryFormNm(2) = SEIKYU_TSUKI_NM
         intValivatingFlg = 0
         tmrAuto.Start()
-        AddHandler Application.ThreadException, Sub(o, ev) IO.File.AppendAllText("/tmp/billrun_msg.txt", "THREADEX: " & ev.Exception.ToString & vbLf) 'DEBUG
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -62,14 +65,14 @@ Public Class SeikyuTests
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
             If frm.GetType.Name = "MessageBoxForm" Then
                 lstCaption.Add(frm.Text)
-                IO.File.AppendAllText("/tmp/billrun_msg.txt", frm.Text & ": " & CStr(frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm)) & vbLf) 'DEBUG
                 Dim btns = frm.Controls.OfType(Of Button).ToList
                 Dim btn = If(btns.FirstOrDefault(Function(b) b.Text = strAnswer), btns.First)
                 btn.PerformClick()
             ElseIf dicDialog.ContainsKey(frm.GetType) AndAlso frm.Visible Then
                 Dim act = dicDialog(frm.GetType)
                 dicDialog.Remove(frm.GetType)
-                act(frm)
+                'タイマー処理の外で操作する（Mono はタイマー処理中に次のタイマーを起こさない）
+                frm.BeginInvoke(act, frm)
             End If
         Next
     End Sub
@@ -89,13 +92,15 @@ Public Class SeikyuTests
 
     ''' <summary>児童の請求明細（J_M、JS_CODE、RIYOJ）を１版作成する</summary>
     Private Sub SeedJidou(ByVal intHan As Integer, Optional ByVal strSeikyuDate As Object = Nothing, Optional ByVal strKakutei As String = "0", Optional ByVal strNinteisho As String = JIDOU)
-        Sql("INSERT INTO T_SEIKYUM_J_M (SEIKYUMEISAI_JIDOU_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, NINTEISHO_NO, RIREKI_NO, SEIKYU_SBT, SEIKYU_DATE, KAKUTEI_FLG, ER_FLG, KAGO_FLG, DEL_FLG, JIDOU_NAME, JIDOU_KANA_NAME, NINTEI_KBN, KYUHUGAKU_JIDOU, SEIKYUGOUKEIGAKU_JOSEI_JIDOU, SEIKYUGOUKEIGAKU_JIDOU, SUMI_KYUFUHI_JIDOU, SUMI_JOSEIGAKU_JIDOU, SUMI_GOUKEIGAKU_JIDOU) " &
-            "VALUES (NEXTVAL('t_seikyum_j_m_seikyumeisai_jidou_pk_seq'), @S, @YM, @P0, @P3, 1, '01', @P1, @P2, 0, 0, 0, 'テスト　太郎', 'ﾃｽﾄ ﾀﾛｳ', '2', 10000, 2000, 12000, 0, 0, 0)",
+        Sql("INSERT INTO T_SEIKYUM_J_M (SEIKYUMEISAI_JIDOU_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, NINTEISHO_NO, RIREKI_NO, SEIKYU_SBT, SEIKYU_DATE, KAKUTEI_FLG, ER_FLG, KAGO_FLG, DEL_FLG, JIDOU_NAME, JIDOU_KANA_NAME, NINTEI_KBN, KYUHUGAKU_JIDOU, SEIKYUGOUKEIGAKU_JOSEI_JIDOU, SEIKYUGOUKEIGAKU_JIDOU, SUMI_KYUFUHI_JIDOU, SUMI_JOSEIGAKU_JIDOU, SUMI_GOUKEIGAKU_JIDOU, " &
+            "KOUTEIKAKAKU_JIDOU, FUTAN_GAKU, S_FUTAN_GAKU, JYOSEIGAKU_JIDOU, SONOTAGAKU_JIDOU) " &
+            "VALUES (NEXTVAL('t_seikyum_j_m_seikyumeisai_jidou_pk_seq'), @S, @YM, @P0, @P3, 1, '01', @P1, @P2, 0, 0, 0, 'テスト　太郎', 'ﾃｽﾄ ﾀﾛｳ', '2', 10000, 2000, 12000, 0, 0, 0, 30000, 20000, 0, 2000, 0)",
             intHan, If(strSeikyuDate, DBNull.Value), strKakutei, strNinteisho)
         Sql("INSERT INTO T_SEIKYUM_JS_CODE (SEIKYUMEISAI_JIDOUCD_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, NINTEISHO_NO, RIREKI_NO, DEL_FLG, KYUHUSHUBETU, SEIKYUCD, KINGAKU) " &
             "VALUES (NEXTVAL('t_seikyum_js_code_seikyumeisai_jidoucd_pk_seq'), @S, @YM, @P0, @P1, 1, 0, '1', '100', 10000)", intHan, strNinteisho)
         Sql("INSERT INTO T_SEIKYUM_J_RIYOJ (SEIKYUMEISAI_JISSEKI_CD_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, NINTEISHO_NO, RIREKI_NO, JIDOU_NO, DEL_FLG) " &
             "VALUES (NEXTVAL('t_seikyum_j_riyoj_seikyumeisai_jisseki_cd_pk_seq'), @S, @YM, @P0, @P1, 1, 0, 0)", intHan, strNinteisho)
+        Sql("UPDATE T_SEIKYUM_J_RIYOJ SET " & String.Join(", ", From intDay In Enumerable.Range(1, 31), strKbn In {"ASA", "YUU", "HOKA", "AZUKARI"} Select "JISSEKI_" & strKbn & "_" & intDay & " = 0") & " WHERE SHISETSU_NO = @S")
     End Sub
 
     ''' <summary>施設の請求明細（S_M、KIHON）を１版作成する</summary>
@@ -183,8 +188,10 @@ Public Class SeikyuTests
 
     <Fact>
     Public Sub 一括登録で在籍児童の請求明細が作成される()
-        Sql("INSERT INTO M_JIDOUJOHO (SHISETSU_NO, NINTEISHO_NO, JIDOU_TEKIYOU_START, JIDOU_TEKIYOU_END, JIDOU_NAME, JIDOU_KANA_NAME, NINTEI_KBN, JIDOU_SEINEN_DATE, NYUSHO_DATE) VALUES (@S, @J, '202304', NULL, 'テスト　太郎', 'ﾃｽﾄ ﾀﾛｳ', '2', '2020-05-01', '2023-04-01')")
-        Sql("INSERT INTO M_CALENDAR (SHISETSU_NO, CALENDAR_YEAR, CALENDAR_MONTH) VALUES (@S, '2024', '4')")
+        '4月は新年度（4月開始）の履歴が要る
+        Sql("UPDATE M_SHISETSUJOHO SET SHISETSU_TEKIYOU_START = '202404' WHERE SHISETSU_NO = @S")
+        Sql("UPDATE M_SHISETSUJOHO_DJ SET SHISETSU_TEKIYOU_START = '202404' WHERE SHISETSU_NO = @S")
+        Sql("INSERT INTO M_CALENDAR (SHISETSU_NO, CALENDAR_YEAR, CALENDAR_MONTH, GOU_KBN, BUNEN_KBN) VALUES (@S, '2024', '4', '2', '1')")
         Dim frm = OpenSeikyu()
         dicDialog(GetType(Frm_Dialog_Progress)) = AddressOf CloseWhenDone
         dicDialog(GetType(Frm_Dialog_Inyou)) = Sub(dlg)
@@ -221,13 +228,9 @@ Public Class SeikyuTests
     Public Sub 請求日のある月の削除はDB保存してから消す()
         SeedJidou(0, New Date(2024, 5, 10))
         SeedShisetsu(0)
-        '環境の pg_dump（\ 区切りのパスを / に直して渡す）
-        Dim strBin As String = IO.Path.Combine(IO.Path.GetTempPath(), "b8pgsql") & "/"
-        IO.Directory.CreateDirectory(strBin)
-        IO.File.WriteAllText(strBin & "pg_dump", "#!/bin/sh" & vbLf & "exec /usr/lib/postgresql/15/bin/pg_dump $(echo ""$@"" | tr '\\' '/')" & vbLf)
-        Process.Start("chmod", "+x " & strBin & "pg_dump").WaitForExit()
-        strDbBinPath = strBin
-        IO.Directory.CreateDirectory("LOG")
+        Sql("UPDATE T_SEIKYUM_S_M SET SEIKYU_DATE = '20240510' WHERE SHISETSU_NO = @S")
+        'プログラムの作業フォルダ（pgsql\bin\pg_dump、LOG がある）で実行する
+        IO.Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory & "/../../out/請求ソフト")
         Dim dtmStart As Date = Now.AddSeconds(-1)
         Dim frm = OpenSeikyu()
         frm.btnSakujo.PerformClick()
@@ -349,26 +352,25 @@ Public Class SeikyuTests
         SeedJidou(0)
         Sql("UPDATE M_SHISETSUJOHO SET KAISHOTIME_23_WEEKDAY_START_HON = '07:00', KAISHOTIME_23_WEEKDAY_END_HON = '19:00', STDTIME_23_WEEKDAY_START_HON = '07:00', STDTIME_23_WEEKDAY_END_HON = '18:00', SHORTTIME_23_WEEKDAY_START_HON = '08:00', SHORTTIME_23_WEEKDAY_END_HON = '16:00', " &
             "KAISHOTIME_23_SUT_START_HON = '00:00', KAISHOTIME_23_SUT_END_HON = '00:00', KAISHOTIME_23_SUN_START_HON = '00:00', KAISHOTIME_23_SUN_END_HON = '00:00' WHERE SHISETSU_NO = @S")
-        Sql("INSERT INTO M_JIDOUJOHO (SHISETSU_NO, NINTEISHO_NO, JIDOU_TEKIYOU_START, NINTEI_KBN, HOIKUHITSUYORYO_KBN) VALUES (@S, @J, '202304', '2', '02')")
-        Sql("INSERT INTO M_CALENDAR (SHISETSU_NO, CALENDAR_YEAR, CALENDAR_MONTH, NINTEI_KBN, DAY01) VALUES (@S, '2024', '4', '2', '1')")
+        Sql("UPDATE M_JIDOUJOHO SET HOIKUHITSUYORYO_KBN = '02' WHERE SHISETSU_NO = @S")
+        Sql("INSERT INTO M_CALENDAR (SHISETSU_NO, CALENDAR_YEAR, CALENDAR_MONTH, GOU_KBN, BUNEN_KBN, DAY01) VALUES (@S, '2024', '4', '2', '1', 1)")
         '降所一覧（2号・3号）：4月1日（月）のシートに 8:30～17:15
         Dim strPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "b8_kousho.xlsx")
-        Dim xl As Object = CreateObject("Excel.Application")
-        Dim book As Object = xl.Workbooks.Add()
-        book.Worksheets(1).Cells(1, 1).Value = "降所一覧入力シート（2号・3号）"
-        book.Worksheets(1).Cells(4, 1).Value = "施設種別"
-        book.Worksheets(1).Cells(6, 3).Value = SHISETSU
-        book.Worksheets(1).Cells(8, 3).Value = "2024/04/01"
-        For intDay As Integer = 1 To 30
-            Dim sheet As Object = book.Worksheets.Add(After:=book.Worksheets(book.Worksheets.Count))
-            sheet.Name = intDay.ToString
-        Next
-        book.Worksheets("1").Cells(17, 2).Value = JIDOU
-        book.Worksheets("1").Cells(17, 7).Value = "8:30"
-        book.Worksheets("1").Cells(17, 8).Value = "17:15"
-        book.SaveAs(strPath)
-        book.Close()
-        xl.Quit()
+        Using book As New ClosedXML.Excel.XLWorkbook
+            With book.AddWorksheet("表紙")
+                .Cell(1, 1).Value = "降所一覧入力シート（2号・3号）"
+                .Cell(4, 1).Value = "施設種別"
+                .Cell(6, 3).Value = SHISETSU
+                .Cell(8, 3).Value = "2024/04/01"
+            End With
+            For intDay As Integer = 1 To 30
+                book.AddWorksheet(intDay.ToString)
+            Next
+            book.Worksheet("1").Cell(17, 2).Value = JIDOU
+            book.Worksheet("1").Cell(17, 7).Value = "8:30"
+            book.Worksheet("1").Cell(17, 8).Value = "17:15"
+            book.SaveAs(strPath)
+        End Using
         Dim main = OpenMain(0)
         main.wPath = strPath
         GetType(Frm_Seikyu_Main).GetMethod("Excel_Upload", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, Nothing)
@@ -422,9 +424,11 @@ Public Class SeikyuTests
         SeedJidou(1, Nothing, "1")
         SeedJidou(0)
         Dim frm = OpenJidou()
-        Assert.Equal(1, frm.dgvJidou.RowCount)
+        '月の各版が版の降順に出て、最大版を持つ
+        Assert.Equal(2, frm.dgvJidou.RowCount)
         Assert.Equal("2024年4月", frm.dgvJidou(5, 0).Value)
-        Assert.Equal("1", frm.dgvJidou(14, 0).Value)
+        Assert.Equal({"1", "0"}, {frm.dgvJidou(7, 0).Value, frm.dgvJidou(7, 1).Value})
+        Assert.Equal("1", frm.dgvJidou(14, 1).Value)
     End Sub
 
     <Fact>
@@ -444,7 +448,7 @@ Public Class SeikyuTests
         SeedJidou(0)
         Sql("UPDATE T_SEIKYUM_J_M SET ER_FLG = 1 WHERE SHISETSU_NO = @S AND HAN_NO = 0")
         Dim frm = OpenJidou()
-        frm.dgvJidou.CurrentCell = frm.dgvJidou(3, 0)
+        frm.dgvJidou.CurrentCell = frm.dgvJidou(3, 1)
         frm.btnSakujo.PerformClick()
         Assert.Equal(0, Count("T_SEIKYUM_J_M", " AND HAN_NO = 0"))
         Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 1 AND ER_FLG = 0"))

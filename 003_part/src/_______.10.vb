@@ -704,7 +704,7 @@ Module マスタ児童情報
             dbAdapter.SelectCommand.Parameters.Add(New NpgsqlParameter("shikyuTaisyoDate", DbType.String)).Value = Left(iSHIKYUTAISYO_DATE, 4) & Mid(iSHIKYUTAISYO_DATE, 5, 2)
             dbAdapter.SelectCommand.Parameters.Add(New NpgsqlParameter("ninteishoNo", DbType.String)).Value = If(iNINTEISHO_NO, "")
             If iHAN_NO <> "" Then
-                dbAdapter.SelectCommand.Parameters.Add(New NpgsqlParameter("hanNo", DbType.String)).Value = iHAN_NO
+                dbAdapter.SelectCommand.Parameters.Add(New NpgsqlParameter("hanNo", NpgsqlTypes.NpgsqlDbType.Unknown)).Value = iHAN_NO
             End If
             dbAdapter.Fill(npgDataSet, "T_SEIKYUM_J_M")
 
