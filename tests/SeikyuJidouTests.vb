@@ -18,7 +18,6 @@ Public Class SeikyuJidouTests
     Private Const SHISETSU As String = "9999900091"   'テスト用施設番号
     Private Const JIDOU As String = "0000000099091"   'テスト用認定証番号
     Private Const YM As String = "202404"
-    Private Const NINTEI_2GOU As String = "２号認定" & "                                                  " & "2"
 
     ''' <summary>表示されたメッセージボックスの見出し</summary>
     Private ReadOnly lstCaption As New List(Of String)
@@ -120,8 +119,8 @@ Public Class SeikyuJidouTests
 
     ''' <summary>児童と、登録済みの版0の請求明細（公定価格・市助成・その他の各1コード）を作成する</summary>
     Private Sub SeedJidou()
-        Sql("INSERT INTO M_JIDOUJOHO (SISETSUJIDOU_MASTER_PK, SHISETSU_NO, NINTEISHO_NO, JIDOU_TEKIYOU_START, JIDOU_TEKIYOU_END, JIDOU_NAME, JIDOU_KANA_NAME, NINTEI_KBN, JIDOU_SEINEN_DATE, NYUSHO_DATE, SHIGAIJIDOU_FLG, SHOGAIJI_KBN, SHOGAIJIHOIKU_KBN) " &
-            "VALUES (999091, @S, @J, '202304', NULL, 'テスト　花子', 'ﾃｽﾄ ﾊﾅｺ', '2', '2020-05-01', '2023-04-01', '0', '0', '0')")
+        Sql("INSERT INTO M_JIDOUJOHO (SISETSUJIDOU_MASTER_PK, SHISETSU_NO, NINTEISHO_NO, JIDOU_TEKIYOU_START, JIDOU_TEKIYOU_END, JIDOU_NAME, JIDOU_KANA_NAME, NINTEI_KBN, JIDOU_SEINEN_DATE, NYUSHO_DATE, SHIGAIJIDOU_FLG, SHOGAIJI_KBN, SHOGAIJIHOIKU_KBN, HOIKUHITSUYORYO_KBN, RIYOUSHAFUTANGAKU, SHIKIJUN_HOIKURYO) " &
+            "VALUES (999091, @S, @J, '202304', NULL, 'テスト　花子', 'ﾃｽﾄ ﾊﾅｺ', '2', '2020-05-01', '2023-04-01', '0', '0', '0', '01', 20000, 20000)")
         Sql("INSERT INTO T_SEIKYUM_J_M (SEIKYUMEISAI_JIDOU_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, NINTEISHO_NO, RIREKI_NO, SEIKYU_SBT, JIDOU_NAME, JIDOU_SEINEN_DATE, NYUSHO_DATE, NINTEI_KBN, FUTAN_KBN, FUTAN_KBN_KUNI, HOSOKUKYUHU, HOIKUHITSUYORYO_KBN, CLASS_KBN, " &
             "M_FUTANGAKU_SHI, FUTAN_GAKU, FUTANGAKU_SHI, S_FUTAN_GAKU, KOUTEIKAKAKU_JIDOU, KYUHUGAKU_JIDOU, JYOSEIGAKU_JIDOU, SONOTAGAKU_JIDOU, SEIKYUGOUKEIGAKU_JIDOU, YOBI_02) " &
             "VALUES (NEXTVAL('t_seikyum_j_m_seikyumeisai_jidou_pk_seq'), @S, @YM, 0, @J, 1, '01', 'テスト　花子', '2020-05-01', '2023-04-01', '2', '01', '01', '0', '00', '03', " &
@@ -160,14 +159,6 @@ Public Class SeikyuJidouTests
         aryFormNm(intFormCnt) = strTag
         Return frm
     End Function
-
-    ''' <summary>利用実績の1か月分の行を作る（列16～19は開所・標準時間）</summary>
-    Private Sub AddRiyouRows(ByVal frm As Frm_Seikyu_Jidou)
-        For intDay As Integer = 1 To 30
-            Dim dtm As New Date(2024, 4, intDay)
-            frm.dgvRiyouZisseki.Rows.Add(intDay, WeekdayName(Weekday(dtm), False).Substring(0, 1), 0, 0, 0, 0, "", "", 0, "", "", "", "", "", "", 0, "07:00", "19:00", "07:00", "18:00")
-        Next
-    End Sub
 
     Private Shared Sub RaiseControlEvent(ByVal ctl As Control, ByVal strMethod As String)
         GetType(Control).GetMethod(strMethod, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ctl, {EventArgs.Empty})
@@ -209,11 +200,13 @@ Public Class SeikyuJidouTests
     <Fact>
     Public Sub 利用実績一括で選んだ曜日だけに時刻が入る()
         SeedJidou()
+        '利用実績のタブは追加請求にだけある
+        Sql("UPDATE T_SEIKYUM_J_M SET SEIKYU_SBT = '02' WHERE SHISETSU_NO = @S")
         Dim frm = NewJidou("請求（児童明細）情報修正")
-        frm.txtNinteiKb_Inf.Text = NINTEI_2GOU
-        frm.txtHoikuHitsuyoryo.Text = "標準時間" & Space(50) & "01"
-        frm.lblJidouMasterPk.Text = "999091"
-        AddRiyouRows(frm)
+        frm.lblSeikyuSbt.Text = "追加"
+        frm.lblSeikyuSbt.Tag = "02"
+        frm.Show()
+        frm.tabJidou.SelectedTab = frm.tapRiyouZisseki
         dicDialog(GetType(Frm_Dialog_Encho_Input)) = Sub(dlg)
                                                         Dim encho = DirectCast(dlg, Frm_Dialog_Encho_Input)
                                                         encho.chkRiyou_Mon.Checked = True
@@ -327,10 +320,10 @@ Public Class SeikyuJidouTests
     Private Sub SeedShisetsu()
         Sql("INSERT INTO T_SEIKYUM_S_M (SEIKYUMEISAI_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, RIREKI_NO, SEIKYU_SBT, JYOSEIGAKU_SISETSU, SONOTAGAKU_SISETSU, SEIKYUGOUKEIGAKU_SISETU) " &
             "VALUES (NEXTVAL('t_seikyum_s_m_seikyumeisai_pk_seq'), @S, @YM, 0, 1, '01', 6000, 1000, 7000)")
-        Sql("INSERT INTO T_SEIKYUM_SS_CODE (SEIKYUMEISAI_SHISETSUCD_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, RIREKI_NO, KYUHUSHUBETU, SEIKYUCD, TANKA, SURYO, KINGAKU, SHIKYUJISSEKI, SAGAKU) " &
-            "VALUES (NEXTVAL('t_seikyum_ss_code_seikyumeisai_shisetsucd_pk_seq'), @S, @YM, 0, 1, '08', '8700100', 6000, 1, 6000, 0, 6000)")
-        Sql("INSERT INTO T_SEIKYUM_SS_CODE (SEIKYUMEISAI_SHISETSUCD_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, RIREKI_NO, KYUHUSHUBETU, SEIKYUCD, TANKA, SURYO, KINGAKU, SHIKYUJISSEKI, SAGAKU) " &
-            "VALUES (NEXTVAL('t_seikyum_ss_code_seikyumeisai_shisetsucd_pk_seq'), @S, @YM, 0, 1, '08', '9170100', 0, 0, 1000, 0, 1000)")
+        Sql("INSERT INTO T_SEIKYUM_SS_CODE (SEIKYUMEISAI_SISETUCD_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, RIREKI_NO, KYUHUSYUBETU, SEIKYUCD, TANKA, SURYOU, KINGAKU, SHIKYUJISSEKI, SAGAKU) " &
+            "VALUES (NEXTVAL('t_seikyum_ss_code_seikyumeisai_sisetucd_pk_seq'), @S, @YM, 0, 1, '08', '8700100', 6000, 1, 6000, 0, 6000)")
+        Sql("INSERT INTO T_SEIKYUM_SS_CODE (SEIKYUMEISAI_SISETUCD_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, RIREKI_NO, KYUHUSYUBETU, SEIKYUCD, TANKA, SURYOU, KINGAKU, SHIKYUJISSEKI, SAGAKU) " &
+            "VALUES (NEXTVAL('t_seikyum_ss_code_seikyumeisai_sisetucd_pk_seq'), @S, @YM, 0, 1, '08', '9170100', 0, 0, 1000, 0, 1000)")
     End Sub
 
     <Fact>
@@ -371,6 +364,7 @@ Public Class SeikyuJidouTests
     Public Sub 物価高騰で給食費と光熱費の行が追加され再計算では上書きされる()
         Dim frm = NewShisetsu("請求（施設明細）情報参照", "2022年10月")
         frm.Show()
+        frm.tabShisetsu.SelectedTab = frm.tapSonota
         Assert.True(frm.btnHosei_Josei_Keisan.Visible)
         '修正中と同じ状態（物価高騰ボタンが押せる）にする
         frm.btnHosei_Josei_Keisan.Enabled = True

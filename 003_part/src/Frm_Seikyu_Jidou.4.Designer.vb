@@ -777,11 +777,11 @@ Partial Class Frm_Seikyu_Jidou
         '
         'tabJidou
         '
-        Me.tabJidou.Controls.Add(Me.tapGoukei)
-        Me.tabJidou.Controls.Add(Me.tapSonota)
-        Me.tabJidou.Controls.Add(Me.tapRiyouZisseki)
-        Me.tabJidou.Controls.Add(Me.tapJoseiMeisai)
         Me.tabJidou.Controls.Add(Me.tapKouteiKakaku)
+        Me.tabJidou.Controls.Add(Me.tapJoseiMeisai)
+        Me.tabJidou.Controls.Add(Me.tapRiyouZisseki)
+        Me.tabJidou.Controls.Add(Me.tapSonota)
+        Me.tabJidou.Controls.Add(Me.tapGoukei)
         Me.tabJidou.Dock = System.Windows.Forms.DockStyle.Fill
         Me.tabJidou.Font = New System.Drawing.Font("メイリオ", 11.0!)
         Me.tabJidou.ItemSize = New System.Drawing.Size(180, 30)
