@@ -76,7 +76,9 @@ Public Class Frm_Dialog_Update
     ''' <summary>
     ''' The ANSI entry point converts the section, key, value and path with the system code page.
     ''' </summary>
-    Public Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpSectionName As String, ByVal lpKeyName As String, ByVal lpdString As String, ByVal lpFileName As String) As UInteger
+    Public Function WritePrivateProfileString(ByVal lpSectionName As String, ByVal lpKeyName As String, ByVal lpdString As String, ByVal lpFileName As String) As UInteger
+        Return Win32Api.Kernel32.WritePrivateProfileString(lpSectionName, lpKeyName, lpdString, lpFileName)
+    End Function
 
     Private Sub Frm_Dialog_Update_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' btnBack is the only way to close this dialog.

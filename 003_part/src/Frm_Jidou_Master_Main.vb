@@ -32,8 +32,8 @@ Partial Public Class Frm_Jidou_Master_Main
     ''' HandleRef keeps the managed control alive until the native SendMessage call returns, so the
     ''' window handle cannot be released while the message is being handled.
     ''' </summary>
-    <System.Runtime.InteropServices.DllImport("user32.dll", EntryPoint:="SendMessage")>
     Private Shared Function SendMessage(ByVal hWnd As System.Runtime.InteropServices.HandleRef, ByVal msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
+        Return Win32Api.User32.SendMessage(hWnd, msg, wParam, lParam)
     End Function
     '//2019/05/08 個別 初期表示時にフォーカス変更が発生し入力中の値がクリアされる問題を修正 End
 

@@ -909,8 +909,7 @@ Partial Module Module1
     ''' <param name="lpFileName"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Friend Declare Auto Function GetPrivateProfileString Lib "kernel32" _
-                        Alias "GetPrivateProfileString" _
+    Friend Function GetPrivateProfileString _
                         (ByVal lpSectionName As String, _
                         ByVal lpKeyName As String, _
                         ByVal lpDefault As String, _
@@ -918,6 +917,8 @@ Partial Module Module1
                         ByVal nSize As UInt32, _
                         ByVal lpFileName As String) _
                         As UInt32
+        Return Win32Api.Kernel32.GetPrivateProfileString(lpSectionName, lpKeyName, lpDefault, lpReturnedString, nSize, lpFileName)
+    End Function
 
 #End Region
 
