@@ -2760,7 +2760,7 @@ Partial Public Class Frm_CSV_Output
                     Using zip As New ZipFile
                         zip.CompressionLevel = Ionic.Zlib.CompressionLevel.BestCompression '--　圧縮レベル hightest
                         ' Code page 932 is the Shift-JIS code page, the same encoding as the CSV.
-                        zip.AlternateEncoding = Text.Encoding.GetEncoding(932)
+                        zip.AlternateEncoding = System.Text.Encoding.GetEncoding(932)
                         ' An empty folder name stores the file at the archive root, without its
                         ' disk path.
                         zip.AddFile(strPath & strCsvFileNm, "")
