@@ -395,7 +395,7 @@ Partial Public Class Frm_Jidou_Master_Main
         ' Only the last character of the item text counts. Ending "0" resets both pickers to
         ' today, unchecks the end picker and locks both. Ending "1" unlocks them. Any other ending
         ' leaves them as they are.
-        str_buf = Right(cmbHosokuKyuhu.Text, 1)
+        str_buf = Strings.Right(cmbHosokuKyuhu.Text, 1)
 
         Select Case str_buf
 
@@ -717,6 +717,21 @@ Partial Public Class Frm_Jidou_Master_Main
     End Sub
     Private Sub Button1_Click(sender As Object, e As EventArgs)
         Call Control_Location()
+    End Sub
+
+    ''' <summary>
+    ''' 障害認定区分・障害児保育加算区分：選択が無い時は先頭の区分にする
+    ''' </summary>
+    Private Sub cboShogaininteiKbn_Leave(sender As Object, e As EventArgs) Handles cboShogaininteiKbn.Leave
+        If cboShogaininteiKbn.SelectedIndex = -1 AndAlso cboShogaininteiKbn.Items.Count > 0 Then
+            cboShogaininteiKbn.SelectedIndex = 0
+        End If
+    End Sub
+
+    Private Sub cboShogaijihoikuKbn_Leave(sender As Object, e As EventArgs) Handles cboShogaijihoikuKbn.Leave
+        If cboShogaijihoikuKbn.SelectedIndex = -1 AndAlso cboShogaijihoikuKbn.Items.Count > 0 Then
+            cboShogaijihoikuKbn.SelectedIndex = 0
+        End If
     End Sub
 
 End Class
