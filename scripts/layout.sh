@@ -1,6 +1,6 @@
 #!/bin/bash
 # 作業フォルダ out/請求ソフト とその周りのフォルダを、プログラムが参照する形に並べる（何度実行してもよい）
-#   ..\X\ で参照するもの: out/UPDATE/VerSys.ini, log, CSV, EXCEL, FZCLIENT, 賃金改善計画 ほか
+#   ..\X\ で参照するもの: out/UPDATE/VerSys.ini, log, CSV, EXCEL（テンプレートはビルドがコピー）, FZCLIENT, 賃金改善計画 ほか
 #   Module1.CurrentDir を前に付けるもの（Mono では CurrentDir が空になり作業フォルダ内になる）:
 #   pgsql\bin\, LOG\, 賃金改善計画\ ほか。Mono 6.8 の MONO_IOMAP は「.」「..」を含まない
 #   バックスラッシュのパスを File.Exists・Directory.GetFiles・Process.Start(UseShellExecute=False)
@@ -21,9 +21,6 @@ if [ ! -f "$OUT/UPDATE/VerSys.ini" ]; then
   set -- ${ver:-1.0 1.0.0}
   printf '[Version]\r\nSoftVersion=%s\r\nMasterVersion=%s\r\n' "$2" "$1" > "$OUT/UPDATE/VerSys.ini"
 fi
-
-# 帳票テンプレート
-[ -d "$ROOT/003_part/EXCEL" ] && cp -u "$ROOT"/003_part/EXCEL/* "$OUT/EXCEL/" 2>/dev/null || true
 
 cd "$W"
 # PostgreSQL のコマンド（strDbBinPath = "pgsql\bin\"、削除時の保存は C:\Program Files (x86)\...）
