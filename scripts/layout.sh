@@ -23,14 +23,17 @@ if [ ! -f "$OUT/UPDATE/VerSys.ini" ]; then
 fi
 
 cd "$W"
-# PostgreSQL のコマンド（strDbBinPath = "pgsql\bin\"、削除時の保存は C:\Program Files (x86)\...）
+# PostgreSQL のコマンド（strDbBinPath = "pgsql\bin\"、削除時の保存は C:\Program Files (x86)\...）。
+# 引数のファイル名（"LOG\DB_DMP_FILE.dmp" など）の \ を / にして、この機械の pg_dump / pg_restore を呼ぶ。
 mkdir -p pgsql/bin
 for c in pg_dump pg_restore; do
-  lnk "$PGBIN/$c" "pgsql/bin/$c"
-  lnk "$PGBIN/$c" "pgsql\\bin\\$c"
+  rm -f "pgsql/bin/$c"
+  printf '#!/bin/bash\na=()\nfor x in "$@"; do a+=("${x//\\\\//}"); done\nexec %s "${a[@]}"\n' "$PGBIN/$c" > "pgsql/bin/$c"
+  chmod +x "pgsql/bin/$c"
+  lnk "pgsql/bin/$c" "pgsql\\bin\\$c"
 done
-lnk "$PGBIN/pg_dump" 'C:\Program Files (x86)\PostgreSQL\9.3\bin\pg_dump'
-lnk "$PGBIN/pg_dump" 'C:\Program Files\PostgreSQL\9.3\bin\pg_dump'
+lnk pgsql/bin/pg_dump 'C:\Program Files (x86)\PostgreSQL\9.3\bin\pg_dump'
+lnk pgsql/bin/pg_dump 'C:\Program Files\PostgreSQL\9.3\bin\pg_dump'
 # LOG\ : pg_dump と DotNetZip はこの名前のファイルを作業フォルダに作るので、LOG\ は作業フォルダ自身
 lnk ../log LOG
 lnk . 'LOG\'
