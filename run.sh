@@ -12,7 +12,7 @@ if [ ! -f "$EXE" ] || [ -n "$(find 00*_* stubs Directory.Build.props -newer "$EX
 fi
 scripts/layout.sh
 [ -f "$EXE" ] || { echo "run.sh: $EXE is not built yet"; exit 1; }
-export MONO_IOMAP=all PGHOST=localhost PATH="$ROOT/out/請求ソフト:$PATH"
+export LANG=ja_JP.UTF-8 MONO_IOMAP=all PGHOST=localhost PATH="$ROOT/out/請求ソフト:$PATH"
 if [ -z "$DISPLAY" ]; then
   n=${SEIKYU_DISPLAY:-90}
   while [ -e /tmp/.X11-unix/X$n ] || [ -e /tmp/.X$n-lock ]; do n=$((n + 1)); done

@@ -7,7 +7,7 @@ cd "$ROOT"
 scripts/db.sh
 dotnet build Seikyu.sln -nologo -v q
 scripts/layout.sh
-export MONO_IOMAP=all PGHOST=localhost PATH="$ROOT/out/請求ソフト:$PATH"
+export LANG=ja_JP.UTF-8 MONO_IOMAP=all PGHOST=localhost PATH="$ROOT/out/請求ソフト:$PATH"
 if [ -z "$DISPLAY" ]; then
   n=90
   while [ -e /tmp/.X11-unix/X$n ] || [ -e /tmp/.X$n-lock ]; do n=$((n + 1)); done
