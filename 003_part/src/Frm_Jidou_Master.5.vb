@@ -564,7 +564,7 @@ Partial Public Class Frm_Jidou_Master
         '更新処理
         '========================================================================================
         '退所日がセットされている場合、警告のメッセージを表示する。
-        If Not IsDBNull(dgvJidou_Master.CurrentRow.Cells(TAISHO_DATE).Value) Then
+        If dgvJidou_Master.CurrentRow.Cells(TAISHO_DATE).Value <> "" Then
             ' The warning appears before the delete is confirmed, because that record's exit date
             ' is cleared afterwards.
             MsgBox("同一入退所履歴の退所日はクリアされます。", MsgBoxStyle.Information, "情報")
@@ -587,7 +587,7 @@ Partial Public Class Frm_Jidou_Master
             '退所日がセットされている場合
 
             '退所日クリア処理
-            If Not IsDBNull(dgvJidou_Master.CurrentRow.Cells(TAISHO_DATE).Value) Then
+            If dgvJidou_Master.CurrentRow.Cells(TAISHO_DATE).Value <> "" Then
 
                 sbSQL = New StringBuilder()
                 sbSQL.Append("UPDATE ")
@@ -777,10 +777,10 @@ Partial Public Class Frm_Jidou_Master
 
     End Sub
 
-    Private Sub JidouSyusei()
+    Private Sub JidouSyusei(Optional ByVal strFormNm As String = "児童情報修正")
         '********************************************************************************
         '機能     ：児童登録マスタ更新処理
-        '引数     ：なし
+        '引数     ：String     strFormNm     [IN] 画面名（修正／参照／複写／履歴追加）
         '返り値   ：なし
         '********************************************************************************
 
@@ -798,7 +798,7 @@ Partial Public Class Frm_Jidou_Master
         'フォームカウントアップ
         intFormCnt = intFormCnt + 1
         'フォーム名を配列にセット
-        aryFormNm(intFormCnt) = "児童情報修正"
+        aryFormNm(intFormCnt) = strFormNm
         'フォーム位置を取得
         intLocationX = Me.Location.X
         intLocationY = Me.Location.Y
@@ -826,6 +826,124 @@ Partial Public Class Frm_Jidou_Master
         End If
 
         intBackBtnFlg = 0
+
+    End Sub
+
+    Private Sub btnSansho_Click(sender As Object, e As EventArgs) Handles btnSansho.Click
+        '参照ボタン押下処理
+        shtMasterFlg = 1
+        Call JidouSyusei("児童情報参照")
+    End Sub
+
+    Private Sub btnFukusha_Click(sender As Object, e As EventArgs) Handles btnFukusha.Click
+        '複写ボタン押下処理
+        Call JidouSyusei("児童情報複写")
+    End Sub
+
+    Private Sub btnRireki_Click(sender As Object, e As EventArgs) Handles btnRireki.Click
+        '履歴追加ボタン押下処理（退所済の履歴からは再入所、それ以外は継続の履歴を追加する）
+        intRirekiTsuikaFlg = IIf(dgvJidou_Master.CurrentRow.Cells(TAISHO_DATE).Value.ToString = "", 0, 1)
+        Call JidouSyusei("児童情報履歴追加")
+    End Sub
+
+    Private Sub btnTaisho_Click(sender As Object, e As EventArgs) Handles btnTaisho.Click
+        '退所ボタン押下処理（チェックした児童に退所日を一括で設定する）
+
+        Dim frmTaisho As New Frm_Dialog_Taisho
+
+        intFormCnt = intFormCnt + 1
+        aryFormNm(intFormCnt) = "一括退所"
+        strDialogTitle = "一括退所"
+
+        If frmTaisho.ShowDialog(Me) <> DialogResult.OK Then
+            Exit Sub
+        End If
+
+        Call Data_Koushin_Start()
+
+        For Each row As DataGridViewRow In dgvJidou_Master.Rows
+            If row.Cells(TAISHO).Value = True Then
+                '同一入退所履歴の全ての履歴に退所日を、最新の履歴の適用期間(終了)に退所月を設定する
+                Dim cmd As New NpgsqlCommand("UPDATE M_JIDOUJOHO AS A SET TAISHO_DATE = @TAISHO_DATE, " &
+                                             "JIDOU_TEKIYOU_END = CASE WHEN JIDOU_TEKIYOU_START = (SELECT MAX(JIDOU_TEKIYOU_START) FROM M_JIDOUJOHO " &
+                                             "WHERE SHISETSU_NO = A.SHISETSU_NO AND NINTEISHO_NO = A.NINTEISHO_NO AND NYUSHO_DATE = A.NYUSHO_DATE) " &
+                                             "THEN @TEKIYOU_END ELSE JIDOU_TEKIYOU_END END " &
+                                             "WHERE SHISETSU_NO = @SHISETSU_NO AND NINTEISHO_NO = @NINTEISHO_NO AND NYUSHO_DATE = @NYUSHO_DATE", ncnConn_Koushin)
+                cmd.Parameters.AddWithValue("@TAISHO_DATE", frmTaisho.dtpTaishoYMD.Value.Date)
+                cmd.Parameters.AddWithValue("@TEKIYOU_END", frmTaisho.dtpTaishoYMD.Value.ToString("yyyyMM"))
+                cmd.Parameters.AddWithValue("@SHISETSU_NO", txtShisetsuCd.Text)
+                cmd.Parameters.AddWithValue("@NINTEISHO_NO", row.Cells(NINTEISHO_NO).Value.ToString)
+                cmd.Parameters.AddWithValue("@NYUSHO_DATE", row.Cells(NYUSHO_DATE).Value)
+                If Data_Koushin(cmd) = False Then
+                    Exit Sub
+                End If
+            End If
+        Next
+
+        Call Data_Koushin_End()
+        LogClass.OutDebugLog(strUser_Id & " 【一括退所】　", "")
+        MessageBox.Show("登録が完了しました。", "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
+
+        btnJidouKensaku.PerformClick()
+
+    End Sub
+
+    Private Sub btnZenSentaku_Click(sender As Object, e As EventArgs) Handles btnZenSentaku.Click
+        '全選択ボタン押下処理
+
+        Dim i As Integer
+
+        If btnZenSentaku.Text = "全選択" Then
+
+            '年度指定がある場合は、一括退所の対象となる児童を検索し直してから全て選択する
+            If intTaishoBtnFlg = 1 Then
+                flgIkkatsuTaisho = True
+                btnJidouKensaku.PerformClick()
+                flgIkkatsuTaisho = False
+            End If
+
+            For i = 0 To dgvJidou_Master.RowCount - 1
+                dgvJidou_Master.Item(TAISHO, i).Value = True
+            Next
+
+            btnZenSentaku.Text = "全解除"
+
+        ElseIf btnZenSentaku.Text = "全解除" Then
+
+            For i = 0 To dgvJidou_Master.RowCount - 1
+                dgvJidou_Master.Item(TAISHO, i).Value = False
+            Next
+
+            btnZenSentaku.Text = "全選択"
+        End If
+
+    End Sub
+
+    Private Sub txtInPut_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtJidouCd.KeyPress, txtNendoShitei.KeyPress
+
+        '数値(0～9)と「BackSpace」以外の時は、イベントをキャンセルする
+        If e.KeyChar < "0"c OrElse "9"c < e.KeyChar Then
+            If e.KeyChar <> ControlChars.Back Then
+                e.Handled = True
+            End If
+        End If
+
+    End Sub
+
+    Private Sub txtJidouCd_Validated(sender As Object, e As EventArgs) Handles txtJidouCd.Validated
+
+        If txtJidouCd.Text <> "" Then
+            '認定証番号が13桁でなかったら左側を0で補う
+            txtJidouCd.Text = txtJidouCd.Text.PadLeft(13, "0"c)
+        End If
+
+    End Sub
+
+    Private Sub txtBox_SingleQuatation(sender As Object, e As KeyPressEventArgs) Handles txtShisetsuCd.KeyPress, txtShisetsuNm.KeyPress, txtShisetsuKb.KeyPress, txtJidouCd.KeyPress, txtJidouShiNm.KeyPress, txtJidouMeiNm.KeyPress
+
+        If e.KeyChar = "'" Or e.KeyChar = "’" Then
+            e.Handled = True
+        End If
 
     End Sub
 

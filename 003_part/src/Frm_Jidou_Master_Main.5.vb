@@ -734,4 +734,8 @@ Partial Public Class Frm_Jidou_Master_Main
         End If
     End Sub
 
+    Private Sub dtp_ValueChanged(sender As Object, e As EventArgs) Handles dtpHosokuYMD_Kaishi.ValueChanged, dtpHosokuYMD_Syuryo.ValueChanged, dtpNinteiYMD_Kaishi.ValueChanged, dtpNinteiYMD_Syuryo.ValueChanged, dtpNyushoYMD.ValueChanged, dtpTaishoYMD.ValueChanged
+        SetTooltip(sender, ToolTip1)
+    End Sub
+
 End Class

@@ -991,8 +991,12 @@ Partial Module Module1
     Friend Sub SetTooltip(ByVal sender As Object, ByVal toolTip As ToolTip)
         Dim ci As New System.Globalization.CultureInfo("ja-JP")
         ci.DateTimeFormat.Calendar = New System.Globalization.JapaneseCalendar()
-        Dim dtp As DateTimePicker = CType(sender, DateTimePicker)
-        toolTip.SetToolTip(dtp, dtp.Value.ToString("ggy年M月d日", ci))
+        If TypeOf sender Is DateTimePicker Then
+            toolTip.SetToolTip(sender, CType(sender, DateTimePicker).Value.ToString("ggy年M月d日", ci))
+        Else
+            '年度（西暦）の入力欄は和暦の年度
+            toolTip.SetToolTip(sender, New Date(CInt(sender.Text), 4, 1).ToString("ggy年度", ci))
+        End If
     End Sub
 
 #End Region
