@@ -440,7 +440,12 @@ Partial Public Class Frm_Jidou_Master_Main
             cmd.Parameters.AddWithValue("@SHISETSU_NO", ndrShisetsuData("SHISETSU_NO").ToString)
             cmd.Parameters.AddWithValue("@NINTEISHO_NO", strNinteisho_No_Taihi)
             con.Open()
-            Return Date.ParseExact(cmd.ExecuteScalar().ToString, "yyyyMM", Nothing)
+            Dim strSaishin As String = cmd.ExecuteScalar().ToString
+            '登録時など、履歴が無い場合は日付なし
+            If strSaishin = "" Then
+                Return Nothing
+            End If
+            Return Date.ParseExact(strSaishin, "yyyyMM", Nothing)
         End Using
     End Function
 
