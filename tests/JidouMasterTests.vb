@@ -1,0 +1,140 @@
+Imports System.Globalization
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Npgsql
+Imports Xunit
+Imports 請求ソフト
+
+''' <summary>
+''' 児童情報（Frm_Jidou_Master と Frm_Jidou_Master_Main）のテスト。画面を表示してボタンを押し、
+''' M_JIDOUJOHO を確認する。共有DB（localhost:5434）のテスト用施設 SHISETSU のデータだけを作成・削除する。
+''' </summary>
+<Collection("請求ソフト")>
+Public Class JidouMasterTests
+    Implements IDisposable
+
+    Private Const SHISETSU As String = "9999900066"   'テスト用施設番号
+    Private Const JIDOU As String = "0000000066001"   'テスト用認定証番号
+    Private Const JIDOU2 As String = "0000000066002"
+
+    ''' <summary>表示されたメッセージボックスの本文</summary>
+    Private ReadOnly lstMessage As New List(Of String)
+    ''' <summary>メッセージボックスで押すボタン（Yes/No）</summary>
+    Private strAnswer As String = "Yes"
+    ''' <summary>モーダル画面が開いた時の操作</summary>
+    Private ReadOnly dicDialog As New Dictionary(Of Type, Action(Of Form))
+    Private WithEvents tmrAuto As New System.Windows.Forms.Timer With {.Interval = 100}
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("ja-JP")
+        Thread.CurrentThread.CurrentUICulture = CultureInfo.GetCultureInfo("ja-JP")
+        If Environment.GetEnvironmentVariable("CHILD_DB") <> "" Then DBCONNECTION = DBCONNECTION.Replace("SEIKYU_SOLNERA", Environment.GetEnvironmentVariable("CHILD_DB"))
+        strUser_Id = "T066" : strUser_Name = "テスト"
+        For Each strTable As String In {"M_JIDOUJOHO", "T_PRE_ENCHOUTIME", "M_SHISETSUJOHO"}
+            Sql("DELETE FROM " & strTable & " WHERE SHISETSU_NO = @S")
+        Next
+        Sql("INSERT INTO M_SHISETSUJOHO (SHISETSU_NO, SHISETSU_NAME, SHISETSU_SBT, SHISETSU_TYPE, SHISETSU_TEKIYOU_START, SHISETSU_TEKIYOU_END) VALUES (@S, 'テスト幼稚園', '01', '01', '201504', NULL)")
+        ncnShisetsuConn = New NpgsqlConnection(DBCONNECTION)
+        ncnShisetsuConn.Open()
+        ShisetsuInf("WHERE SHISETSU_NO = '" & SHISETSU & "'")
+        intShisetsuCount = 1
+        intFormCnt = 2
+        aryFormNm(1) = MENU_NM
+        aryFormNm(2) = JIDOU_MASTER_NM
+        shtMasterFlg = 0
+        intBackBtnFlg = 0
+        tmrAuto.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        tmrAuto.Stop()
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
+            frm.Close()
+        Next
+        ndrShisetsuData.Close()
+        ncnShisetsuConn.Close()
+    End Sub
+
+    ''' <summary>メッセージボックスに答え、登録されたモーダル画面を操作する</summary>
+    Private Sub tmrAuto_Tick(sender As Object, e As EventArgs) Handles tmrAuto.Tick
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
+            If frm.GetType.Name = "MessageBoxForm" Then
+                lstMessage.Add(String.Join(" ", frm.Controls.Cast(Of Control).Select(Function(c) c.Text)) & frm.Text)
+                Dim btns = frm.Controls.OfType(Of Button).ToList
+                Dim btn = If(btns.FirstOrDefault(Function(b) b.Text = strAnswer), btns.First)
+                btn.PerformClick()
+            ElseIf dicDialog.ContainsKey(frm.GetType) AndAlso frm.Visible Then
+                Dim act = dicDialog(frm.GetType)
+                dicDialog.Remove(frm.GetType)
+                act(frm)
+            End If
+        Next
+    End Sub
+
+    Private Function Sql(ByVal strSql As String, ParamArray prm As Object()) As Object
+        Using cn As New NpgsqlConnection(DBCONNECTION), cmd As New NpgsqlCommand(strSql, cn)
+            cmd.Parameters.AddWithValue("@S", SHISETSU)
+            For i As Integer = 0 To prm.Length - 1
+                cmd.Parameters.AddWithValue("@P" & i, prm(i))
+            Next
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>児童の履歴を１件作成する（2021年生まれ、2号標準）</summary>
+    Private Sub SeedJidou(ByVal strNinteisho As String, ByVal strStart As String, ByVal strEnd As Object, ByVal dtmNyusho As Date, Optional ByVal dtmTaisho As Object = Nothing)
+        Sql("INSERT INTO M_JIDOUJOHO (SHISETSU_NO, JIDOU_TEKIYOU_START, JIDOU_TEKIYOU_END, JIDOU_NAME, JIDOU_KANA_NAME, JIDOU_SEINEN_DATE, SHIGAIJIDOU_FLG, NINTEISHO_NO, NINTEIYUKOU_START, " &
+            "NINTEI_KBN, HOIKUHITSUYORYO_KBN, SHIKIJUN_HOIKURYO, RIYOUSHAFUTANGAKU, HOSOKUKYUHU, NYUSHO_DATE, TAISHO_DATE, ENCHOU_RIYOU_KBN, SHOGAIJI_KBN, SHOGAININTEI_KBN, SHOGAIJIHOIKU_KBN, TOKUREI_GAITOU_JIYU, YOBI_07) " &
+            "VALUES (@S, @P0, @P1, 'テスト　太郎', 'ﾃｽﾄ ﾀﾛｳ', '2021-06-01', '0', @P2, @P3, '2', '02', 0, 0, '0', @P3, @P4, '0', '0', '0', '0', '00', '0')",
+            strStart, If(strEnd, DBNull.Value), strNinteisho, dtmNyusho, If(dtmTaisho, DBNull.Value))
+    End Sub
+
+    ''' <summary>児童の履歴（適用期間（開始）,適用期間（終了）,退所日）を開始順に</summary>
+    Private Function Rireki(ByVal strNinteisho As String) As List(Of String)
+        Dim lst As New List(Of String)
+        Using cn As New NpgsqlConnection(DBCONNECTION), cmd As New NpgsqlCommand("SELECT JIDOU_TEKIYOU_START || ',' || COALESCE(JIDOU_TEKIYOU_END, '') || ',' || COALESCE(TO_CHAR(TAISHO_DATE, 'YYYY-MM-DD'), '') FROM M_JIDOUJOHO WHERE SHISETSU_NO = @S AND NINTEISHO_NO = @N ORDER BY JIDOU_TEKIYOU_START", cn)
+            cmd.Parameters.AddWithValue("@S", SHISETSU)
+            cmd.Parameters.AddWithValue("@N", strNinteisho)
+            cn.Open()
+            Using dr = cmd.ExecuteReader()
+                While dr.Read()
+                    lst.Add(dr.GetString(0))
+                End While
+            End Using
+        End Using
+        Return lst
+    End Function
+
+    ''' <summary>児童情報検索画面を開く（表示時に検索される）</summary>
+    Private Function OpenMaster() As Frm_Jidou_Master
+        Dim frm As New Frm_Jidou_Master
+        frm.Show()
+        Return frm
+    End Function
+
+    ''' <summary>一覧で認定証番号・適用期間（開始）の行を選ぶ</summary>
+    Private Sub SelectRow(ByVal frm As Frm_Jidou_Master, ByVal strNinteisho As String, ByVal strStart As String)
+        For Each row As DataGridViewRow In frm.dgvJidou_Master.Rows
+            If row.Cells(22).Value.ToString = strNinteisho AndAlso row.Cells(12).Value.ToString = Mid(strStart, 1, 4) & "年" & Mid(strStart, 5, 2) & "月" Then
+                frm.dgvJidou_Master.CurrentCell = row.Cells(3)
+                Exit Sub
+            End If
+        Next
+        Throw New Exception("行がありません：" & strNinteisho & " " & strStart)
+    End Sub
+
+    <Fact>
+    Public Sub 検索で退所していない児童が一覧に出る()
+        SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
+        SeedJidou(JIDOU2, "202404", "202503", #4/1/2024#, #3/31/2025#)
+
+        Dim frm = OpenMaster()
+
+        Assert.Equal({JIDOU}, frm.dgvJidou_Master.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(22).Value.ToString).ToArray)
+        Assert.Equal("テスト　太郎", frm.dgvJidou_Master.Rows(0).Cells(3).Value)
+        Assert.True(frm.btnSyusei.Enabled)
+    End Sub
+
+End Class
