@@ -1450,7 +1450,9 @@ CREATE TABLE t_pre_enchoutime (
     ninteisho_no text,
     taisyo_date text,
     enchouriyou_time_asa numeric,
-    enchouriyou_time_yu numeric
+    enchouriyou_time_yu numeric,
+    short_enchou_time_asa numeric,
+    short_enchou_time_yu numeric
 );
 
 CREATE TABLE wk_print (
