@@ -67,7 +67,8 @@ Public Class JidouMasterTests
             ElseIf dicDialog.ContainsKey(frm.GetType) AndAlso frm.Visible Then
                 Dim act = dicDialog(frm.GetType)
                 dicDialog.Remove(frm.GetType)
-                act(frm)
+                '操作で開くメッセージボックスにも答えられるよう、タイマーの外で操作する
+                frm.BeginInvoke(act, frm)
             End If
         Next
     End Sub
@@ -135,6 +136,33 @@ Public Class JidouMasterTests
         Assert.Equal({JIDOU}, frm.dgvJidou_Master.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(22).Value.ToString).ToArray)
         Assert.Equal("テスト　太郎", frm.dgvJidou_Master.Rows(0).Cells(3).Value)
         Assert.True(frm.btnSyusei.Enabled)
+    End Sub
+
+    ''' <summary>児童情報登録の画面で、必須項目を入れる（2号・保育標準時間、2024年4月入所）</summary>
+    Private Sub InputJidou(ByVal dlg As Frm_Jidou_Master_Main, ByVal strNinteisho As String)
+        dlg.txtJidouShi.Text = "登録" : dlg.txtJidouMei.Text = "花子"
+        dlg.txtJidouShi_Kana.Text = "ﾄｳﾛｸ" : dlg.txtJidouMei_Kana.Text = "ﾊﾅｺ"
+        dlg.dtpJidouSeinenYMD.Value = #6/1/2021#
+        dlg.txtJidouCd.Text = strNinteisho
+        dlg.cmbNinteiKb.SelectedIndex = 1
+        dlg.cboHoikuHituyoRyo.SelectedIndex = dlg.cboHoikuHituyoRyo.FindString("保育標準時間")
+        dlg.cboGenmenKb.SelectedIndex = 0
+        dlg.dtpNyushoYMD.Value = #4/1/2024#
+        dlg.dtpTekiyouYMD_Kaishi.Value = #4/1/2024#
+    End Sub
+
+    <Fact>
+    Public Sub 新規登録で児童が登録される()
+        Dim frm = OpenMaster()
+        dicDialog(GetType(Frm_Jidou_Master_Main)) = Sub(dlg)
+                                                        InputJidou(dlg, JIDOU)
+                                                        CType(dlg, Frm_Jidou_Master_Main).btnExec.PerformClick()
+                                                    End Sub
+        frm.btnShinki.PerformClick()
+
+        Assert.Equal({"202404,,"}, Rireki(JIDOU))
+        Assert.Equal("登録　花子/ﾄｳﾛｸ ﾊﾅｺ/2/02", Sql("SELECT JIDOU_NAME || '/' || JIDOU_KANA_NAME || '/' || NINTEI_KBN || '/' || HOIKUHITSUYORYO_KBN FROM M_JIDOUJOHO WHERE SHISETSU_NO = @S"))
+        Assert.Equal(1, frm.dgvJidou_Master.RowCount)
     End Sub
 
 End Class
