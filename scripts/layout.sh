@@ -23,17 +23,15 @@ if [ ! -f "$OUT/UPDATE/VerSys.ini" ]; then
 fi
 
 cd "$W"
-# PostgreSQL のコマンド（strDbBinPath = "pgsql\bin\"、削除時の保存は C:\Program Files (x86)\...）
+# PostgreSQL のコマンド（strDbBinPath = "pgsql/bin/"、削除時の保存は C:\Program Files (x86)\...）
 mkdir -p pgsql/bin
 for c in pg_dump pg_restore; do
   lnk "$PGBIN/$c" "pgsql/bin/$c"
-  lnk "$PGBIN/$c" "pgsql\\bin\\$c"
 done
 lnk "$PGBIN/pg_dump" 'C:\Program Files (x86)\PostgreSQL\9.3\bin\pg_dump'
 lnk "$PGBIN/pg_dump" 'C:\Program Files\PostgreSQL\9.3\bin\pg_dump'
-# LOG\ : pg_dump と DotNetZip はこの名前のファイルを作業フォルダに作るので、LOG\ は作業フォルダ自身
+# LOG/ : 自動バックアップ・削除時の保存の置き場
 lnk ../log LOG
-lnk . 'LOG\'
 # 賃金改善・処遇臨時特例のフォルダは ..\X\ と同じもの
 for d in 賃金改善計画 賃金改善実績報告 処遇臨時特例実績報告; do
   lnk "../$d" "$d"

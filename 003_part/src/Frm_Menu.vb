@@ -319,7 +319,7 @@ Public Class Frm_Menu
 
             If sfdSaveFileDialog.ShowDialog() = DialogResult.OK Then
 
-                strFilePath = """" & sfdSaveFileDialog.FileName.Substring(0, InStrRev(sfdSaveFileDialog.FileName, "\", , CompareMethod.Text)) &
+                strFilePath = """" & sfdSaveFileDialog.FileName.Substring(0, InStrRev(sfdSaveFileDialog.FileName, "/", , CompareMethod.Text)) &
                         "DB_DMP_FILE.dmp" & """"
 
                 intFormCnt = intFormCnt + 1
@@ -397,7 +397,7 @@ Public Class Frm_Menu
                         Exit Sub
                     End If
 
-                    strFilePath = """" & ofdOpenFileDialog.FileName.Substring(0, InStrRev(ofdOpenFileDialog.FileName, "\", , CompareMethod.Text)) &
+                    strFilePath = """" & ofdOpenFileDialog.FileName.Substring(0, InStrRev(ofdOpenFileDialog.FileName, "/", , CompareMethod.Text)) &
                             "DB_DMP_FILE.dmp" & """"
 
                     'パスワード取得後、DBの復元を開始する
@@ -625,7 +625,7 @@ Public Class Frm_Menu
                 If strAutoBackUp = "1" Then
 
                     Dim filterPath As String = Mid(strFilePath, 2, strFilePath.Length - 2)                   'ファイルパス
-                    Dim filterPath_temp As String = ofdOpenFileDialog.FileName.Substring(0, InStrRev(ofdOpenFileDialog.FileName, "\", , CompareMethod.Text)) & "DB_DMP_FILE_temp.dmp"  'ファイルパス
+                    Dim filterPath_temp As String = ofdOpenFileDialog.FileName.Substring(0, InStrRev(ofdOpenFileDialog.FileName, "/", , CompareMethod.Text)) & "DB_DMP_FILE_temp.dmp"  'ファイルパス
 
                     File.Delete(filterPath_temp)
                     File.Move(filterPath, filterPath_temp)
@@ -654,9 +654,9 @@ Public Class Frm_Menu
                         psiProcessStartInfo.UseShellExecute = False
                         psiProcessStartInfo.CreateNoWindow = True
 
-                        Dim stBackUpFilePath As String = """" & System.IO.Directory.GetCurrentDirectory().Substring(0, InStrRev(System.IO.Directory.GetCurrentDirectory(), "\", , CType(2, CompareMethod))) & "LOG\DB_DMP_FILE.dmp" & """"
+                        Dim stBackUpFilePath As String = """" & System.IO.Directory.GetCurrentDirectory().Substring(0, InStrRev(System.IO.Directory.GetCurrentDirectory(), "\", , CType(2, CompareMethod))) & "LOG/DB_DMP_FILE.dmp" & """"
 
-                        Dim stBackUpFileBasePath As String = System.IO.Directory.GetCurrentDirectory().Substring(0, InStrRev(System.IO.Directory.GetCurrentDirectory(), "\", , CType(2, CompareMethod))) & "LOG\"
+                        Dim stBackUpFileBasePath As String = System.IO.Directory.GetCurrentDirectory().Substring(0, InStrRev(System.IO.Directory.GetCurrentDirectory(), "\", , CType(2, CompareMethod))) & "LOG/"
 
                         ' PostgreSQLデータベースの保存
                         If PortNo <> "" Then
@@ -838,7 +838,7 @@ Public Class Frm_Menu
     ' 引数：strZipPath　圧縮ファイルの保存先パス
     '********************************************************************************************
     Private Sub ZipFile_Create(ByVal strZipPath As String)
-        Dim filterPath As String = Mid(strZipPath, 1, strZipPath.LastIndexOf("\")) & "\DB_DMP_FILE.dmp"
+        Dim filterPath As String = Mid(strZipPath, 1, strZipPath.LastIndexOf("/")) & "/DB_DMP_FILE.dmp"
 
         Try
             Using zip As ZipFile = New ZipFile()
@@ -880,7 +880,7 @@ Public Class Frm_Menu
     Private Function ZipFile_UnZip(ByVal strZipPath As String) As Integer
 
         Dim extOptions As ReadOptions = New ReadOptions()
-        Dim extractDir As String = Mid(strZipPath, 1, strZipPath.LastIndexOf("\"))
+        Dim extractDir As String = Mid(strZipPath, 1, strZipPath.LastIndexOf("/"))
 
         Try
             extOptions.StatusMessageWriter = System.Console.Out
@@ -896,7 +896,7 @@ Public Class Frm_Menu
                     e.ExtractExistingFile = ExtractExistingFileAction.OverwriteSilently
                     e.Extract(extractDir)
 
-                    Dim filterPath As String = extractDir & "\DB_DMP_FILE.dmp"
+                    Dim filterPath As String = extractDir & "/DB_DMP_FILE.dmp"
                     If Not File.Exists(filterPath) Then
                         MessageBox.Show("エラーが発生しました。" & vbCrLf & "このファイルはDB保存ファイルではありません。DB保存ファイルを指定して実行して下さい。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         File.Delete(filterPath)

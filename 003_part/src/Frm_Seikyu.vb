@@ -413,8 +413,8 @@ Public Class Frm_Seikyu
             psStartInf.UseShellExecute = False
             psStartInf.CreateNoWindow = True
 
-            Dim strFileName As String = """" & System.IO.Directory.GetCurrentDirectory.Substring(0, InStrRev(System.IO.Directory.GetCurrentDirectory, "\")) & "LOG\" & "DB_DMP_FILE.dmp" & """"
-            Dim strFilePath As String = System.IO.Directory.GetCurrentDirectory.Substring(0, InStrRev(System.IO.Directory.GetCurrentDirectory, "\")) & "LOG\"
+            Dim strFileName As String = """" & System.IO.Directory.GetCurrentDirectory.Substring(0, InStrRev(System.IO.Directory.GetCurrentDirectory, "\")) & "LOG/" & "DB_DMP_FILE.dmp" & """"
+            Dim strFilePath As String = System.IO.Directory.GetCurrentDirectory.Substring(0, InStrRev(System.IO.Directory.GetCurrentDirectory, "\")) & "LOG/"
 
             If PortNo <> "" Then
                 psStartInf.Arguments = " -p " & PortNo & " -U postgres -f " & strFileName & " -F c -d SEIKYU_SOLNERA"
@@ -1059,7 +1059,7 @@ Public Class Frm_Seikyu
         ' RETURNS   ：
         '-------------------------------------------------
         Dim strBackUpFilePath As String
-        strBackUpFilePath = Mid(strZipPath, 1, strZipPath.LastIndexOf("\")) & "\" & "DB_DMP_FILE.dmp"
+        strBackUpFilePath = Mid(strZipPath, 1, strZipPath.LastIndexOf("/")) & "/" & "DB_DMP_FILE.dmp"
 
         Try
 

@@ -13,7 +13,7 @@ Partial Module Module1
     ''' relies on.
     ''' </summary>
     Friend ReadOnly CurrentDir As String = Directory.GetCurrentDirectory().Substring(0, InStrRev(Directory.GetCurrentDirectory(), "\", , CompareMethod.Text))
-    Friend strDbBinPath As String = CurrentDir & "pgsql\bin\"
+    Friend strDbBinPath As String = CurrentDir & "pgsql/bin/"
 
     Friend strCityNm As String = ConfigurationManager.AppSettings.Item("CityName") '市町名 
     Friend strCityCd As String = ConfigurationManager.AppSettings.Item("CityCode") '市町コード 

@@ -382,7 +382,7 @@ Partial Module Module1
         'バックアップ先のディレクトリ
         Dim strPATH As String
         ' LOG is a sibling of the current directory, e.g. C:\app\bin gives C:\app\LOG\.
-        strPATH = System.IO.Directory.GetCurrentDirectory.Substring(0, InStrRev(System.IO.Directory.GetCurrentDirectory, "\")) & "LOG" & "\"
+        strPATH = System.IO.Directory.GetCurrentDirectory.Substring(0, InStrRev(System.IO.Directory.GetCurrentDirectory, "\")) & "LOG" & "/"
         Dim iLogFileCnt As Integer = System.IO.Directory.GetFiles(strPATH).Length
 
         'フォルダ内のファイルを取得する

@@ -972,8 +972,6 @@ Partial Module Module1
     Friend Function MidB(ByVal stTarget As String, ByVal iStart As Integer, ByVal iByteSize As Integer) As String
         Dim oSjisEnc As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
         Dim arBytes() As Byte = oSjisEnc.GetBytes(stTarget)
-        '文字列の長さを超える分は切り出さない
-        iByteSize = Math.Max(0, Math.Min(iByteSize, arBytes.Length - iStart + 1))
         Dim strWORK As String = oSjisEnc.GetString(arBytes, iStart - 1, iByteSize)
         '末尾が全角で切れた場合
         If Strings.Right(strWORK, 1) = "・" Then
