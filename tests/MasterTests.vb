@@ -8,7 +8,6 @@ Imports 請求ソフト
 ''' 施設・事業所情報（Frm_Shisetsu_Master）と職員情報（Frm_Shokuin_Master）の各業務を、画面の処理から
 ''' データベースまで通して確かめる。表示されたメッセージボックスは「はい」で閉じ、その文を Messages に残す。
 ''' </summary>
-<Collection("WinForms")>
 Public Class MasterTests
     Implements IDisposable
 
@@ -267,7 +266,8 @@ Public Class MasterTests
 
         Assert.Equal("202304-202409,202410-", Periods("M_SHISETSUJOHO"))
         Assert.Equal("202304-202409,202410-", Periods("M_SHISETSUJOHO_DJ"))
-        Assert.True(frm.dgvShisetsu_Master("dgcShisetsuCd", 1).Selected)   '追加した期間を選択
+        '追加した期間を選択
+        Assert.True(frm.dgvShisetsu_Master.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(4).Value = cShisetsuNo AndAlso r.Cells(2).Value = "2024年10月").Cells("dgcShisetsuCd").Selected)
         frm.Close()
     End Sub
 
