@@ -1,6 +1,6 @@
 #!/bin/bash
 # 作業フォルダ out/請求ソフト とその周りのフォルダを、プログラムが参照する形に並べる（何度実行してもよい）
-#   ..\X\ で参照するもの: out/UPDATE/VerSys.ini, log, CSV, EXCEL, FZCLIENT, 賃金改善計画 ほか
+#   ..\X\ で参照するもの: out/UPDATE/VerSys.ini, log, CSV, EXCEL（テンプレートはビルドがコピー）, FZCLIENT, 賃金改善計画 ほか
 #   Module1.CurrentDir を前に付けるもの（Mono では CurrentDir が空になり作業フォルダ内になる）:
 #   pgsql\bin\, LOG\, 賃金改善計画\ ほか。Mono 6.8 の MONO_IOMAP は「.」「..」を含まない
 #   バックスラッシュのパスを File.Exists・Directory.GetFiles・Process.Start(UseShellExecute=False)
@@ -22,21 +22,16 @@ if [ ! -f "$OUT/UPDATE/VerSys.ini" ]; then
   printf '[Version]\r\nSoftVersion=%s\r\nMasterVersion=%s\r\n' "$2" "$1" > "$OUT/UPDATE/VerSys.ini"
 fi
 
-# 帳票テンプレート
-[ -d "$ROOT/003_part/EXCEL" ] && cp -u "$ROOT"/003_part/EXCEL/* "$OUT/EXCEL/" 2>/dev/null || true
-
 cd "$W"
-# PostgreSQL のコマンド（strDbBinPath = "pgsql\bin\"、削除時の保存は C:\Program Files (x86)\...）
+# PostgreSQL のコマンド（strDbBinPath = "pgsql/bin/"、削除時の保存は C:\Program Files (x86)\...）
 mkdir -p pgsql/bin
 for c in pg_dump pg_restore; do
   lnk "$PGBIN/$c" "pgsql/bin/$c"
-  lnk "$PGBIN/$c" "pgsql\\bin\\$c"
 done
 lnk "$PGBIN/pg_dump" 'C:\Program Files (x86)\PostgreSQL\9.3\bin\pg_dump'
 lnk "$PGBIN/pg_dump" 'C:\Program Files\PostgreSQL\9.3\bin\pg_dump'
-# LOG\ : pg_dump と DotNetZip はこの名前のファイルを作業フォルダに作るので、LOG\ は作業フォルダ自身
+# LOG/ : 自動バックアップ・削除時の保存の置き場
 lnk ../log LOG
-lnk . 'LOG\'
 # 賃金改善・処遇臨時特例のフォルダは ..\X\ と同じもの
 for d in 賃金改善計画 賃金改善実績報告 処遇臨時特例実績報告; do
   lnk "../$d" "$d"
