@@ -132,12 +132,17 @@ Public Class MasterTests
         Return frm
     End Function
 
-    ''' <summary>職員情報検索画面を、対象施設を選んだ状態で開く</summary>
-    Private Function OpenShokuinMaster() As Frm_Shokuin_Master
+    ''' <summary>ログイン時と同じく、施設データ（ndrShisetsuData）用の接続を開いておく</summary>
+    Private Sub OpenShisetsuConn()
         If ncnShisetsuConn Is Nothing OrElse ncnShisetsuConn.State <> ConnectionState.Open Then
             ncnShisetsuConn = New NpgsqlConnection(DBCONNECTION)
             ncnShisetsuConn.Open()
         End If
+    End Sub
+
+    ''' <summary>職員情報検索画面を、対象施設を選んだ状態で開く</summary>
+    Private Function OpenShokuinMaster() As Frm_Shokuin_Master
+        OpenShisetsuConn()
         ShisetsuInf("WHERE SHISETSU_NO = '" & cShisetsuNo & "'")
         Dim frm As New Frm_Shokuin_Master
         Run(Sub() frm.Show())
@@ -326,6 +331,44 @@ Public Class MasterTests
         Dim booWindow As Boolean = (Today.Month = 3 AndAlso Today.Day >= 15) OrElse (Today.Month >= 4 AndAlso Today.Month <= 6)
 
         Assert.Equal(booWindow, frm.btnNendoKoushin.Enabled)
+        frm.Close()
+    End Sub
+
+    ''' <summary>
+    ''' 年度更新（施設）：期間中の利用者と同じく、ボタンの処理から施設を選び、更新対象確認・更新と進める。
+    ''' 対象年度（既定は今年）の4月から新しい期間ができ、元の期間は3月までになる。
+    ''' </summary>
+    <Fact>
+    Public Sub 施設年度更新_対象年度の4月から新しい期間を作る()
+        AddShisetsu("202304", Nothing, "施設")
+        OpenShisetsuConn()
+        Dim frm As Frm_Shisetsu_Master = OpenShisetsuMaster(-1)
+
+        Run(Sub() Handler(frm, "btnNendoKoushin_Click"),
+            Sub(f)
+                If TypeOf f Is Frm_Serch_Shisetsu Then
+                    CType(f, Frm_Serch_Shisetsu).txtShisetsuCd.Text = cShisetsuNo
+                    Handler(f, "btnShisetsuKensaku_Click")
+                    CType(f, Frm_Serch_Shisetsu).btnExec.PerformClick()
+                ElseIf TypeOf f Is Frm_Dialog_NendoKoushin Then
+                    CType(f, Frm_Dialog_NendoKoushin).btnKakunin.PerformClick()
+                ElseIf TypeOf f Is Frm_NendoKoushin_Confirm_Shisetsu Then
+                    CType(f, Frm_NendoKoushin_Confirm_Shisetsu).Button2.PerformClick()
+                ElseIf TypeOf f Is Frm_Dialog_Progress Then
+                    '処理が終わりＯＫが押せるようになったら閉じる
+                    Dim btnOK As Button = CType(f, Frm_Dialog_Progress).btnOK
+                    If btnOK.Enabled Then
+                        btnOK.PerformClick()
+                    Else
+                        AddHandler btnOK.EnabledChanged, Sub() btnOK.PerformClick()
+                    End If
+                End If
+            End Sub)
+
+        Dim strYear As String = CStr(Today.Year)
+        Assert.Contains("年度更新処理が完了しました。", Messages)
+        Assert.Equal("202304-" & strYear & "03," & strYear & "04-", Periods("M_SHISETSUJOHO"))
+        Assert.Equal("202304-" & strYear & "03," & strYear & "04-", Periods("M_SHISETSUJOHO_DJ"))
         frm.Close()
     End Sub
 
