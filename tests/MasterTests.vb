@@ -32,7 +32,7 @@ Public Class MasterTests
         For Each strTable As String In {"M_SHISETSUJOHO", "M_SHISETSUJOHO_DJ", "M_SHOKUINJOHO", "M_CALENDAR", "M_MONTHLY_INPUT_S"}
             Exec("DELETE FROM " & strTable & " WHERE SHISETSU_NO = @P0", cShisetsuNo)
         Next
-        Exec("DELETE FROM ""FNコード"" WHERE ""コード種別ID"" IN ('SK0020', 'SKT001') OR (""コード種別ID"" = '028429' AND ""システムコード"" = 'T1')")
+        Exec("DELETE FROM ""FNコード"" WHERE ""コード種別ID"" = '028429' AND ""システムコード"" = 'T1'")
     End Sub
 
 #Region "共通"
@@ -381,38 +381,50 @@ Public Class MasterTests
         aryFormNm(intFormCnt) = "施設・事業所情報修正"
         main.Show()
 
+        Dim booKyujitsu As Boolean
         Run(Sub() Handler(main, "btnCalendar_Click"),
             Sub(f)
                 If TypeOf f Is Frm_Calendar Then
-                    CType(f, Frm_Calendar).dgvCalendar.CurrentCell = CType(f, Frm_Calendar).dgvCalendar(2, 0)
+                    '利用者のクリックと同じく、1日の2・3号の欄を編集状態にして休日のチェックを切り替え、確定する
+                    Dim dgvCalendar As DataGridView = CType(f, Frm_Calendar).dgvCalendar
+                    dgvCalendar.CurrentCell = dgvCalendar(2, 0)
+                    booKyujitsu = Not CBool(dgvCalendar(2, 0).Value)
+                    dgvCalendar.BeginEdit(False)
+                    CType(dgvCalendar(2, 0), DataGridViewCheckBoxCell).EditingCellFormattedValue = booKyujitsu
+                    dgvCalendar.NotifyCurrentCellDirty(True)
+                    dgvCalendar.EndEdit()
                     Handler(f, "btnBaseExec_Click")
                     f.Close()
                 End If
             End Sub)
 
-        Dim dt As DataTable = SelectTable("SELECT GOU_KBN, BUNEN_KBN FROM M_CALENDAR WHERE SHISETSU_NO = @P0 AND CALENDAR_YEAR = @P1 AND CALENDAR_MONTH = @P2", cShisetsuNo, CStr(Today.Year), CStr(Today.Month))
+        Dim dt As DataTable = SelectTable("SELECT GOU_KBN, BUNEN_KBN, DAY01 FROM M_CALENDAR WHERE SHISETSU_NO = @P0 AND CALENDAR_YEAR = @P1 AND CALENDAR_MONTH = @P2", cShisetsuNo, CStr(Today.Year), CStr(Today.Month))
         Assert.Equal(1, dt.Rows.Count)
         Assert.Equal("2", dt.Rows(0)("GOU_KBN").ToString)
+        Assert.Equal(If(booKyujitsu, "0", "1"), dt.Rows(0)("DAY01").ToString)
         main.Close()
     End Sub
 
     <Fact>
     Public Sub 月別入力_年度の月ごとの値を登録()
         AddShisetsu("202304", Nothing, "施設")
-        Exec("INSERT INTO ""FNコード"" (""コード種別ID"", ""システムコード"", ""コード名称"", ""コード略語1"", ""コード略語2"", ""分類コード1"", ""分類コード2"", ""順序"") VALUES ('SK0020', '04', '産休等代替職員', '', '人数', '', 'SKT001', 1)")
-        For i As Integer = 0 To 3
-            Exec("INSERT INTO ""FNコード"" (""コード種別ID"", ""システムコード"", ""コード名称"", ""順序"") VALUES ('SKT001', @P0, @P0 || '人', @P1)", CStr(i), i)
-        Next
+        OpenShisetsuConn()
         Dim frm As Frm_Shisetsu_Master = OpenShisetsuMaster(0)
+        Dim intNendo As Integer = Today.AddMonths(-3).Year    '画面の既定の年度
 
         Run(Sub() Handler(frm, "btnSyusei_Click"),
             Sub(f)
                 If TypeOf f Is Frm_Shisetsu_Master_Main Then
-                    CType(f, Frm_Shisetsu_Master_Main).cboINPUT_SBT.SelectedIndex = 0
+                    '入力種別「市外初日児童数」（02）
+                    Dim cboINPUT_SBT As ComboBox = CType(f, Frm_Shisetsu_Master_Main).cboINPUT_SBT
+                    cboINPUT_SBT.SelectedItem = cboINPUT_SBT.Items.Cast(Of String).First(Function(s) s.EndsWith(" 02"))
                     Handler(f, "btnMonthlyInput_Click")
                     Handler(f, "btnBack_Click")
                 ElseIf TypeOf f Is Frm_Monthly_Input_Master_Main_Combo Then
+                    '分類（認定区分）に２号を選び、再検索してから入力する
                     Dim frmMonthly As Frm_Monthly_Input_Master_Main_Combo = f
+                    frmMonthly.cboLabel1.SelectedItem = frmMonthly.cboLabel1.Items.Cast(Of String).First(Function(s) s.EndsWith(" 2"))
+                    Handler(f, "btnKensaku_Click")
                     frmMonthly.dgvMonthlyInput(1, 0).Value = "2"   '4月
                     frmMonthly.dgvMonthlyInput(1, 11).Value = "3"  '3月
                     Handler(f, "btnExec_Click")
@@ -420,9 +432,10 @@ Public Class MasterTests
                 End If
             End Sub)
 
-        Dim dt As DataTable = SelectTable("SELECT * FROM M_MONTHLY_INPUT_S WHERE SHISETSU_NO = @P0 AND INPUT_SBT = '04'", cShisetsuNo)
-        Assert.Equal(1, dt.Rows.Count)
-        Assert.Equal({"2", "0", "3"}, {dt.Rows(0)("M4").ToString, dt.Rows(0)("M5").ToString, dt.Rows(0)("M3").ToString})
+        '請求計算が読む月初の市外児童数（２号）
+        Assert.Equal(2, Get_Gessho_SHIGAI_JidouSu(New Date(intNendo, 4, 1), cShisetsuNo, "2"))
+        Assert.Equal(0, Get_Gessho_SHIGAI_JidouSu(New Date(intNendo, 5, 1), cShisetsuNo, "2"))
+        Assert.Equal(3, Get_Gessho_SHIGAI_JidouSu(New Date(intNendo + 1, 3, 1), cShisetsuNo, "2"))
         frm.Close()
     End Sub
 #End Region

@@ -133,3 +133,48 @@ SELECT kind, code, code, name, abbr1, abbr2, bunrui1, '10000101', '99981231',
        row_number() OVER (PARTITION BY kind ORDER BY seq)
 FROM fn_seed ORDER BY seq;
 DROP TABLE fn_seed;
+
+-- SK0020 月別入力の入力種別 (Frm_Shisetsu_Master_Main cM_NYURYOKU_SBT → Frm_Monthly_Input_Master_Main_Combo,
+-- M_MONTHLY_INPUT_S): システムコード = INPUT_SBT as the program reads it, コード名称 = kind name,
+-- コード略語1 = classification caption (BUNRUI1; none: no classification), コード略語2 = value column header,
+-- 分類コード1 = classification code kind, 分類コード2 = value code kind (the cells are combo boxes of it).
+--   01 月初児童数 (Module1.8.vb Get_Gessho_JidouSu, BUNRUI1 = 認定区分)
+--   02 市外初日児童数 (________.2.vb Get_ShigaiShojitsuJidosu, Get_Gessho_SHIGAI_JidouSu, BUNRUI1 = 認定区分)
+--   04 産明け保育優先職員数 (Check_SANAKE, Module1.6.vb 産明保育優先職員数, Frm_CSV_Output.5.vb)
+--   05 年度限定型保育の児童数 (Module1.8.vb Get_Gessho_NendoGentei_JidouSu, BUNRUI1 04 ０歳児 … 01 ４・５歳児)
+--   06 副食費実施日数 (Module1.12.vb Get_Fukushokuhi_JissiNissu, iKyushokuNissu, capped at 25)
+--   07 土曜日閉所日数 (Module1.12.vb Get_DoyoHeishoNissuKbn: 1 1日, 2 2日, 3 3日以上, 4 全て, blank 無)
+--   08 地域活動実費 (Module1.12.vb GetChiikiKatsudoJippi, ________.2.vb Get_ChiikiKatsudoJippi, yen)
+-- Value kinds: SK0021 人数 0-99, SK0022 日数 0-31, SK0023 土曜日閉所日数 1-4 (07 shows コード略語1),
+-- SK0024 円 0-100,000 by 1,000. The cells show コード名称 (07: コード略語1) and Mono's grid combo stores the shown
+-- text as the value, so the shown text is the code itself. Classification kind SK0025 年齢区分 for 05;
+-- 02 and 01 use 022001 認定区分.
+INSERT INTO "FNコード" ("コード種別ID", "システムコード", "コード", "コード名称", "コード略語1", "コード略語2",
+                        "分類コード1", "分類コード2", "開始年月日", "終了年月日", "順序")
+SELECT kind, code, code, name, abbr1, abbr2, bunrui1, bunrui2, '10000101', '99981231',
+       row_number() OVER (PARTITION BY kind ORDER BY seq)
+FROM (VALUES
+  (1, 'SK0020', '01', '月初児童数', '認定区分', '児童数（人）', '022001', 'SK0021'),
+  (2, 'SK0020', '02', '市外初日児童数', '認定区分', '児童数（人）', '022001', 'SK0021'),
+  (3, 'SK0020', '04', '産明け保育優先職員数', NULL, '職員数（人）', NULL, 'SK0021'),
+  (4, 'SK0020', '05', '年度限定型保育の児童数', '年齢区分', '児童数（人）', 'SK0025', 'SK0021'),
+  (5, 'SK0020', '06', '副食費実施日数', NULL, '日数（日）', NULL, 'SK0022'),
+  (6, 'SK0020', '07', '土曜日閉所日数', NULL, '閉所日数(3:3日以上,4:全て)', NULL, 'SK0023'),
+  (7, 'SK0020', '08', '地域活動実費', NULL, '実費（円）', NULL, 'SK0024'),
+  (8, 'SK0023', '1', '1日', '1', '1日', NULL, NULL),
+  (9, 'SK0023', '2', '2日', '2', '2日', NULL, NULL),
+  (10, 'SK0023', '3', '3日以上', '3', '3日以上', NULL, NULL),
+  (11, 'SK0023', '4', '全て', '4', '全て', NULL, NULL),
+  (12, 'SK0025', '04', '０歳児', '０歳児', '0歳', NULL, NULL),
+  (13, 'SK0025', '03', '１・２歳児', '１・２歳児', '1・2歳', NULL, NULL),
+  (14, 'SK0025', '02', '３歳児', '３歳児', '3歳', NULL, NULL),
+  (15, 'SK0025', '01', '４・５歳児', '４・５歳児', '4・5歳', NULL, NULL)
+) AS t (seq, kind, code, name, abbr1, abbr2, bunrui1, bunrui2);
+
+INSERT INTO "FNコード" ("コード種別ID", "システムコード", "コード", "コード名称", "コード略語1", "コード略語2",
+                        "開始年月日", "終了年月日", "順序")
+SELECT kind, n::text, n::text, n::text, n::text, n::text,
+       '10000101', '99981231', row_number() OVER (PARTITION BY kind ORDER BY n)
+FROM (SELECT 'SK0021' AS kind, generate_series(0, 99) AS n
+      UNION ALL SELECT 'SK0022', generate_series(0, 31)
+      UNION ALL SELECT 'SK0024', generate_series(0, 100000, 1000)) AS v;

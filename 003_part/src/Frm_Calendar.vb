@@ -714,7 +714,7 @@ Public Class Frm_Calendar
 
     Private Sub dgvCalendar_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgvCalendar.CellValueChanged
         '' 変更したら即このイベントで変更が通知されるため、このイベントが呼ばれる時点で必ず変更がコミットされているようにします
-        dgvCalendar.EndEdit()
+        If dgvCalendar.IsCurrentCellDirty Then dgvCalendar.EndEdit()
     End Sub
 
 #Region "全てのコントロールの年月、年月日の変更イベントでNullにならない処理を入れる"
