@@ -17,4 +17,4 @@ if [ -z "$DISPLAY" ]; then
   export DISPLAY=:$n
   sleep 1
 fi
-dotnet test tests/Tests.vbproj --no-build -nologo "$@"
+timeout ${SEIKYU_TEST_TIMEOUT:-45m} dotnet test tests/Tests.vbproj --no-build -nologo "$@"
