@@ -60,7 +60,7 @@ Public Class JidouMasterTests
     Private Sub tmrAuto_Tick(sender As Object, e As EventArgs) Handles tmrAuto.Tick
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
             If frm.GetType.Name = "MessageBoxForm" Then
-                lstMessage.Add(String.Join(" ", frm.Controls.Cast(Of Control).Select(Function(c) c.Text)) & frm.Text)
+                lstMessage.Add(frm.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm).ToString)
                 Dim btns = frm.Controls.OfType(Of Button).ToList
                 Dim btn = If(btns.FirstOrDefault(Function(b) b.Text = strAnswer), btns.First)
                 btn.PerformClick()
@@ -87,8 +87,8 @@ Public Class JidouMasterTests
     ''' <summary>児童の履歴を１件作成する（2021年生まれ、2号標準）</summary>
     Private Sub SeedJidou(ByVal strNinteisho As String, ByVal strStart As String, ByVal strEnd As Object, ByVal dtmNyusho As Date, Optional ByVal dtmTaisho As Object = Nothing)
         Sql("INSERT INTO M_JIDOUJOHO (SHISETSU_NO, JIDOU_TEKIYOU_START, JIDOU_TEKIYOU_END, JIDOU_NAME, JIDOU_KANA_NAME, JIDOU_SEINEN_DATE, SHIGAIJIDOU_FLG, NINTEISHO_NO, NINTEIYUKOU_START, " &
-            "NINTEI_KBN, HOIKUHITSUYORYO_KBN, SHIKIJUN_HOIKURYO, RIYOUSHAFUTANGAKU, HOSOKUKYUHU, NYUSHO_DATE, TAISHO_DATE, ENCHOU_RIYOU_KBN, SHOGAIJI_KBN, SHOGAININTEI_KBN, SHOGAIJIHOIKU_KBN, TOKUREI_GAITOU_JIYU, YOBI_07) " &
-            "VALUES (@S, @P0, @P1, 'テスト　太郎', 'ﾃｽﾄ ﾀﾛｳ', '2021-06-01', '0', @P2, @P3, '2', '02', 0, 0, '0', @P3, @P4, '0', '0', '0', '0', '00', '0')",
+            "NINTEI_KBN, HOIKUHITSUYORYO_KBN, SHIKIJUN_HOIKURYO, RIYOUSHAFUTANGAKU, HOSOKUKYUHU, FUTAN_KBN_KUNI, NYUSHO_DATE, TAISHO_DATE, ENCHOU_RIYOU_KBN, SHOGAIJI_KBN, SHOGAININTEI_KBN, SHOGAIJIHOIKU_KBN, TOKUREI_GAITOU_JIYU, YOBI_07) " &
+            "VALUES (@S, @P0, @P1, 'テスト　太郎', 'ﾃｽﾄ ﾀﾛｳ', '2021-06-01', '0', @P2, @P3, '2', '02', 0, 0, '0', '00', @P3, @P4, '0', '0', '0', '0', '0', '0')",
             strStart, If(strEnd, DBNull.Value), strNinteisho, dtmNyusho, If(dtmTaisho, DBNull.Value))
     End Sub
 
@@ -163,6 +163,214 @@ Public Class JidouMasterTests
         Assert.Equal({"202404,,"}, Rireki(JIDOU))
         Assert.Equal("登録　花子/ﾄｳﾛｸ ﾊﾅｺ/2/02", Sql("SELECT JIDOU_NAME || '/' || JIDOU_KANA_NAME || '/' || NINTEI_KBN || '/' || HOIKUHITSUYORYO_KBN FROM M_JIDOUJOHO WHERE SHISETSU_NO = @S"))
         Assert.Equal(1, frm.dgvJidou_Master.RowCount)
+    End Sub
+
+    ''' <summary>一覧で選んだ児童を児童情報の画面で開き、dlgAction の後に登録ボタンを押す</summary>
+    Private Sub ExecMain(ByVal btn As Button, Optional ByVal dlgAction As Action(Of Frm_Jidou_Master_Main) = Nothing)
+        dicDialog(GetType(Frm_Jidou_Master_Main)) = Sub(dlg)
+                                                        Dim main = DirectCast(dlg, Frm_Jidou_Master_Main)
+                                                        If dlgAction IsNot Nothing Then dlgAction(main)
+                                                        main.btnExec.PerformClick()
+                                                    End Sub
+        btn.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub 修正で児童の氏名が更新される()
+        SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
+        Dim frm = OpenMaster()
+        SelectRow(frm, JIDOU, "202404")
+
+        ExecMain(frm.btnSyusei, Sub(main) main.txtJidouMei.Text = "次郎")
+
+        Assert.Equal("テスト　次郎", Sql("SELECT JIDOU_NAME FROM M_JIDOUJOHO WHERE SHISETSU_NO = @S"))
+        Assert.Equal("テスト　次郎", frm.dgvJidou_Master.CurrentRow.Cells(3).Value)
+    End Sub
+
+    <Fact>
+    Public Sub 参照では登録できず戻ると検索画面に戻る()
+        SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
+        Dim frm = OpenMaster()
+        SelectRow(frm, JIDOU, "202404")
+        Dim blnExec As Boolean = True
+        Dim strJidouCd As String = ""
+        dicDialog(GetType(Frm_Jidou_Master_Main)) = Sub(dlg)
+                                                        Dim main = DirectCast(dlg, Frm_Jidou_Master_Main)
+                                                        blnExec = main.btnExec.Visible
+                                                        strJidouCd = main.txtJidouCd.Text
+                                                        main.btnBackSansho.PerformClick()
+                                                    End Sub
+        frm.btnSansho.PerformClick()
+
+        Assert.False(blnExec)
+        Assert.Equal(JIDOU, strJidouCd)
+        Assert.Equal(0, shtMasterFlg)
+        Assert.Equal(2, intFormCnt)
+    End Sub
+
+    <Fact>
+    Public Sub 複写で別の認定証番号の児童が登録される()
+        SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
+        Dim frm = OpenMaster()
+        SelectRow(frm, JIDOU, "202404")
+
+        ExecMain(frm.btnFukusha, Sub(main) main.txtJidouCd.Text = JIDOU2)
+
+        Assert.Equal({Today.ToString("yyyyMM") & ",,"}, Rireki(JIDOU2))
+        Assert.Equal("テスト　太郎", Sql("SELECT JIDOU_NAME FROM M_JIDOUJOHO WHERE SHISETSU_NO = @S AND NINTEISHO_NO = @P0", JIDOU2))
+        Assert.Equal({"202404,,"}, Rireki(JIDOU))
+    End Sub
+
+    <Fact>
+    Public Sub 履歴追加で翌月からの履歴が増え前の履歴は前月で終わる()
+        SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
+        Dim frm = OpenMaster()
+        SelectRow(frm, JIDOU, "202404")
+
+        ExecMain(frm.btnRireki)
+
+        Assert.Equal({"202404," & Today.ToString("yyyyMM") & ",", Today.AddMonths(1).ToString("yyyyMM") & ",,"}, Rireki(JIDOU))
+    End Sub
+
+    <Fact>
+    Public Sub 退所した児童の履歴追加は再入所の履歴になる()
+        SeedJidou(JIDOU, "202404", "202503", #4/1/2024#, #3/31/2025#)
+        Dim frm = OpenMaster()
+        frm.chkTaisho.Checked = False
+        frm.btnJidouKensaku.PerformClick()
+        SelectRow(frm, JIDOU, "202404")
+
+        ExecMain(frm.btnRireki, Sub(main)
+                                    main.dtpNyushoYMD.Value = #9/1/2025#
+                                    main.dtpTekiyouYMD_Kaishi.Value = #9/1/2025#
+                                End Sub)
+
+        Assert.Equal({"202404,202503,2025-03-31", "202509,,"}, Rireki(JIDOU))
+        Assert.Equal(#9/1/2025#, Sql("SELECT MAX(NYUSHO_DATE) FROM M_JIDOUJOHO WHERE SHISETSU_NO = @S"))
+    End Sub
+
+    <Fact>
+    Public Sub 履歴分割で指定月からの履歴に分かれ新しい履歴が選ばれる()
+        SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
+        Dim frm = OpenMaster()
+        SelectRow(frm, JIDOU, "202404")
+        dicDialog(GetType(Frm_Dialog_Kakorirekitsuika)) = Sub(dlg)
+                                                              Dim bunkatsu = DirectCast(dlg, Frm_Dialog_Kakorirekitsuika)
+                                                              bunkatsu.dtpTekiyouYMD_Kaishi.Value = #10/1/2024#
+                                                              bunkatsu.btnExec.PerformClick()
+                                                          End Sub
+        frm.btnKakoRireki.PerformClick()
+
+        Assert.Equal({"202404,202409,", "202410,,"}, Rireki(JIDOU))
+        Assert.Equal("2024年10月", frm.dgvJidou_Master.CurrentRow.Cells(12).Value)
+    End Sub
+
+    <Fact>
+    Public Sub 削除で最新の履歴が消え前の履歴は無期限に戻る()
+        SeedJidou(JIDOU, "202404", "202409", #4/1/2024#)
+        SeedJidou(JIDOU, "202410", Nothing, #4/1/2024#)
+        Dim frm = OpenMaster()
+        SelectRow(frm, JIDOU, "202410")
+
+        frm.btnSakujo.PerformClick()
+
+        Assert.Equal({"202404,,"}, Rireki(JIDOU))
+        Assert.Equal(1, frm.dgvJidou_Master.RowCount)
+    End Sub
+
+    <Fact>
+    Public Sub 全選択して退所で年度の児童に退所日が入る()
+        SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
+        SeedJidou(JIDOU2, "202404", "202503", #4/1/2024#, #3/15/2025#)
+        Dim frm = OpenMaster()
+        frm.chkTaisho.Checked = False
+        frm.txtNendoShitei.Text = "2024"
+        frm.cmbNenrei.SelectedIndex = frm.cmbNenrei.FindString("２歳児")
+        frm.btnJidouKensaku.PerformClick()
+
+        frm.btnZenSentaku.PerformClick()
+        Assert.Contains(lstMessage, Function(m) m.Contains("退所している児童が含まれています。"))
+        Assert.True(frm.btnTaisho.Enabled)
+        dicDialog(GetType(Frm_Dialog_Taisho)) = Sub(dlg)
+                                                    Dim taisho = DirectCast(dlg, Frm_Dialog_Taisho)
+                                                    taisho.dtpTaishoYMD.Value = #3/31/2025#
+                                                    taisho.btnExec.PerformClick()
+                                                End Sub
+        frm.btnTaisho.PerformClick()
+
+        Assert.Equal({"202404,202503,2025-03-31"}, Rireki(JIDOU))
+        Assert.Equal({"202404,202503,2025-03-31"}, Rireki(JIDOU2))
+    End Sub
+
+    ''' <summary>処理中ダイアログはＯＫが押せるようになったら閉じる</summary>
+    Private Sub CloseWhenDone(ByVal dlg As Form)
+        Dim progress = DirectCast(dlg, Frm_Dialog_Progress)
+        If progress.btnOK.Enabled Then
+            progress.btnOK.PerformClick()
+        Else
+            dicDialog(GetType(Frm_Dialog_Progress)) = AddressOf CloseWhenDone
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub 年度更新で4月からの履歴が作られる()
+        SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
+        Dim frm = OpenMaster()
+        dicDialog(GetType(Frm_Dialog_NendoKoushin)) = Sub(dlg)
+                                                          Dim nendo = DirectCast(dlg, Frm_Dialog_NendoKoushin)
+                                                          nendo.dtpTaishouNendo.Value = #4/1/2025#
+                                                          nendo.btnKakunin.PerformClick()
+                                                      End Sub
+        dicDialog(GetType(Frm_NendoKoushin_Confirm)) = Sub(dlg) DirectCast(dlg, Frm_NendoKoushin_Confirm).Button2.PerformClick()
+        dicDialog(GetType(Frm_Dialog_Progress)) = AddressOf CloseWhenDone
+        frm.btnNendoKoushin.Enabled = True    '3月15日～5月31日に押せる
+        frm.btnNendoKoushin.PerformClick()
+
+        Assert.Equal({"202404,202503,", "202504,,"}, Rireki(JIDOU))
+    End Sub
+
+    <Fact>
+    Public Sub 施設検索で選んだ施設の児童が一覧に出る()
+        Sql("INSERT INTO M_SHISETSUJOHO (SHISETSU_NO, SHISETSU_NAME, SHISETSU_SBT, SHISETSU_TYPE, SHISETSU_TEKIYOU_START) VALUES (@S || '1', 'テスト第二保育園', '02', '01', '201504')")
+        Sql("INSERT INTO M_JIDOUJOHO (SHISETSU_NO, JIDOU_TEKIYOU_START, JIDOU_NAME, JIDOU_KANA_NAME, JIDOU_SEINEN_DATE, NINTEISHO_NO, NYUSHO_DATE) VALUES (@S || '1', '202404', 'テスト　二郎', 'ﾃｽﾄ ｼﾞﾛｳ', '2021-06-01', @P0, '2024-04-01')", JIDOU2)
+        Try
+            intShisetsuCount = 2
+            Dim frm = OpenMaster()
+            dicDialog(GetType(Frm_Serch_Shisetsu)) = Sub(dlg)
+                                                         Dim serch = DirectCast(dlg, Frm_Serch_Shisetsu)
+                                                         serch.txtShisetsuCd.Text = SHISETSU & "1"
+                                                         serch.btnShisetsuKensaku.PerformClick()
+                                                         serch.btnExec.PerformClick()
+                                                     End Sub
+            frm.btnShisetsuKensaku.PerformClick()
+
+            Assert.Equal(SHISETSU & "1", frm.txtShisetsuCd.Text)
+            Assert.Equal("幼稚園", frm.txtShisetsuKb.Text.Trim)
+            Assert.Equal({JIDOU2}, frm.dgvJidou_Master.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(22).Value.ToString).ToArray)
+            Assert.False(frm.btnEnchouTime.Enabled)
+        Finally
+            Sql("DELETE FROM M_JIDOUJOHO WHERE SHISETSU_NO = @S || '1'")
+            Sql("DELETE FROM M_SHISETSUJOHO WHERE SHISETSU_NO = @S || '1'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 延長利用時間登録で選んだ児童の月の延長時間が登録される()
+        SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
+        Dim frm = OpenMaster()
+        SelectRow(frm, JIDOU, "202404")
+        dicDialog(GetType(Frm_PreEnchouTime)) = Sub(dlg)
+                                                    Dim encho = DirectCast(dlg, Frm_PreEnchouTime)
+                                                    encho.dtpNendo.Value = #4/1/2024#
+                                                    encho.dgvEnchouTime.Rows(0).Cells(2).Value = "1.5"
+                                                    encho.dgvEnchouTime.Rows(0).Cells(3).Value = "2"
+                                                    encho.dgvEnchouTime.Rows(11).Cells(3).Value = "0.5"
+                                                    encho.btnExec.PerformClick()
+                                                End Sub
+        frm.btnEnchouTime.PerformClick()
+
+        Assert.Equal("202404:1.5:2,202503::0.5", Sql("SELECT STRING_AGG(TAISYO_DATE || ':' || COALESCE(ENCHOURIYOU_TIME_ASA::TEXT, '') || ':' || ENCHOURIYOU_TIME_YU, ',' ORDER BY TAISYO_DATE) FROM T_PRE_ENCHOUTIME WHERE SHISETSU_NO = @S AND NINTEISHO_NO = @P0", JIDOU))
+        Assert.Equal(2, GetToshoEnchoTorokuUmu(SHISETSU, JIDOU, "202404", "202503"))
     End Sub
 
 End Class

@@ -53,7 +53,7 @@ Public Class Frm_Dialog_Kakorirekitsuika
         Else   '4月～12月
             year = Today.Year
         End If
-        dtpTekiyouYMD_Kaishi.Text = year & "/04/01"
+        dtpTekiyouYMD_Kaishi.Value = year & "/04/01"
 
         'DefaultCalendarNameは、Me.DesignModeならコードを実行しません。(Class)
         If Not Me.DesignMode AndAlso DefaultCalendarName = "和暦" Then

@@ -27,7 +27,7 @@ Public Class Frm_Dialog_NendoKoushin
         koushinYear = Today.Year
 
         '今年度を初期設定
-        dtpTaishouNendo.Text = CInt(koushinYear) & "/04/01"
+        dtpTaishouNendo.Value = CInt(koushinYear) & "/04/01"
 
         ' The year can be changed except from 15 March through the end of May. For example, on 20
         ' March or 10 May the picker stays locked on the default year.
