@@ -22,8 +22,8 @@ Public Class JidouMasterTests
     Private ReadOnly lstMessage As New List(Of String)
     ''' <summary>メッセージボックスで押すボタン（Yes/No）</summary>
     Private strAnswer As String = "Yes"
-    ''' <summary>モーダル画面が開いた時の操作</summary>
-    Private ReadOnly dicDialog As New Dictionary(Of Type, Action(Of Form))
+    ''' <summary>モーダル画面（型名か見出し）が開いた時の操作</summary>
+    Private ReadOnly dicDialog As New Dictionary(Of String, Action(Of Form))
     Private WithEvents tmrAuto As New System.Windows.Forms.Timer With {.Interval = 100}
 
     Public Sub New()
@@ -64,9 +64,10 @@ Public Class JidouMasterTests
                 Dim btns = frm.Controls.OfType(Of Button).ToList
                 Dim btn = If(btns.FirstOrDefault(Function(b) b.Text = strAnswer), btns.First)
                 btn.PerformClick()
-            ElseIf dicDialog.ContainsKey(frm.GetType) AndAlso frm.Visible Then
-                Dim act = dicDialog(frm.GetType)
-                dicDialog.Remove(frm.GetType)
+            ElseIf (dicDialog.ContainsKey(frm.GetType.Name) OrElse dicDialog.ContainsKey(frm.Text)) AndAlso frm.Visible Then
+                Dim strKey As String = If(dicDialog.ContainsKey(frm.GetType.Name), frm.GetType.Name, frm.Text)
+                Dim act = dicDialog(strKey)
+                dicDialog.Remove(strKey)
                 '操作で開くメッセージボックスにも答えられるよう、タイマーの外で操作する
                 frm.BeginInvoke(act, frm)
             End If
@@ -154,7 +155,7 @@ Public Class JidouMasterTests
     <Fact>
     Public Sub 新規登録で児童が登録される()
         Dim frm = OpenMaster()
-        dicDialog(GetType(Frm_Jidou_Master_Main)) = Sub(dlg)
+        dicDialog(NameOf(Frm_Jidou_Master_Main)) = Sub(dlg)
                                                         InputJidou(dlg, JIDOU)
                                                         CType(dlg, Frm_Jidou_Master_Main).btnExec.PerformClick()
                                                     End Sub
@@ -167,10 +168,12 @@ Public Class JidouMasterTests
 
     ''' <summary>一覧で選んだ児童を児童情報の画面で開き、dlgAction の後に登録ボタンを押す</summary>
     Private Sub ExecMain(ByVal btn As Button, Optional ByVal dlgAction As Action(Of Frm_Jidou_Master_Main) = Nothing)
-        dicDialog(GetType(Frm_Jidou_Master_Main)) = Sub(dlg)
+        dicDialog(NameOf(Frm_Jidou_Master_Main)) = Sub(dlg)
                                                         Dim main = DirectCast(dlg, Frm_Jidou_Master_Main)
                                                         If dlgAction IsNot Nothing Then dlgAction(main)
                                                         main.btnExec.PerformClick()
+                                                        '登録できなかった時は戻る
+                                                        If Not main.IsDisposed AndAlso main.Visible Then main.btnBackSansho.PerformClick()
                                                     End Sub
         btn.PerformClick()
     End Sub
@@ -194,7 +197,7 @@ Public Class JidouMasterTests
         SelectRow(frm, JIDOU, "202404")
         Dim blnExec As Boolean = True
         Dim strJidouCd As String = ""
-        dicDialog(GetType(Frm_Jidou_Master_Main)) = Sub(dlg)
+        dicDialog(NameOf(Frm_Jidou_Master_Main)) = Sub(dlg)
                                                         Dim main = DirectCast(dlg, Frm_Jidou_Master_Main)
                                                         blnExec = main.btnExec.Visible
                                                         strJidouCd = main.txtJidouCd.Text
@@ -254,7 +257,7 @@ Public Class JidouMasterTests
         SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
         Dim frm = OpenMaster()
         SelectRow(frm, JIDOU, "202404")
-        dicDialog(GetType(Frm_Dialog_Kakorirekitsuika)) = Sub(dlg)
+        dicDialog(NameOf(Frm_Dialog_Kakorirekitsuika)) = Sub(dlg)
                                                               Dim bunkatsu = DirectCast(dlg, Frm_Dialog_Kakorirekitsuika)
                                                               bunkatsu.dtpTekiyouYMD_Kaishi.Value = #10/1/2024#
                                                               bunkatsu.btnExec.PerformClick()
@@ -291,7 +294,7 @@ Public Class JidouMasterTests
         frm.btnZenSentaku.PerformClick()
         Assert.Contains(lstMessage, Function(m) m.Contains("退所している児童が含まれています。"))
         Assert.True(frm.btnTaisho.Enabled)
-        dicDialog(GetType(Frm_Dialog_Taisho)) = Sub(dlg)
+        dicDialog(NameOf(Frm_Dialog_Taisho)) = Sub(dlg)
                                                     Dim taisho = DirectCast(dlg, Frm_Dialog_Taisho)
                                                     taisho.dtpTaishoYMD.Value = #3/31/2025#
                                                     taisho.btnExec.PerformClick()
@@ -308,7 +311,7 @@ Public Class JidouMasterTests
         If progress.btnOK.Enabled Then
             progress.btnOK.PerformClick()
         Else
-            dicDialog(GetType(Frm_Dialog_Progress)) = AddressOf CloseWhenDone
+            dicDialog(NameOf(Frm_Dialog_Progress)) = AddressOf CloseWhenDone
         End If
     End Sub
 
@@ -316,13 +319,13 @@ Public Class JidouMasterTests
     Public Sub 年度更新で4月からの履歴が作られる()
         SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
         Dim frm = OpenMaster()
-        dicDialog(GetType(Frm_Dialog_NendoKoushin)) = Sub(dlg)
+        dicDialog(NameOf(Frm_Dialog_NendoKoushin)) = Sub(dlg)
                                                           Dim nendo = DirectCast(dlg, Frm_Dialog_NendoKoushin)
                                                           nendo.dtpTaishouNendo.Value = #4/1/2025#
                                                           nendo.btnKakunin.PerformClick()
                                                       End Sub
-        dicDialog(GetType(Frm_NendoKoushin_Confirm)) = Sub(dlg) DirectCast(dlg, Frm_NendoKoushin_Confirm).Button2.PerformClick()
-        dicDialog(GetType(Frm_Dialog_Progress)) = AddressOf CloseWhenDone
+        dicDialog(NameOf(Frm_NendoKoushin_Confirm)) = Sub(dlg) DirectCast(dlg, Frm_NendoKoushin_Confirm).Button2.PerformClick()
+        dicDialog(NameOf(Frm_Dialog_Progress)) = AddressOf CloseWhenDone
         frm.btnNendoKoushin.Enabled = True    '3月15日～5月31日に押せる
         frm.btnNendoKoushin.PerformClick()
 
@@ -336,7 +339,7 @@ Public Class JidouMasterTests
         Try
             intShisetsuCount = 2
             Dim frm = OpenMaster()
-            dicDialog(GetType(Frm_Serch_Shisetsu)) = Sub(dlg)
+            dicDialog(NameOf(Frm_Serch_Shisetsu)) = Sub(dlg)
                                                          Dim serch = DirectCast(dlg, Frm_Serch_Shisetsu)
                                                          serch.txtShisetsuCd.Text = SHISETSU & "1"
                                                          serch.btnShisetsuKensaku.PerformClick()
@@ -359,7 +362,7 @@ Public Class JidouMasterTests
         SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
         Dim frm = OpenMaster()
         SelectRow(frm, JIDOU, "202404")
-        dicDialog(GetType(Frm_PreEnchouTime)) = Sub(dlg)
+        dicDialog(NameOf(Frm_PreEnchouTime)) = Sub(dlg)
                                                     Dim encho = DirectCast(dlg, Frm_PreEnchouTime)
                                                     encho.dtpNendo.Value = #4/1/2024#
                                                     encho.dgvEnchouTime.Rows(0).Cells(2).Value = "1.5"
@@ -371,6 +374,106 @@ Public Class JidouMasterTests
 
         Assert.Equal("202404:1.5:2,202503::0.5", Sql("SELECT STRING_AGG(TAISYO_DATE || ':' || COALESCE(ENCHOURIYOU_TIME_ASA::TEXT, '') || ':' || ENCHOURIYOU_TIME_YU, ',' ORDER BY TAISYO_DATE) FROM T_PRE_ENCHOUTIME WHERE SHISETSU_NO = @S AND NINTEISHO_NO = @P0", JIDOU))
         Assert.Equal(2, GetToshoEnchoTorokuUmu(SHISETSU, JIDOU, "202404", "202503"))
+    End Sub
+
+    <Fact>
+    Public Sub Excel取込でシートの児童が登録される()
+        Dim strFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "JidouMasterTests_" & Guid.NewGuid.ToString("N") & ".xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook
+            Dim ws = wb.AddWorksheet("計算ワークシート")
+            ws.Cell(1, 1).Value = "児童情報Excelシート"
+            '列番号、桁数（5行目）、コード種別（7行目）、値（12行目）
+            For Each col As String() In {({"3", "10", "", SHISETSU}), ({"7", "6", "", "202404"}), ({"19", "20", "", "取込 三郎"}), ({"21", "20", "", "ﾄﾘｺﾐ ｻﾌﾞﾛｳ"}),
+                                        ({"35", "8", "", "20210601"}), ({"40", "1", "022032", "0"}), ({"43", "13", "", JIDOU}), ({"59", "1", "022001", "2"}),
+                                        ({"63", "2", "020422", "02"}), ({"70", "2", "SK0010", "00"}), ({"99", "8", "", "20240401"})}
+                ws.Cell(5, CInt(col(0))).SetValue(col(1))
+                ws.Cell(7, CInt(col(0))).SetValue(col(2))
+                ws.Cell(12, CInt(col(0))).SetValue(col(3)).SetDataType(ClosedXML.Excel.XLDataType.Text)
+            Next
+            wb.SaveAs(strFile)
+        End Using
+        Dim frm = OpenMaster()
+        dicDialog("児童情報Excel取り込み") = Sub(dlg)
+                                               Dim ctls As New List(Of Control)
+                                               Dim st As New Stack(Of Control)(dlg.Controls.Cast(Of Control))
+                                               While st.Count > 0
+                                                   ctls.Add(st.Peek)
+                                                   For Each c As Control In st.Pop.Controls
+                                                       st.Push(c)
+                                                   Next
+                                               End While
+                                               ctls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = strFile
+                                               ctls.OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text.Contains("開く")).PerformClick()
+                                           End Sub
+        Try
+            frm.btnExcel.PerformClick()
+        Finally
+            IO.File.Delete(strFile)
+        End Try
+
+        Assert.Equal("登録が完了しました。", lstMessage.Last)
+        Assert.Equal({"202404,,"}, Rireki(JIDOU))
+        Assert.Equal("取込　三郎/ﾄﾘｺﾐ ｻﾌﾞﾛｳ/2/02/00/2024-04-01", Sql("SELECT JIDOU_NAME || '/' || JIDOU_KANA_NAME || '/' || NINTEI_KBN || '/' || HOIKUHITSUYORYO_KBN || '/' || FUTAN_KBN_KUNI || '/' || NYUSHO_DATE FROM M_JIDOUJOHO WHERE SHISETSU_NO = @S"))
+    End Sub
+
+    <Fact>
+    Public Sub 認定証番号は数字だけ入り13桁に0で埋められる()
+        Dim frm = OpenMaster()
+        Dim e As New KeyPressEventArgs("a"c)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm.txtJidouCd, {e})
+        frm.txtJidouCd.Text = "66001"
+        GetType(Control).GetMethod("OnValidated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm.txtJidouCd, {EventArgs.Empty})
+
+        Assert.True(e.Handled)
+        Assert.Equal(JIDOU, frm.txtJidouCd.Text)
+    End Sub
+
+    <Fact>
+    Public Sub 修正で施設にある別の児童の認定証番号には変えられない()
+        SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
+        SeedJidou(JIDOU2, "202404", Nothing, #4/1/2024#)
+        Dim frm = OpenMaster()
+        SelectRow(frm, JIDOU, "202404")
+
+        ExecMain(frm.btnSyusei, Sub(main) main.txtJidouCd.Text = JIDOU2)
+
+        Assert.Contains("すでに同じ認定証番号のレコードが存在します。認定証番号を確認してください。", lstMessage)
+        Assert.Equal({"202404,,"}, Rireki(JIDOU))
+    End Sub
+
+    <Fact>
+    Public Sub 負担区分は保育必要量に合う区分だけから選べる()
+        Dim frm = OpenMaster()
+        Dim dicHutanKb As New Dictionary(Of String, String())
+        dicDialog(NameOf(Frm_Jidou_Master_Main)) = Sub(dlg)
+                                                       Dim main = DirectCast(dlg, Frm_Jidou_Master_Main)
+                                                       main.cmbNinteiKb.SelectedIndex = 1
+                                                       For Each strHoiku As String In {"保育標準時間", "保育短時間"}
+                                                           main.cboHoikuHituyoRyo.SelectedIndex = main.cboHoikuHituyoRyo.FindString(strHoiku)
+                                                           dicHutanKb(strHoiku) = main.cmbHutanKb.Items.Cast(Of String).Select(Function(t) t.Substring(t.Length - 3).Trim).ToArray
+                                                       Next
+                                                       main.btnBackSansho.PerformClick()
+                                                   End Sub
+        frm.btnShinki.PerformClick()
+
+        Assert.Equal({"21", "22"}, dicHutanKb("保育標準時間"))
+        Assert.Equal({"48", "49"}, dicHutanKb("保育短時間"))
+    End Sub
+
+    <Fact>
+    Public Sub 履歴の開始月では分割しない()
+        SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
+        Dim frm = OpenMaster()
+        SelectRow(frm, JIDOU, "202404")
+        dicDialog(NameOf(Frm_Dialog_Kakorirekitsuika)) = Sub(dlg)
+                                                             Dim bunkatsu = DirectCast(dlg, Frm_Dialog_Kakorirekitsuika)
+                                                             bunkatsu.dtpTekiyouYMD_Kaishi.Value = #4/1/2024#
+                                                             bunkatsu.btnExec.PerformClick()
+                                                         End Sub
+        frm.btnKakoRireki.PerformClick()
+
+        Assert.Equal({"指定した年月と同一の適用期間（開始）の履歴が既に存在します。"}, lstMessage)
+        Assert.Equal({"202404,,"}, Rireki(JIDOU))
     End Sub
 
 End Class
