@@ -34,7 +34,7 @@ Public Class JidouMasterTests
         For Each strTable As String In {"M_JIDOUJOHO", "T_PRE_ENCHOUTIME", "M_SHISETSUJOHO"}
             Sql("DELETE FROM " & strTable & " WHERE SHISETSU_NO = @S")
         Next
-        Sql("INSERT INTO M_SHISETSUJOHO (SHISETSU_NO, SHISETSU_NAME, SHISETSU_SBT, SHISETSU_TYPE, SHISETSU_TEKIYOU_START, SHISETSU_TEKIYOU_END) VALUES (@S, 'テスト幼稚園', '01', '01', '201504', NULL)")
+        Sql("INSERT INTO M_SHISETSUJOHO (SHISETSU_NO, SHISETSU_NAME, SHISETSU_SBT, SHISETSU_TYPE, SHISETSU_TEKIYOU_START, SHISETSU_TEKIYOU_END) VALUES (@S, 'テスト保育園', '01', '01', '201504', NULL)")
         ncnShisetsuConn = New NpgsqlConnection(DBCONNECTION)
         ncnShisetsuConn.Open()
         ShisetsuInf("WHERE SHISETSU_NO = '" & SHISETSU & "'")
@@ -54,6 +54,9 @@ Public Class JidouMasterTests
         Next
         ndrShisetsuData.Close()
         ncnShisetsuConn.Close()
+        For Each strTable As String In {"M_JIDOUJOHO", "T_PRE_ENCHOUTIME", "M_SHISETSUJOHO"}
+            Sql("DELETE FROM " & strTable & " WHERE SHISETSU_NO = @S")
+        Next
     End Sub
 
     ''' <summary>メッセージボックスに答え、登録されたモーダル画面を操作する</summary>
@@ -266,6 +269,7 @@ Public Class JidouMasterTests
 
         Assert.Equal({"202404,202409,", "202410,,"}, Rireki(JIDOU))
         Assert.Equal("2024年10月", frm.dgvJidou_Master.CurrentRow.Cells(12).Value)
+        Assert.Contains("適用期間（開始）：2024年10月の履歴を追加しました。", lstMessage.Last)
     End Sub
 
     <Fact>

@@ -229,7 +229,7 @@ Partial Public Class Frm_Jidou_Master
                     End If
 
                     MessageBox.Show("適用期間（開始）：" & Format(CDate(Format(CInt(myReader("JIDOU_TEKIYOU_START")), "0000/00/'01'")), "yyyy年M月") & "の履歴をコピーし、" & vbCrLf &
-                    "適用期間（開始）：" & frmKakoRirekiBunkatsu.dtpTekiyouYMD_Kaishi.Text & "の履歴を追加しました。" & vbCrLf &
+                    "適用期間（開始）：" & Format(frmKakoRirekiBunkatsu.dtpTekiyouYMD_Kaishi.Value, "yyyy年M月") & "の履歴を追加しました。" & vbCrLf &
                     "「修正」ボタンを押して内容を修正して下さい。", "確認", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
 

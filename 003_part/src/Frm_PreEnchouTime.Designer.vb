@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Frm_PreEnchouTime
-    Inherits Frm_Base_View
+    Inherits Frm_Base_Main
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -33,6 +33,7 @@ Partial Class Frm_PreEnchouTime
         Me.dgcEnchouTimeYu = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.dgcShortEnchouTimeAsa = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.dgcShortEnchouTimeYu = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.btnBack = New System.Windows.Forms.Button()
         Me.btnExec = New System.Windows.Forms.Button()
         CType(Me.dgvEnchouTime, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -143,6 +144,19 @@ Partial Class Frm_PreEnchouTime
         Me.dgcShortEnchouTimeYu.Name = "dgcShortEnchouTimeYu"
         Me.dgcShortEnchouTimeYu.Width = 200
         '
+        'btnBack
+        '
+        Me.btnBack.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnBack.BackColor = System.Drawing.Color.FromArgb(CType(CType(40, Byte), Integer), CType(CType(82, Byte), Integer), CType(CType(74, Byte), Integer))
+        Me.btnBack.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnBack.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
+        Me.btnBack.ForeColor = System.Drawing.Color.WhiteSmoke
+        Me.btnBack.Location = New System.Drawing.Point(8, 649)
+        Me.btnBack.Name = "btnBack"
+        Me.btnBack.Size = New System.Drawing.Size(107, 31)
+        Me.btnBack.Text = "戻　る"
+        Me.btnBack.UseVisualStyleBackColor = False
+        '
         'btnExec
         '
         Me.btnExec.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -150,7 +164,7 @@ Partial Class Frm_PreEnchouTime
         Me.btnExec.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnExec.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
         Me.btnExec.ForeColor = System.Drawing.Color.WhiteSmoke
-        Me.btnExec.Location = New System.Drawing.Point(893, 653)
+        Me.btnExec.Location = New System.Drawing.Point(896, 649)
         Me.btnExec.Name = "btnExec"
         Me.btnExec.Size = New System.Drawing.Size(107, 31)
         Me.btnExec.Text = "登　録"
@@ -158,9 +172,11 @@ Partial Class Frm_PreEnchouTime
         '
         'Frm_PreEnchouTime
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(12.0!, 22.0!)
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 15.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.White
         Me.ClientSize = New System.Drawing.Size(1008, 690)
+        Me.Controls.Add(Me.btnBack)
         Me.Controls.Add(Me.btnExec)
         Me.Controls.Add(Me.dgvEnchouTime)
         Me.Controls.Add(Me.dtpNendo)
@@ -170,6 +186,8 @@ Partial Class Frm_PreEnchouTime
         Me.Controls.Add(Me.txtJidouCd)
         Me.Controls.Add(Me.lblJidouCd)
         Me.Name = "Frm_PreEnchouTime"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         CType(Me.dgvEnchouTime, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
@@ -189,5 +207,6 @@ Partial Class Frm_PreEnchouTime
     Friend WithEvents dgcEnchouTimeYu As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents dgcShortEnchouTimeAsa As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents dgcShortEnchouTimeYu As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents btnBack As System.Windows.Forms.Button
     Friend WithEvents btnExec As System.Windows.Forms.Button
 End Class

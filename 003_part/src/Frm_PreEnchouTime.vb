@@ -11,6 +11,12 @@ Public Class Frm_PreEnchouTime
 
     Private Sub Frm_PreEnchouTime_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
+        lblBaseUserNm.Visible = False
+        btnBaseLogOut.Visible = False
+        btnBaseVersion.Visible = False
+        brnBaseExit.Visible = False
+        btnBaseMenu.Visible = False
+
         '今年度を初期表示（年度の変更で一覧を表示する）
         dtpNendo.Value = New Date(Today.AddMonths(-3).Year, 4, 1)
 
@@ -98,9 +104,15 @@ Public Class Frm_PreEnchouTime
         If Data_Koushin_End() Then
             LogClass.OutDebugLog(strUser_Id & " 【延長利用時間登録】　", "")
             MessageBox.Show("登録が完了しました。", "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            intFormCnt -= 1
             Me.Close()
         End If
 
+    End Sub
+
+    Private Sub btnBack_Click(sender As Object, e As EventArgs) Handles btnBack.Click
+        intFormCnt -= 1
+        Me.Close()
     End Sub
 
     ''' <summary>
