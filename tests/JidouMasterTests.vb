@@ -282,6 +282,7 @@ Public Class JidouMasterTests
         frm.btnSakujo.PerformClick()
 
         Assert.Equal({"202404,,"}, Rireki(JIDOU))
+        Assert.DoesNotContain("同一入退所履歴の退所日はクリアされます。", lstMessage)
         Assert.Equal(1, frm.dgvJidou_Master.RowCount)
     End Sub
 
