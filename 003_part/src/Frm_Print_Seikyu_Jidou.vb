@@ -1279,7 +1279,7 @@ Public Class Frm_Print_Seikyu_Jidou
 
         ' Worked case: era + "02年05月01日" with flag 1 gives era + "02年5月1日"; with flag 0 the input
         ' era + "02年05月" gives era + "02年5月分".
-        sb.Append(CDate(targetStr).ToString("gg", jpCulture) & txtDateY & "年")
+        sb.Append(CDate(StrConv(targetStr, VbStrConv.Narrow)).ToString("gg", jpCulture) & txtDateY & "年")
         sb.Append(txtDateM & "月")
 
         If intFlg = 1 Then
