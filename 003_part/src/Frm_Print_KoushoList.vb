@@ -19,7 +19,7 @@ Public Class Frm_Print_KoushoList
         Me.txtShisetsuKb.Text = DSet("020405", ndrShisetsuData.Item("SHISETSU_SBT").ToString(), False, 0)
 
         '対象期間（初期表示）
-        Me.dtpZaisekiYMD.Text = Today()
+        Me.dtpZaisekiYMD.Value = Today()
         If Not Me.DesignMode Then
             If DefaultCalendarName = "和暦" Then
                 Me.dtpZaisekiYMD.CustomFormat = "gg y年M月"

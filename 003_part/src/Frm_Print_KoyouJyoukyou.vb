@@ -78,7 +78,7 @@ Public Class Frm_Print_KoyouJyoukyou
         Call cmbHansu.Items.Clear()
 
         '印刷条件
-        dtpTaishouYM.Text = DateAdd(DateInterval.Month, -1, Today)
+        dtpTaishouYM.Value = DateAdd(DateInterval.Month, -1, Today)
         ' Era format is applied only at run time, never in the designer.
         If Not Me.DesignMode = True Then
             If DefaultCalendarName = "和暦" Then
@@ -87,8 +87,8 @@ Public Class Frm_Print_KoyouJyoukyou
         End If
         Call shisetsuChanged(ndrShisetsuData.Item("SHISETSU_SBT").ToString())
 
-        dtpTaishouYMfrom.Text = CStr(Today)
-        dtpTaishouYMto.Text = CStr(Today)
+        dtpTaishouYMfrom.Value = CStr(Today)
+        dtpTaishouYMto.Value = CStr(Today)
         Dim arrFormFieldListNo(0 To 0) As String
         CheckedListBox1.Items.Clear()
         ' Same "yyyy年M月" text as the search button produces, so list entries stay uniform. By
@@ -100,7 +100,7 @@ Public Class Frm_Print_KoyouJyoukyou
         Call CheckedListBox1.SetItemCheckState(0, CheckState.Checked)
 
 
-        dtpOutputYMD.Text = CStr(Today)
+        dtpOutputYMD.Value = CStr(Today)
         If Not Me.DesignMode = True Then
             If DefaultCalendarName = "和暦" Then
                 dtpTaishouYMfrom.CustomFormat = "gg y年M月"

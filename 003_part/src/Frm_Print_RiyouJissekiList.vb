@@ -19,7 +19,7 @@ Public Class Frm_Print_RiyouJissekiList
         '施設・事業所種別
         Me.txtShisetsuKb.Text = DSet("020405", ndrShisetsuData.Item("SHISETSU_SBT").ToString, False, 0)
         '対象年月の初期値
-        Me.dtpTaishouYM.Text = DateAdd(DateInterval.Month, -1, Today)
+        Me.dtpTaishouYM.Value = DateAdd(DateInterval.Month, -1, Today)
 
         If Me.DesignMode = False Then
             If DefaultCalendarName = "和暦" Then

@@ -20,7 +20,7 @@ Public Class Frm_Print_SeikyuUchiwake
         '施設・事業所種別
         Me.txtShisetsuKb.Text = DSet("020405", ndrShisetsuData.Item("SHISETSU_SBT").ToString, False, 0)
         '開催年月の初期値
-        Me.dtpTaishouYM.Text = DateAdd(DateInterval.Month, -1, Today)
+        Me.dtpTaishouYM.Value = DateAdd(DateInterval.Month, -1, Today)
 
         '平成表示
         If Me.DesignMode = False Then

@@ -20,7 +20,7 @@ Public Class Frm_Print_ZaisekiJidouMeibo
         txtShisetsuKb.Text = DSet("020405", ndrShisetsuData("SHISETSU_SBT").ToString, False, 0)
 
         '当日日付をフォーム上の日付に設定
-        dtpZaisekiYMD.Text = Today
+        dtpZaisekiYMD.Value = Today
 
         '和暦表示モードの場合、UIの日付表示を和暦で表示
         If DesignMode = False Then
