@@ -31,10 +31,16 @@ Public Class ExcelTests
 
     ''' <summary>出力処理を呼ぶ。その間に出る保存ダイアログへは savePath を入れて保存し、メッセージは閉じて見出しを残す。</summary>
     Private Sub RunWithDialogs(action As Action)
+        RunWithDialogs(action, savePath, captions)
+    End Sub
+
+    ''' <summary>同上（CommonTests も使う）。onForm が True を返した画面はそちらで操作する。</summary>
+    Friend Shared Sub RunWithDialogs(action As Action, savePath As String, captions As List(Of String), Optional onForm As Func(Of Form, Boolean) = Nothing)
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                    If onForm IsNot Nothing AndAlso onForm(f) Then Continue For
                     Dim all As New List(Of Control)
                     Dim st As New Stack(Of Control)(f.Controls.Cast(Of Control))
                     While st.Count > 0
@@ -48,7 +54,7 @@ Public Class ExcelTests
                         captions.Add(f.Text)
                         f.DialogResult = DialogResult.OK
                     ElseIf f.Text = "名前を付けて保存" Then
-                        all.OfType(Of ComboBox).First(Function(c) c.Text.EndsWith(".xlsx")).Text = savePath
+                        all.OfType(Of ComboBox).First(Function(c) c.Text.EndsWith(Path.GetExtension(savePath))).Text = savePath
                         all.OfType(Of Button).First(Function(c) c.Text = "Save" OrElse c.Text.Contains("保存")).PerformClick()
                     End If
                 Next
