@@ -12,7 +12,7 @@ Public Class Frm_Print_TsukibetsuSeikyu
         Me.txtShisetsuKb.Text = DSet("020405", ndrShisetsuData.Item("SHISETSU_SBT").ToString, False, 0)
         ' This is three months before today, moved to April 1 by the ValueChanged handler. For
         ' example, 2025-02-10 becomes 2024-11-10, then 2024/04/01.
-        Me.DateTimePicker1.Text = Today.AddMonths(-3)
+        Me.DateTimePicker1.Value = Today.AddMonths(-3)
 
 
         ' With a single facility there is nothing to choose, so the search button is hidden.
