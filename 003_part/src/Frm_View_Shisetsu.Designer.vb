@@ -59,7 +59,6 @@ Partial Class Frm_View_Shisetsu
         '
         'Frm_View_Shisetsu
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 15.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(1008, 690)
         Me.Controls.Add(Me.Panel1)
@@ -69,7 +68,7 @@ Partial Class Frm_View_Shisetsu
         Me.Controls.SetChildIndex(Me.Panel1, 0)
         CType(Me.dgvData, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel1.ResumeLayout(False)
-        Me.ResumeLayout(False)
+        Me.ResumeLayout(True)
 
     End Sub
 
