@@ -151,7 +151,7 @@ Partial Class Frm_Shisetsu_Master
         Me.Button1.TabIndex = 7
         Me.Button1.Text = "履歴一覧"
         Me.Button1.UseVisualStyleBackColor = False
-        Me.Button1.Visible = False
+        Me.Button1.Visible = True
         '
         'chkTekiyou
         '
