@@ -24,6 +24,8 @@ Public Class JidouMasterTests
     Private strAnswer As String = "Yes"
     ''' <summary>モーダル画面（型名か見出し）が開いた時の操作</summary>
     Private ReadOnly dicDialog As New Dictionary(Of String, Action(Of Form))
+    ''' <summary>操作した画面と操作した時刻（登録できずに開いたままの画面を閉じるため）</summary>
+    Private ReadOnly dicActed As New Dictionary(Of Form, Date)
     Private WithEvents tmrAuto As New System.Windows.Forms.Timer With {.Interval = 100}
 
     Public Sub New()
@@ -73,6 +75,9 @@ Public Class JidouMasterTests
                 dicDialog.Remove(strKey)
                 '操作で開くメッセージボックスにも答えられるよう、タイマーの外で操作する
                 frm.BeginInvoke(act, frm)
+                dicActed(frm) = Now
+            ElseIf dicActed.ContainsKey(frm) AndAlso Now > dicActed(frm).AddSeconds(5) Then
+                frm.Close()
             End If
         Next
     End Sub
