@@ -31,6 +31,7 @@ Public Class JidouMasterTests
     Public Sub New()
         Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("ja-JP")
         Thread.CurrentThread.CurrentUICulture = CultureInfo.GetCultureInfo("ja-JP")
+        '共有DBでなく別のデータベース（schema.sql・seed.sql を読み込んだもの）で動かす時は、その名前を CHILD_DB に入れる
         If Environment.GetEnvironmentVariable("CHILD_DB") <> "" Then DBCONNECTION = DBCONNECTION.Replace("SEIKYU_SOLNERA", Environment.GetEnvironmentVariable("CHILD_DB"))
         strUser_Id = "T066" : strUser_Name = "テスト"
         For Each strTable As String In {"M_JIDOUJOHO", "T_PRE_ENCHOUTIME", "M_SHISETSUJOHO"}
