@@ -24,11 +24,14 @@ Public Class JidouMasterTests
     Private strAnswer As String = "Yes"
     ''' <summary>モーダル画面（型名か見出し）が開いた時の操作</summary>
     Private ReadOnly dicDialog As New Dictionary(Of String, Action(Of Form))
+    ''' <summary>操作した画面と操作した時刻（登録できずに開いたままの画面を閉じるため）</summary>
+    Private ReadOnly dicActed As New Dictionary(Of Form, Date)
     Private WithEvents tmrAuto As New System.Windows.Forms.Timer With {.Interval = 100}
 
     Public Sub New()
         Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("ja-JP")
         Thread.CurrentThread.CurrentUICulture = CultureInfo.GetCultureInfo("ja-JP")
+        '共有DBでなく別のデータベース（schema.sql・seed.sql を読み込んだもの）で動かす時は、その名前を CHILD_DB に入れる
         If Environment.GetEnvironmentVariable("CHILD_DB") <> "" Then DBCONNECTION = DBCONNECTION.Replace("SEIKYU_SOLNERA", Environment.GetEnvironmentVariable("CHILD_DB"))
         strUser_Id = "T066" : strUser_Name = "テスト"
         For Each strTable As String In {"M_JIDOUJOHO", "T_PRE_ENCHOUTIME", "M_SHISETSUJOHO"}
@@ -73,6 +76,9 @@ Public Class JidouMasterTests
                 dicDialog.Remove(strKey)
                 '操作で開くメッセージボックスにも答えられるよう、タイマーの外で操作する
                 frm.BeginInvoke(act, frm)
+                dicActed(frm) = Now
+            ElseIf dicActed.ContainsKey(frm) AndAlso Now > dicActed(frm).AddSeconds(5) Then
+                frm.Close()
             End If
         Next
     End Sub
