@@ -156,7 +156,7 @@ Partial Class Frm_Menu
         '
         Me.btnJidouMeisai.Anchor = System.Windows.Forms.AnchorStyles.Right
         Me.btnJidouMeisai.BackColor = System.Drawing.Color.FromArgb(CType(CType(40, Byte), Integer), CType(CType(82, Byte), Integer), CType(CType(74, Byte), Integer))
-        Me.btnJidouMeisai.Enabled = False
+        Me.btnJidouMeisai.Enabled = True
         Me.btnJidouMeisai.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnJidouMeisai.Font = New System.Drawing.Font("メイリオ", 18.0!, System.Drawing.FontStyle.Bold)
         Me.btnJidouMeisai.ForeColor = System.Drawing.Color.WhiteSmoke

@@ -533,7 +533,7 @@ Partial Class Frm_Seikyu
         Me.btnShinki.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnShinki.BackColor = System.Drawing.Color.FromArgb(CType(CType(222, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(0, Byte), Integer))
         Me.btnShinki.CausesValidation = False
-        Me.btnShinki.Enabled = False
+        Me.btnShinki.Enabled = True
         Me.btnShinki.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnShinki.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
         Me.btnShinki.ForeColor = System.Drawing.Color.WhiteSmoke
