@@ -9,6 +9,12 @@ Imports Xunit
 ''' WinForms を使うので DISPLAY（Xvfb）が必要。
 ''' </summary>
 Public Class ReportTests
+    Implements IDisposable
+
+    ''' <summary>入れたコードは他のテストの選択肢に残さない</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Exec("DELETE FROM ""FNコード"" WHERE ""システムコード"" LIKE 'T9%'")
+    End Sub
 
     Private Const CONN As String = "Server=localhost;Port=5434;Database=SEIKYU_SOLNERA;User Id=postgres;Password=x"
     Private Const SHISETSU_HOIKU As String = "T990000001"     'テスト用 保育所
