@@ -716,6 +716,8 @@ Public Class Frm_Menu
                     End If
                 End While
                 Call Data_Koushin_End()
+                ' 切った接続はプールにも残さない（以後の接続が切断済みのものを使わないように）
+                NpgsqlConnection.ClearAllPools()
                 ncmComm.Dispose()
                 ' データリーダを閉じる
                 If Not ndrData Is Nothing Then
