@@ -14,7 +14,7 @@ Public Class Frm_Print_ChinginKaizenJissekiHokoku
     ''' directory C:\App\bin gives C:\App\賃金改善実績報告\. The value is fixed when the form is
     ''' constructed.
     ''' </summary>
-    Friend CHINGIN_JISSEKIHOKOKU_FOLDER As String = Directory.GetCurrentDirectory().Substring(0, InStrRev(Directory.GetCurrentDirectory(), "\", -1, CompareMethod.Text)) & "賃金改善実績報告\"
+    Friend CHINGIN_JISSEKIHOKOKU_FOLDER As String = Directory.GetCurrentDirectory().Substring(0, InStrRev(Directory.GetCurrentDirectory(), "\", -1, CompareMethod.Text)) & "賃金改善実績報告/"
     Friend dsParam As New DataSet
     Friend rownum As Integer = 0
     Friend jiten As String

@@ -24,7 +24,7 @@ Partial Public Class Frm_Print_ChinginKaizenKeikaku
     ''' is built, so later changes to the working directory do not move it.
     ''' </summary>
     Friend CHINGIN_KEIKAKU_FOLDER As String = Directory.GetCurrentDirectory.Substring(0, InStrRev(Directory.GetCurrentDirectory, "\")) _
-                                         & "賃金改善計画\"
+                                         & "賃金改善計画/"
     Friend dsParam As New DataSet
     Friend rownum As Integer = 0
     Friend jiten As String

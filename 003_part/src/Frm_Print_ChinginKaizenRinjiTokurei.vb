@@ -10,7 +10,7 @@ Public Class Frm_Print_ChinginKaizenRinjiTokurei
     ''' The folder sits beside the current working directory, not beside the executable. For
     ''' example, C:\App\bin gives C:\App\処遇臨時特例実績報告\.
     ''' </summary>
-    Friend CHINGIN_KEIKAKU_FOLDER As String = IO.Directory.GetCurrentDirectory().Substring(0, InStrRev(IO.Directory.GetCurrentDirectory(), "\", , CompareMethod.Text)) & "処遇臨時特例実績報告\"
+    Friend CHINGIN_KEIKAKU_FOLDER As String = IO.Directory.GetCurrentDirectory().Substring(0, InStrRev(IO.Directory.GetCurrentDirectory(), "\", , CompareMethod.Text)) & "処遇臨時特例実績報告/"
 
     Friend dsParam As New DataSet  '選択された２月　臨時特例の情報
     Friend rownum As Integer = 0   '選択された２月　臨時特例の世代
