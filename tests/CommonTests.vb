@@ -32,6 +32,10 @@ Public Class CommonTests
     Public Sub New()
         Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("ja-JP")
         Thread.CurrentThread.CurrentUICulture = CultureInfo.GetCultureInfo("ja-JP")
+        '前のテストの画面は残さない（登録した画面の操作を取られないように）
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            f.Dispose()
+        Next
         strWork = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "out", "請求ソフト"))
         Directory.SetCurrentDirectory(strWork)
         strUser_Id = USER_ID : strUser_Name = "共通テスト"
@@ -322,23 +326,30 @@ Public Class CommonTests
         DbHozon(menu, strZip, "pass44")
         Sql("INSERT INTO M_USER (USER_ID, USER_NAME, USER_PASSWORD) VALUES (@U || 'x', '保存後', 'x')")
 
-        menu = New Frm_Menu
-        menu.Show()
-        dicDialog(GetType(Frm_Dialog_DB)) = Sub(f)
-            DirectCast(f, Frm_Dialog_DB).txtPassWord.Text = "pass44"
-            DirectCast(f, Frm_Dialog_DB).btnExec.PerformClick()
-            CloseProgressWhenDone()
-        End Sub
-        Dim blnOpened As Boolean = False
-        Run(Sub() menu.btnDBHukugen.PerformClick(), strZip,
-            Function(f As Form)
-                If f.Text <> "ファイルを選択してください" OrElse blnOpened Then Return False
-                blnOpened = True
-                Dim all = GetAll(f)
-                all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = strZip
-                f.BeginInvoke(Sub() all.OfType(Of Button).First(Function(c) c.Text = "Open" OrElse c.Text.Contains("開く")).PerformClick())
-                Return True
-            End Function)
+        'Mono のファイル選択画面の操作が取りこぼされることがあるので、復元が始まらなければやり直す
+        For intTry As Integer = 1 To 3
+            menu = New Frm_Menu
+            menu.Show()
+            dicDialog(GetType(Frm_Dialog_DB)) = Sub(f)
+                DirectCast(f, Frm_Dialog_DB).txtPassWord.Text = "pass44"
+                DirectCast(f, Frm_Dialog_DB).btnExec.PerformClick()
+                CloseProgressWhenDone()
+            End Sub
+            Dim blnOpened As Boolean = False
+            Run(Sub() menu.btnDBHukugen.PerformClick(), strZip,
+                Function(f As Form)
+                    If f.Text <> "ファイルを選択してください" OrElse blnOpened Then Return False
+                    blnOpened = True
+                    'Mono のファイル選択画面のファイル名欄と開くボタン
+                    Dim ofd As Object = GetType(Frm_Menu).GetField("ofdOpenFileDialog", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(menu)
+                    Dim fld = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ofd)
+                    DirectCast(fld("fileNameComboBox"), ComboBox).Text = strZip
+                    f.BeginInvoke(Sub() DirectCast(fld("openSaveButton"), Button).PerformClick())
+                    Return True
+                End Function)
+            NpgsqlConnection.ClearAllPools()
+            If Sql("SELECT COUNT(*) FROM pg_tables WHERE tablename = 'db_fukugen'") > 0 Then Exit For
+        Next
         NpgsqlConnection.ClearAllPools()
 
         Assert.Equal(0L, Sql("SELECT COUNT(*) FROM M_USER WHERE USER_ID = @U || 'x'"))

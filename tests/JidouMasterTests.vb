@@ -413,7 +413,7 @@ Public Class JidouMasterTests
                                                        st.Push(c)
                                                    Next
                                                End While
-                                               ctls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = strFile
+                                               ctls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = strFile
                                                ctls.OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text.Contains("開く")).PerformClick()
                                            End Sub
         Try
