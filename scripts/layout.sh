@@ -23,22 +23,20 @@ if [ ! -f "$OUT/UPDATE/VerSys.ini" ]; then
 fi
 
 cd "$W"
-# PostgreSQL のコマンド（strDbBinPath = "pgsql\bin\"、削除時の保存は C:\Program Files (x86)\...）。
-# 引数のファイル名（"LOG\DB_DMP_FILE.dmp" など）の \ を / にして、この機械の pg_dump / pg_restore を呼ぶ。
+# PostgreSQL のコマンド（strDbBinPath = "pgsql/bin/"、削除時の保存は C:\Program Files (x86)\...）
 mkdir -p pgsql/bin
 for c in pg_dump pg_restore; do
-  rm -f "pgsql/bin/$c"
-  printf '#!/bin/bash\na=()\nfor x in "$@"; do a+=("${x//\\\\//}"); done\nexec %s "${a[@]}"\n' "$PGBIN/$c" > "pgsql/bin/$c"
-  chmod +x "pgsql/bin/$c"
-  lnk "pgsql/bin/$c" "pgsql\\bin\\$c"
+  lnk "$PGBIN/$c" "pgsql/bin/$c"
 done
-lnk pgsql/bin/pg_dump 'C:\Program Files (x86)\PostgreSQL\9.3\bin\pg_dump'
-lnk pgsql/bin/pg_dump 'C:\Program Files\PostgreSQL\9.3\bin\pg_dump'
-# LOG\ : pg_dump と DotNetZip はこの名前のファイルを作業フォルダに作るので、LOG\ は作業フォルダ自身
+lnk "$PGBIN/pg_dump" 'C:\Program Files (x86)\PostgreSQL\9.3\bin\pg_dump'
+lnk "$PGBIN/pg_dump" 'C:\Program Files\PostgreSQL\9.3\bin\pg_dump'
+# LOG/ : 自動バックアップ・削除時の保存の置き場
 lnk ../log LOG
-lnk . 'LOG\'
 # 賃金改善・処遇臨時特例のフォルダは ..\X\ と同じもの
 for d in 賃金改善計画 賃金改善実績報告 処遇臨時特例実績報告; do
   lnk "../$d" "$d"
   lnk "../$d" "$d\\"
 done
+# Process.Start(ファイル) は Mono では xdg-open で開く: 既定のアプリの代わりに notepad.exe の代替で見せる
+printf '#!/bin/sh\nexec mono "%s/notepad.exe" "$@"\n' "$W" > xdg-open
+chmod +x xdg-open

@@ -55,11 +55,16 @@ Public Class ExcelTests
 
     ''' <summary>出力処理を呼ぶ。その間に出る保存ダイアログへは savePath を入れて保存し、メッセージは閉じて見出しを残す。</summary>
     Private Sub RunWithDialogs(action As Action)
+        RunWithDialogs(action, savePath, captions)
+    End Sub
+
+    ''' <summary>同上（CommonTests も使う）。onForm が True を返した画面はそちらで操作する。</summary>
+    Friend Shared Sub RunWithDialogs(action As Action, savePath As String, captions As List(Of String), Optional onForm As Func(Of Form, Boolean) = Nothing)
         Dim t As New Timer With {.Interval = 200}
         Dim saved As New HashSet(Of Form)
         AddHandler t.Tick,
             Sub()
-                Dim forms As Form() = Application.OpenForms.Cast(Of Form).ToArray()
+                Dim forms As Form() = Application.OpenForms.Cast(Of Form).Where(Function(f) onForm Is Nothing OrElse Not onForm(f)).ToArray()
                 Dim boxes As Form() = forms.Where(Function(f) f.GetType().FullName.Contains("MessageBox")).ToArray()
                 For Each f As Form In boxes
                     captions.Add(f.Text)
@@ -76,7 +81,7 @@ Public Class ExcelTests
                             st.Push(cc)
                         Next
                     End While
-                    all.OfType(Of ComboBox).First(Function(c) c.Text.Contains(".")).Text = savePath
+                    all.OfType(Of ComboBox).First(Function(c) c.Text.EndsWith(Path.GetExtension(savePath))).Text = savePath
                     all.OfType(Of Button).First(Function(c) c.Text = "Save" OrElse c.Text.Contains("保存")).PerformClick()
                 Next
             End Sub

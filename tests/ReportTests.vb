@@ -9,6 +9,12 @@ Imports Xunit
 ''' WinForms を使うので DISPLAY（Xvfb）が必要。
 ''' </summary>
 Public Class ReportTests
+    Implements IDisposable
+
+    ''' <summary>入れたコードは他のテストの選択肢に残さない</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Exec("DELETE FROM ""FNコード"" WHERE ""システムコード"" LIKE 'T9%'")
+    End Sub
 
     Private Const CONN As String = "Server=localhost;Port=5434;Database=SEIKYU_SOLNERA;User Id=postgres;Password=x"
     Private Const SHISETSU_HOIKU As String = "T990000001"     'テスト用 保育所
@@ -93,7 +99,7 @@ Public Class ReportTests
              "('" & SHISETSU_HOIKU & "','T9J02','202404','阿部　一郎','アベ　イチロウ','2022-10-01','阿部　次郎','アベ　ジロウ','川崎市幸区4-4','201号','2','2024-04-01','2024-04-01',20000)," &
              "('" & SHISETSU_HOIKU & "','T9J03','202404','伊藤　三郎','イトウ　サブロウ','2023-10-01','伊藤　四郎','イトウ　シロウ','川崎市幸区5-5','','3','2024-04-01','2024-06-01',0)")
         Exec("INSERT INTO T_SEIKYUM_S_M (SHISETSU_NO,SHIKYUTAISYO_DATE,HAN_NO,SEIKYU_DATE,JYOSEIGAKU_SISETSU,SONOTAGAKU_SISETSU,SEIKYUGOUKEIGAKU_SISETU,YOBI_05) VALUES " &
-             "('" & SHISETSU_HOIKU & "','202405',1,'2024-06-10',12000,3000,515000,'Y5')," &
+             "('" & SHISETSU_HOIKU & "','202405',1,'2024-06-10',12000,3000,515000,5)," &
              "('" & SHISETSU_YOUCHI & "','202405',1,'2024-06-10',0,0,230000,NULL)")
         Exec("INSERT INTO T_SEIKYUM_KIHON (SHISETSU_NO,SHIKYUTAISYO_DATE,HAN_NO,KAISHOTIME_1_MON_START,KAISHOTIME_1_MON_END,KAISHOTIME_1_SUT_START,KAISHOTIME_1_SUT_END," &
              "KAISHOTIME_23_WEEKDAY_START,KAISHOTIME_23_WEEKDAY_END,KAISHOTIME_23_SUT_START,KAISHOTIME_23_SUT_END,STDTIME_23_WEEKDAY_START,STDTIME_23_WEEKDAY_END,STDTIME_23_SUT_START,STDTIME_23_SUT_END," &
@@ -146,7 +152,7 @@ Public Class ReportTests
         Assert.Equal("515000", r("SEIKYUGOUKEIGAKU_SISETU"))
         Assert.Equal("1", r("HAN_NO"))
         Assert.Equal("141305", r("CITY_CD"))
-        Assert.Equal("Y5", r("KOUTEIKAKAKU_SISETSU"))
+        Assert.Equal("5", r("KOUTEIKAKAKU_SISETSU"))
 
         Dim g As New P_SK002.SK002
         WithArgs({"P_SK002.exe", SHISETSU_YOUCHI, "202405", "02", "1", CONN, "141305"}, Sub() g.Show())

@@ -46,12 +46,13 @@ INSERT INTO fn_seed (kind, code, name, abbr1, abbr2, bunrui1) VALUES
 ('020406', '06', '6/100地域', '6/100', '6/100', NULL),
 ('020406', '07', '3/100地域', '3/100', '3/100', NULL),
 ('020406', '08', 'その他地域', 'その他', 'その他', NULL),
--- 020422 保育必要量 (Frm_Seikyu_Jidou.vb HOIKUHITUYOU*: 00 標準時間, 01 短時間, 02 みなし)
-('020422', '00', '保育標準時間', '標準', '標準時間', NULL),
+-- 020422 保育必要量 (Frm_Jidou_Master_Main.vb hoikuMu/hoikuTan/hoikuHyou: 00 無, 01 短時間, 02 標準; Module1.7.vb '02' 標準時間)
+('020422', '00', '無', '無', '無', NULL),
 ('020422', '01', '保育短時間', '短時間', '短時間', NULL),
-('020422', '02', 'みなし', 'みなし', 'みなし', NULL),
--- 022005 保育必要量 (1号の子どもの一覧, Frm_Jidou_Master_Main.2.vb)
-('022005', '00', '教育標準時間', '教育標準', '教育標準', NULL),
+('020422', '02', '保育標準時間', '標準', '標準時間', NULL),
+-- 022005 保育必要量 (2号・3号の子どもの一覧, Frm_Jidou_Master_Main.2.vb)
+('022005', '01', '保育短時間', '短時間', '短時間', NULL),
+('022005', '02', '保育標準時間', '標準', '標準時間', NULL),
 -- 020423 従業員枠児童
 ('020423', '0', '該当しない', '非該当', '非該当', NULL),
 ('020423', '1', '従業員枠', '従業員枠', '従業員', NULL),
@@ -68,6 +69,8 @@ INSERT INTO fn_seed (kind, code, name, abbr1, abbr2, bunrui1) VALUES
 -- 022036 負担区分 (基準額; Module1.vb hutanKb48 "48")
 ('022036', '01', '生活保護世帯', '生活保護', '生保', NULL),
 ('022036', '02', '市町村民税非課税世帯', '非課税', '非課税', NULL),
+('022036', '21', '生活保護世帯（保育標準時間）', '生活保護', '生保', NULL),
+('022036', '22', '市町村民税非課税世帯（保育標準時間）', '非課税', '非課税', NULL),
 ('022036', '48', '市町村民税所得割課税額48,600円未満', '48,600円未満', '48未満', NULL),
 ('022036', '49', '市町村民税所得割課税額48,600円以上', '48,600円以上', '48以上', NULL),
 -- 023111 曜日 (Frm_Seikyu_Jidou.3.vb: the first character of the name is the grid's weekday)
@@ -130,3 +133,48 @@ SELECT kind, code, code, name, abbr1, abbr2, bunrui1, '10000101', '99981231',
        row_number() OVER (PARTITION BY kind ORDER BY seq)
 FROM fn_seed ORDER BY seq;
 DROP TABLE fn_seed;
+
+-- SK0020 月別入力の入力種別 (Frm_Shisetsu_Master_Main cM_NYURYOKU_SBT → Frm_Monthly_Input_Master_Main_Combo,
+-- M_MONTHLY_INPUT_S): システムコード = INPUT_SBT as the program reads it, コード名称 = kind name,
+-- コード略語1 = classification caption (BUNRUI1; none: no classification), コード略語2 = value column header,
+-- 分類コード1 = classification code kind, 分類コード2 = value code kind (the cells are combo boxes of it).
+--   01 月初児童数 (Module1.8.vb Get_Gessho_JidouSu, BUNRUI1 = 認定区分)
+--   02 市外初日児童数 (________.2.vb Get_ShigaiShojitsuJidosu, Get_Gessho_SHIGAI_JidouSu, BUNRUI1 = 認定区分)
+--   04 産明け保育優先職員数 (Check_SANAKE, Module1.6.vb 産明保育優先職員数, Frm_CSV_Output.5.vb)
+--   05 年度限定型保育の児童数 (Module1.8.vb Get_Gessho_NendoGentei_JidouSu, BUNRUI1 04 ０歳児 … 01 ４・５歳児)
+--   06 副食費実施日数 (Module1.12.vb Get_Fukushokuhi_JissiNissu, iKyushokuNissu, capped at 25)
+--   07 土曜日閉所日数 (Module1.12.vb Get_DoyoHeishoNissuKbn: 1 1日, 2 2日, 3 3日以上, 4 全て, blank 無)
+--   08 地域活動実費 (Module1.12.vb GetChiikiKatsudoJippi, ________.2.vb Get_ChiikiKatsudoJippi, yen)
+-- Value kinds: SK0021 人数 0-99, SK0022 日数 0-31, SK0023 土曜日閉所日数 1-4 (07 shows コード略語1),
+-- SK0024 円 0-100,000 by 1,000. The cells show コード名称 (07: コード略語1) and Mono's grid combo stores the shown
+-- text as the value, so the shown text is the code itself. Classification kind SK0025 年齢区分 for 05;
+-- 02 and 01 use 022001 認定区分.
+INSERT INTO "FNコード" ("コード種別ID", "システムコード", "コード", "コード名称", "コード略語1", "コード略語2",
+                        "分類コード1", "分類コード2", "開始年月日", "終了年月日", "順序")
+SELECT kind, code, code, name, abbr1, abbr2, bunrui1, bunrui2, '10000101', '99981231',
+       row_number() OVER (PARTITION BY kind ORDER BY seq)
+FROM (VALUES
+  (1, 'SK0020', '01', '月初児童数', '認定区分', '児童数（人）', '022001', 'SK0021'),
+  (2, 'SK0020', '02', '市外初日児童数', '認定区分', '児童数（人）', '022001', 'SK0021'),
+  (3, 'SK0020', '04', '産明け保育優先職員数', NULL, '職員数（人）', NULL, 'SK0021'),
+  (4, 'SK0020', '05', '年度限定型保育の児童数', '年齢区分', '児童数（人）', 'SK0025', 'SK0021'),
+  (5, 'SK0020', '06', '副食費実施日数', NULL, '日数（日）', NULL, 'SK0022'),
+  (6, 'SK0020', '07', '土曜日閉所日数', NULL, '閉所日数(3:3日以上,4:全て)', NULL, 'SK0023'),
+  (7, 'SK0020', '08', '地域活動実費', NULL, '実費（円）', NULL, 'SK0024'),
+  (8, 'SK0023', '1', '1日', '1', '1日', NULL, NULL),
+  (9, 'SK0023', '2', '2日', '2', '2日', NULL, NULL),
+  (10, 'SK0023', '3', '3日以上', '3', '3日以上', NULL, NULL),
+  (11, 'SK0023', '4', '全て', '4', '全て', NULL, NULL),
+  (12, 'SK0025', '04', '０歳児', '０歳児', '0歳', NULL, NULL),
+  (13, 'SK0025', '03', '１・２歳児', '１・２歳児', '1・2歳', NULL, NULL),
+  (14, 'SK0025', '02', '３歳児', '３歳児', '3歳', NULL, NULL),
+  (15, 'SK0025', '01', '４・５歳児', '４・５歳児', '4・5歳', NULL, NULL)
+) AS t (seq, kind, code, name, abbr1, abbr2, bunrui1, bunrui2);
+
+INSERT INTO "FNコード" ("コード種別ID", "システムコード", "コード", "コード名称", "コード略語1", "コード略語2",
+                        "開始年月日", "終了年月日", "順序")
+SELECT kind, n::text, n::text, n::text, n::text, n::text,
+       '10000101', '99981231', row_number() OVER (PARTITION BY kind ORDER BY n)
+FROM (SELECT 'SK0021' AS kind, generate_series(0, 99) AS n
+      UNION ALL SELECT 'SK0022', generate_series(0, 31)
+      UNION ALL SELECT 'SK0024', generate_series(0, 100000, 1000)) AS v;

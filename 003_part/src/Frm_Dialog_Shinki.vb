@@ -5,7 +5,7 @@ Public Class Frm_Dialog_Shinki
     Public ReadOnly Property TaishouYM() As String
         Get
             ' Returns the text shown by the custom format, not a Date; July 2014 gives "2014年7月".
-            Return Me.dtpTaishouYM.Text
+            Return Format(Me.dtpTaishouYM.Value, Me.dtpTaishouYM.CustomFormat)
         End Get
     End Property
 
@@ -18,7 +18,7 @@ Public Class Frm_Dialog_Shinki
 
     Private Sub Frm_Dialog_Shinki_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The ValueChanged handler then moves today's date to the 1st of its month.
-        Me.dtpTaishouYM.Text = Now
+        Me.dtpTaishouYM.Value = Now
     End Sub
 
 

@@ -31,8 +31,8 @@ Public Class Frm_Seikyu
 
         Me.Location = New Point(intLocationX, intLocationY)
 
-        dtpKaishiYM.Text = Now
-        dtpSyuryoYM.Text = Now
+        dtpKaishiYM.Value = Now
+        dtpSyuryoYM.Value = Now
         txtShisetsuCd.Text = ndrShisetsuData("SHISETSU_NO").ToString
         txtShisetsuNm.Text = ndrShisetsuData("SHISETSU_NAME").ToString
         txtShisetsuKb.Text = DSet("020405", ndrShisetsuData("SHISETSU_SBT").ToString, False, 0)
@@ -163,7 +163,7 @@ Public Class Frm_Seikyu
         strDialogTitle = "一括登録"
 
         Frm.lblSHISETSU_NO_arg.Text = txtShisetsuCd.Text
-        Frm.dtpInyouSaki.Text = Today
+        Frm.dtpInyouSaki.Value = Today
         If Frm.ShowDialog(Me) = DialogResult.OK Then
 
             Search_Kikan(0)
@@ -413,8 +413,8 @@ Public Class Frm_Seikyu
             psStartInf.UseShellExecute = False
             psStartInf.CreateNoWindow = True
 
-            Dim strFileName As String = """" & System.IO.Directory.GetCurrentDirectory.Substring(0, InStrRev(System.IO.Directory.GetCurrentDirectory, "\")) & "LOG\" & "DB_DMP_FILE.dmp" & """"
-            Dim strFilePath As String = System.IO.Directory.GetCurrentDirectory.Substring(0, InStrRev(System.IO.Directory.GetCurrentDirectory, "\")) & "LOG\"
+            Dim strFileName As String = """" & System.IO.Directory.GetCurrentDirectory.Substring(0, InStrRev(System.IO.Directory.GetCurrentDirectory, "\")) & "LOG/" & "DB_DMP_FILE.dmp" & """"
+            Dim strFilePath As String = System.IO.Directory.GetCurrentDirectory.Substring(0, InStrRev(System.IO.Directory.GetCurrentDirectory, "\")) & "LOG/"
 
             If PortNo <> "" Then
                 psStartInf.Arguments = " -p " & PortNo & " -U postgres -f " & strFileName & " -F c -d SEIKYU_SOLNERA"
@@ -728,6 +728,7 @@ Public Class Frm_Seikyu
 
     Private Sub dgvSeikyu_SelectionChanged(sender As Object, e As EventArgs) Handles dgvSeikyu.SelectionChanged
 
+        If intSeikyuFlg = 1 Then Exit Sub
         If Me.dgvSeikyu.RowCount = 0 Then
             Exit Sub
         End If
@@ -1059,7 +1060,7 @@ Public Class Frm_Seikyu
         ' RETURNS   ：
         '-------------------------------------------------
         Dim strBackUpFilePath As String
-        strBackUpFilePath = Mid(strZipPath, 1, strZipPath.LastIndexOf("\")) & "\" & "DB_DMP_FILE.dmp"
+        strBackUpFilePath = Mid(strZipPath, 1, strZipPath.LastIndexOf("/")) & "/" & "DB_DMP_FILE.dmp"
 
         Try
 
@@ -1107,7 +1108,7 @@ Public Class Frm_Seikyu
         strDialogTitle = "一括登録"
 
         Frm.lblSHISETSU_NO_arg.Text = txtShisetsuCd.Text
-        Frm.dtpInyouSaki.Text = Today
+        Frm.dtpInyouSaki.Value = Today
 
         If Me.DesignMode = False AndAlso DefaultCalendarName = "和暦" Then
             Frm.dtpInyouSaki.CustomFormat = "gg y年M月"

@@ -960,7 +960,7 @@ Partial Module Module1
 
     ''' <summary>文字列の指定位置（1から）から指定文字数を返す</summary>
     Friend Function Mid(ByVal str As String, ByVal start As Integer, Optional ByVal length As Integer = Integer.MaxValue) As String
-        Return Strings.Mid(str, start, length)
+        Return If(length = Integer.MaxValue, Strings.Mid(str, start), Strings.Mid(str, start, length))
     End Function
 
     ''' <summary>Shift_JISのバイト数で文字列の先頭から切り出す</summary>
@@ -972,8 +972,6 @@ Partial Module Module1
     Friend Function MidB(ByVal stTarget As String, ByVal iStart As Integer, ByVal iByteSize As Integer) As String
         Dim oSjisEnc As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
         Dim arBytes() As Byte = oSjisEnc.GetBytes(stTarget)
-        '文字列の長さを超える分は切り出さない
-        iByteSize = Math.Max(0, Math.Min(iByteSize, arBytes.Length - iStart + 1))
         Dim strWORK As String = oSjisEnc.GetString(arBytes, iStart - 1, iByteSize)
         '末尾が全角で切れた場合
         If Strings.Right(strWORK, 1) = "・" Then
@@ -992,8 +990,12 @@ Partial Module Module1
     Friend Sub SetTooltip(ByVal sender As Object, ByVal toolTip As ToolTip)
         Dim ci As New System.Globalization.CultureInfo("ja-JP")
         ci.DateTimeFormat.Calendar = New System.Globalization.JapaneseCalendar()
-        Dim dtp As DateTimePicker = CType(sender, DateTimePicker)
-        toolTip.SetToolTip(dtp, dtp.Value.ToString("ggy年M月d日", ci))
+        If TypeOf sender Is DateTimePicker Then
+            toolTip.SetToolTip(sender, CType(sender, DateTimePicker).Value.ToString("ggy年M月d日", ci))
+        Else
+            '年度（西暦）の入力欄は和暦の年度
+            toolTip.SetToolTip(sender, New Date(CInt(sender.Text), 4, 1).ToString("ggy年度", ci))
+        End If
     End Sub
 
 #End Region
