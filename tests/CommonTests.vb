@@ -357,19 +357,6 @@ Public Class CommonTests
         Assert.Equal("common44_fukugen.zip/pass44", Sql("SELECT FILENAME || '/' || PASSWORD FROM DB_FUKUGEN"))
     End Sub
 
-    Private Shared Function GetAll(ByVal f As Control) As List(Of Control)
-        Dim all As New List(Of Control)
-        Dim st As New Stack(Of Control)(f.Controls.Cast(Of Control))
-        While st.Count > 0
-            Dim c As Control = st.Pop()
-            all.Add(c)
-            For Each cc As Control In c.Controls
-                st.Push(cc)
-            Next
-        End While
-        Return all
-    End Function
-
     <Fact>
     Public Sub 復元するzipは正しいパスワードでだけ開く()
         Dim strDir As String = Path.Combine(Path.GetTempPath(), "common44_unzip")
