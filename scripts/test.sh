@@ -1,10 +1,10 @@
 #!/bin/bash
-# ビルドとテスト（README のテストコマンド）: DB を起動し、全体をビルドし、作業フォルダを並べ、
+# ビルドとテスト（README のテストコマンド）: DB を起動して schema.sql・seed.sql から作り直し、全体をビルドし、作業フォルダを並べ、
 # 画面が無ければ Xvfb を起動して tests/Tests.vbproj を実行する。引数は dotnet test に渡す（--filter など）。
 set -e
 ROOT=$(cd "$(dirname "$0")/.." && pwd)
 cd "$ROOT"
-scripts/db.sh
+scripts/db.sh reset
 dotnet build Seikyu.sln -nologo -v q
 scripts/layout.sh
 export LANG=ja_JP.UTF-8 MONO_IOMAP=all PGHOST=localhost PATH="$ROOT/out/請求ソフト:$PATH"
