@@ -522,4 +522,24 @@ Public Class ExcelTests
         End Using
     End Sub
 
+    ''' <summary>処遇臨時特例実績報告書作成：市のブックの貼付シートに2022年度の施設情報と職員を書く</summary>
+    <Fact>
+    Public Sub ChinginKaizenRinjiTokurei_FillsTheCityWorkbook()
+        PutRows()
+        '2022年2月～10月に在籍した職員
+        Exec("INSERT INTO M_SHOKUINJOHO (SHISETSU_NO,SHOKUIN_NO,SHOKUIN_NAME,SHOKUIN_KANA_NAME,SEINEN_DATE,START_DATE,RUISEKIKEIKEN_YEAR,RUISEKIKEIKEN_MONTH,YOBI_06,YOBI_07,YOBI_17,YOBI_18,YOBI_19) VALUES " &
+             "('T980000001','S03','特例　三子','トクレイ　ミコ','1980-01-01','2015-04-01',0,0,'2022-04-01','2023-03-31','20','8','160.00')")
+        Dim frm As New Frm_Print_ChinginKaizenRinjiTokurei
+        RunWithDialogs(AddressOf frm.Show)
+        frm.TextBox1.Text = CityWorkbook("処遇臨時特例実績報告", "市_処遇臨時特例実績報告書.xlsx")
+
+        Using wb As XLWorkbook = ClickAndOpen(frm, frm.btnExcelOutput)
+            Dim sheet As IXLWorksheet = wb.Worksheet("基礎データ貼付シート（保育所）")
+            Assert.Equal("保育所", sheet.Cell(6, 3).GetString())
+            Assert.Equal(SHISETSU, sheet.Cell(7, 3).GetString())
+            Assert.Equal("既存園", sheet.Cell(11, 11).GetString())
+            Assert.Equal("特例　三子", wb.Worksheet("基礎データ貼付シート_職員").Cell(4, 2).GetString())
+        End Using
+    End Sub
+
 End Class
