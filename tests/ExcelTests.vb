@@ -65,13 +65,14 @@ Public Class ExcelTests
         AddHandler t.Tick,
             Sub()
                 Dim forms As Form() = Application.OpenForms.Cast(Of Form).ToArray().Where(Function(f) onForm Is Nothing OrElse Not onForm(f)).ToArray()
-                Dim boxes As Form() = forms.Where(Function(f) f.GetType().FullName.Contains("MessageBox")).ToArray()
+                '処理されない例外の画面も閉じる（テストが止まったままにならないように）
+                Dim boxes As Form() = forms.Where(Function(f) f.GetType().FullName.Contains("MessageBox") OrElse TypeOf f Is ThreadExceptionDialog).ToArray()
                 For Each f As Form In boxes
                     captions.Add(f.Text)
                     f.DialogResult = DialogResult.OK
                 Next
                 ' 保存ダイアログには1度だけ保存先を入れて保存する（その上のメッセージ（フォルダが無い等）を閉じてから）
-                For Each f As Form In forms.Where(Function(d) boxes.Length = 0 AndAlso d.Text = "名前を付けて保存" AndAlso saved.Add(d))
+                For Each f As Form In forms.Where(Function(d) boxes.Length = 0 AndAlso d.Text = "名前を付けて保存" AndAlso Not saved.Contains(d))
                     Dim all As New List(Of Control)
                     Dim st As New Stack(Of Control)(f.Controls.Cast(Of Control))
                     While st.Count > 0
@@ -81,7 +82,11 @@ Public Class ExcelTests
                             st.Push(cc)
                         Next
                     End While
-                    all.OfType(Of ComboBox).First(Function(c) c.Text.EndsWith(Path.GetExtension(savePath))).Text = savePath
+                    '既定の名前がまだ入っていなければ次のタイマーで
+                    Dim name As ComboBox = all.OfType(Of ComboBox).FirstOrDefault(Function(c) c.Text.EndsWith(Path.GetExtension(savePath)))
+                    If name Is Nothing Then Continue For
+                    saved.Add(f)
+                    name.Text = savePath
                     all.OfType(Of Button).First(Function(c) c.Text = "Save" OrElse c.Text.Contains("保存")).PerformClick()
                 Next
             End Sub
