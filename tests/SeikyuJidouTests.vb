@@ -13,21 +13,14 @@ Imports 請求ソフト
 ''' </summary>
 <Collection("請求ソフト")>
 Public Class SeikyuJidouTests
-    Implements IDisposable
+    Inherits SeikyuTestBase
 
     Private Const SHISETSU As String = "9999900091"   'テスト用施設番号
     Private Const JIDOU As String = "0000000099091"   'テスト用認定証番号
     Private Const YM As String = "202404"
 
-    ''' <summary>表示されたメッセージボックスの見出し</summary>
-    Private ReadOnly lstCaption As New List(Of String)
-    ''' <summary>メッセージボックスで押すボタン（Yes/No）</summary>
-    Private strAnswer As String = "Yes"
-    ''' <summary>モーダル画面が開いた時の操作</summary>
-    Private ReadOnly dicDialog As New Dictionary(Of Type, Action(Of Form))
-    Private WithEvents tmrAuto As New System.Windows.Forms.Timer With {.Interval = 100}
-
     Public Sub New()
+        MyBase.New(SHISETSU, JIDOU, YM)
         Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("ja-JP")
         Thread.CurrentThread.CurrentUICulture = CultureInfo.GetCultureInfo("ja-JP")
         strUser_Id = "T091" : strUser_Name = "テスト" : strUser_Pw = "pw091"
@@ -70,47 +63,6 @@ Public Class SeikyuJidouTests
             dicShisetsu.Add("SHORTTIME_23_" & strDay & "_END_HON", "'16:30'")
         Next
         Return "INSERT INTO M_SHISETSUJOHO (" & String.Join(",", dicShisetsu.Keys) & ") VALUES (" & String.Join(",", dicShisetsu.Values) & ")"
-    End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        tmrAuto.Stop()
-        intValivatingFlg = 1
-        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
-            frm.Close()
-        Next
-        intValivatingFlg = 0
-        ndrShisetsuData.Close()
-        ncnShisetsuConn.Close()
-    End Sub
-
-    ''' <summary>メッセージボックスに答え、登録されたモーダル画面を操作する</summary>
-    Private Sub tmrAuto_Tick(sender As Object, e As EventArgs) Handles tmrAuto.Tick
-        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
-            If frm.GetType.Name = "MessageBoxForm" Then
-                lstCaption.Add(frm.Text)
-                Dim btns = frm.Controls.OfType(Of Button).ToList
-                Dim btn = If(btns.FirstOrDefault(Function(b) b.Text = strAnswer), btns.First)
-                btn.PerformClick()
-            ElseIf dicDialog.ContainsKey(frm.GetType) AndAlso frm.Visible Then
-                Dim act = dicDialog(frm.GetType)
-                dicDialog.Remove(frm.GetType)
-                'タイマー処理の外で操作する（Mono はタイマー処理中に次のタイマーを起こさない）
-                frm.BeginInvoke(act, frm)
-            End If
-        Next
-    End Sub
-
-    Private Function Sql(ByVal strSql As String, ParamArray prm As Object()) As Object
-        Using cn As New NpgsqlConnection(DBCONNECTION), cmd As New NpgsqlCommand(strSql, cn)
-            cmd.Parameters.AddWithValue("@S", SHISETSU)
-            cmd.Parameters.AddWithValue("@J", JIDOU)
-            cmd.Parameters.AddWithValue("@YM", YM)
-            For i As Integer = 0 To prm.Length - 1
-                cmd.Parameters.AddWithValue("@P" & i, prm(i))
-            Next
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
     End Function
 
     Private Function Count(ByVal strTable As String, Optional ByVal strWhere As String = "") As Integer
