@@ -192,12 +192,19 @@ Public Class CsvOutputTests
     Public Sub 送信ではFZCLIENTの送信結果を読んで請求日と版を入れる()
         intDataTransmissionFlg = 1
         Seed(SHISETSU1, 98761)
+        Seed(SHISETSU2, 87652)
+        '施設1のこの月は版1を送信済み（次は版2）、施設2は初回（版1）
+        Sql("INSERT INTO T_SEIKYUM_KIHON (SEIKYUMEISAI_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, RIREKI_NO, DEL_FLG) VALUES (NEXTVAL('t_seikyum_kihon_seikyumeisai_pk_seq'), @S, @YM, 1, 1, 0)", SHISETSU1)
         Dim frm As Frm_CSV_Output = OpenAndAdd()
 
         frm.btnDataSoushin.PerformClick()
 
-        Assert.Equal(1L, CLng(Sql("SELECT HAN_NO FROM T_SEIKYUM_J_M WHERE SHISETSU_NO = @S AND SEIKYU_DATE = CURRENT_DATE", SHISETSU1)))
-        Assert.Equal(1L, CLng(Sql("SELECT HAN_NO FROM T_SEIKYUM_S_M WHERE SHISETSU_NO = @S AND SEIKYU_DATE = CURRENT_DATE", SHISETSU1)))
+        For Each strShisetsu As String In {SHISETSU1, SHISETSU2}
+            Dim lngHan As Long = If(strShisetsu = SHISETSU1, 2L, 1L)
+            Assert.Equal(lngHan, CLng(Sql("SELECT HAN_NO FROM T_SEIKYUM_J_M WHERE SHISETSU_NO = @S AND SEIKYU_DATE = CURRENT_DATE", strShisetsu)))
+            Assert.Equal(lngHan, CLng(Sql("SELECT HAN_NO FROM T_SEIKYUM_S_M WHERE SHISETSU_NO = @S AND SEIKYU_DATE = CURRENT_DATE", strShisetsu)))
+            Assert.Equal(lngHan, CLng(Sql("SELECT MAX(HAN_NO) FROM T_SEIKYUM_KIHON WHERE SHISETSU_NO = @S", strShisetsu)))
+        Next
     End Sub
 
 End Class

@@ -79,8 +79,8 @@ Partial Public Class Frm_CSV_Output
                     sb.Append("SELECT ")
                     sb.Append(" MAX(HAN_NO) AS HAN ")
                     sb.Append("FROM T_SEIKYUM_KIHON ")
-                    sb.Append("WHERE SHISETSU_NO = '" & strBui1(0, int_list_Contn) & "' AND ")
-                    sb.Append("SHIKYUTAISYO_DATE = '" & strBui1(1, int_list_Contn) & "' ")
+                    sb.Append("WHERE SHISETSU_NO = '" & MyLists(int_list_Contn)(0).Substring(0, 13) & "' AND ")
+                    sb.Append("SHIKYUTAISYO_DATE = '" & MyLists(int_list_Contn)(0).Substring(13, 6) & "' ")
 
                     Dim cn_DH01_KEIYAKUSHA_K As New NpgsqlConnection(DBCONNECTION)
                     Dim cm_DH01_KEIYAKUSHA_K As New NpgsqlCommand
@@ -219,8 +219,8 @@ Partial Public Class Frm_CSV_Output
                         updSQL.Append("UPDATE_TIME = '" & DateNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                         updSQL.Append("UPDATE_USER_ID = '" & strUser_Id & "',")
                         updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name & "'")
-                        updSQL.Append("WHERE SHISETSU_NO = '" & strBui1(0, int_list_Cnti) & "' AND ")
-                        updSQL.Append("SHIKYUTAISYO_DATE = '" & strBui1(1, int_list_Cnti) & "' AND ")
+                        updSQL.Append("WHERE SHISETSU_NO = '" & MyLists(int_list_Contn)(0).Substring(0, 13) & "' AND ")
+                        updSQL.Append("SHIKYUTAISYO_DATE = '" & MyLists(int_list_Contn)(0).Substring(13, 6) & "' AND ")
                         updSQL.Append("HAN_NO = " & strBui1(2, int_list_Cnti) & " AND ")
                         updSQL.Append("RIREKI_NO = " & strBui1(5, int_list_Cnti) & "")
                         '請求管理マスタ更新
