@@ -37,6 +37,3 @@ for d in 賃金改善計画 賃金改善実績報告 処遇臨時特例実績報
   lnk "../$d" "$d"
   lnk "../$d" "$d\\"
 done
-# Process.Start(ファイル) は Mono では xdg-open で開く: 既定のアプリの代わりに notepad.exe の代替で見せる
-printf '#!/bin/sh\nexec mono "%s/notepad.exe" "$@"\n' "$W" > xdg-open
-chmod +x xdg-open

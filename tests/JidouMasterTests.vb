@@ -34,6 +34,7 @@ Public Class JidouMasterTests
         '共有DBでなく別のデータベース（schema.sql・seed.sql を読み込んだもの）で動かす時は、その名前を CHILD_DB に入れる
         If Environment.GetEnvironmentVariable("CHILD_DB") <> "" Then DBCONNECTION = DBCONNECTION.Replace("SEIKYU_SOLNERA", Environment.GetEnvironmentVariable("CHILD_DB"))
         strUser_Id = "T066" : strUser_Name = "テスト"
+        IO.Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory & "/../../out/請求ソフト")   'notepad.exe は作業フォルダから起動される
         For Each strTable As String In {"M_JIDOUJOHO", "T_PRE_ENCHOUTIME", "M_SHISETSUJOHO"}
             Sql("DELETE FROM " & strTable & " WHERE SHISETSU_NO = @S")
         Next
@@ -400,6 +401,7 @@ Public Class JidouMasterTests
                 ws.Cell(5, CInt(col(0))).SetValue(col(1))
                 ws.Cell(7, CInt(col(0))).SetValue(col(2))
                 ws.Cell(12, CInt(col(0))).SetValue(col(3)).SetDataType(ClosedXML.Excel.XLDataType.Text)
+                ws.Cell(13, CInt(col(0))).SetValue(If(col(0) = "43", "123456789", col(3))).SetDataType(ClosedXML.Excel.XLDataType.Text)   '9桁の認定証番号：ログをメモ帳で見せる
             Next
             wb.SaveAs(strFile)
         End Using
@@ -422,6 +424,7 @@ Public Class JidouMasterTests
             IO.File.Delete(strFile)
         End Try
 
+        Assert.Contains(lstMessage, Function(m) m.StartsWith("エラー：2行目 [認定証番号]"))
         Assert.Equal("登録が完了しました。", lstMessage.Last)
         Assert.Equal({"202404,,"}, Rireki(JIDOU))
         Assert.Equal("取込　三郎/ﾄﾘｺﾐ ｻﾌﾞﾛｳ/2/02/00/2024-04-01", Sql("SELECT JIDOU_NAME || '/' || JIDOU_KANA_NAME || '/' || NINTEI_KBN || '/' || HOIKUHITSUYORYO_KBN || '/' || FUTAN_KBN_KUNI || '/' || NYUSHO_DATE FROM M_JIDOUJOHO WHERE SHISETSU_NO = @S"))

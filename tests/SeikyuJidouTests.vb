@@ -24,7 +24,7 @@ Public Class SeikyuJidouTests
         Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("ja-JP")
         Thread.CurrentThread.CurrentUICulture = CultureInfo.GetCultureInfo("ja-JP")
         strUser_Id = "T091" : strUser_Name = "テスト" : strUser_Pw = "pw091"
-        For Each strTable As String In {"T_SEIKYUM_J_M", "T_SEIKYUM_JS_CODE", "T_SEIKYUM_J_RIYOJ", "T_SEIKYUM_S_M", "T_SEIKYUM_SS_CODE", "T_SEIKYUM_KIHON", "M_JIDOUJOHO", "M_CALENDAR", "M_SHISETSUJOHO", "M_SHISETSUJOHO_DJ"}
+        For Each strTable As String In {"T_SEIKYUM_J_M", "T_SEIKYUM_JS_CODE", "T_SEIKYUM_J_RIYOJ", "T_SEIKYUM_S_M", "T_SEIKYUM_SS_CODE", "T_SEIKYUM_KIHON", "M_JIDOUJOHO", "M_CALENDAR", "M_SHISETSUJOHO", "M_SHISETSUJOHO_DJ", "T_PRE_ENCHOUTIME"}
             Sql("DELETE FROM " & strTable & " WHERE SHISETSU_NO = @S")
         Next
         Sql(ShisetsuInsert("999091"))
@@ -295,6 +295,11 @@ Public Class SeikyuJidouTests
         Dim frm = NewShisetsu("請求（施設明細）情報参照", "2024年4月")
         frm.Show()
         frm.pAutoMode = 1
+        '延長利用時間が上限（夕1時間）を超える児童があると、ログをメモ帳で見せて登録しない
+        Sql("INSERT INTO T_PRE_ENCHOUTIME (SHISETSU_NO, NINTEISHO_NO, TAISYO_DATE, ENCHOURIYOU_TIME_YU) VALUES (@S, @J, @YM, 2)")
+        frm.btnBaseExec_Click(Nothing, Nothing)
+        Assert.Equal(0, Count("T_SEIKYUM_KIHON"))
+        Sql("DELETE FROM T_PRE_ENCHOUTIME WHERE SHISETSU_NO = @S")
         frm.btnBaseExec_Click(Nothing, Nothing)
         Assert.Equal(1, Count("T_SEIKYUM_KIHON", " AND HAN_NO = 0"))
         Assert.Equal(1, Count("T_SEIKYUM_S_M", " AND HAN_NO = 0"))

@@ -25,6 +25,8 @@ Public MustInherit Class SeikyuTestBase
         Me.strShisetsu = strShisetsu
         Me.strJidou = strJidou
         Me.strYM = strYM
+        'プログラムの作業フォルダ（pgsql\bin\pg_dump、LOG、notepad.exe がある）で実行する
+        IO.Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory & "/../../out/請求ソフト")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -23,7 +23,7 @@ Public Class SeikyuTests
         Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("ja-JP")
         Thread.CurrentThread.CurrentUICulture = CultureInfo.GetCultureInfo("ja-JP")
         strUser_Id = "T081" : strUser_Name = "テスト" : strUser_Pw = "pw081"
-        For Each strTable As String In {"T_SEIKYUM_J_M", "T_SEIKYUM_JS_CODE", "T_SEIKYUM_J_RIYOJ", "T_SEIKYUM_S_M", "T_SEIKYUM_SS_CODE", "T_SEIKYUM_KIHON", "M_JIDOUJOHO", "M_CALENDAR", "M_SHISETSUJOHO", "M_SHISETSUJOHO_DJ"}
+        For Each strTable As String In {"T_SEIKYUM_J_M", "T_SEIKYUM_JS_CODE", "T_SEIKYUM_J_RIYOJ", "T_SEIKYUM_S_M", "T_SEIKYUM_SS_CODE", "T_SEIKYUM_KIHON", "M_JIDOUJOHO", "M_CALENDAR", "M_SHISETSUJOHO", "M_SHISETSUJOHO_DJ", "T_PRE_ENCHOUTIME"}
             Sql("DELETE FROM " & strTable & " WHERE SHISETSU_NO = @S")
         Next
         Sql(SeikyuJidouTests.ShisetsuInsert("999081"))
@@ -144,11 +144,15 @@ Public Class SeikyuTests
         Sql("UPDATE M_SHISETSUJOHO SET SHISETSU_TEKIYOU_START = '202404' WHERE SHISETSU_NO = @S")
         Sql("UPDATE M_SHISETSUJOHO_DJ SET SHISETSU_TEKIYOU_START = '202404' WHERE SHISETSU_NO = @S")
         Sql("INSERT INTO M_CALENDAR (SHISETSU_NO, CALENDAR_YEAR, CALENDAR_MONTH, GOU_KBN, BUNEN_KBN) VALUES (@S, '2024', '4', '2', '1')")
+        '延長利用時間が上限（夕1時間）を超える児童があると、ログをメモ帳で見せて止まる
+        Sql("INSERT INTO T_PRE_ENCHOUTIME (SHISETSU_NO, NINTEISHO_NO, TAISYO_DATE, ENCHOURIYOU_TIME_YU) VALUES (@S, @J, @YM, 2)")
         Dim frm = OpenSeikyu()
         dicDialog(GetType(Frm_Dialog_Progress)) = AddressOf CloseWhenDone
         dicDialog(GetType(Frm_Dialog_Inyou)) = Sub(dlg)
                                                    Dim inyou = DirectCast(dlg, Frm_Dialog_Inyou)
                                                    inyou.dtpInyouSaki.Value = New Date(2024, 4, 1)
+                                                   inyou.btnExec.PerformClick()
+                                                   Sql("DELETE FROM T_PRE_ENCHOUTIME WHERE SHISETSU_NO = @S")
                                                    inyou.btnExec.PerformClick()
                                                End Sub
         frm.btnInyou.PerformClick()
@@ -181,8 +185,6 @@ Public Class SeikyuTests
         SeedJidou(0, New Date(2024, 5, 10))
         SeedShisetsu(0)
         Sql("UPDATE T_SEIKYUM_S_M SET SEIKYU_DATE = '20240510' WHERE SHISETSU_NO = @S")
-        'プログラムの作業フォルダ（pgsql\bin\pg_dump、LOG がある）で実行する
-        IO.Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory & "/../../out/請求ソフト")
         Dim dtmStart As Date = Now.AddSeconds(-1)
         Dim frm = OpenSeikyu()
         frm.btnSakujo.PerformClick()
@@ -321,6 +323,7 @@ Public Class SeikyuTests
             book.Worksheet("1").Cell(17, 2).Value = JIDOU
             book.Worksheet("1").Cell(17, 7).Value = "8:30"
             book.Worksheet("1").Cell(17, 8).Value = "17:15"
+            book.Worksheet("1").Cell(18, 2).Value = "1"   '在籍しない児童：ログをメモ帳で見せ、他の行は取り込む
             book.SaveAs(strPath)
         End Using
         Dim main = OpenMain(0)

@@ -233,7 +233,7 @@ Partial Public Class Frm_CSV_Output
                                      "情報", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     sr.Dispose()
                     '「CSVエラー」ファイルを表示
-                    Process.Start("notepad.exe", strPath & "\" & strErrCSV_Name)
+                    Process.Start("notepad.exe", """" & strPath & "\" & strErrCSV_Name & """")
                     Exit Sub
                 End If
 

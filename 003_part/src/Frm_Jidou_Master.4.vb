@@ -1253,7 +1253,7 @@ NEXT_ROOP:
             sw2 = New StreamWriter(filepath, False, enc2)
             sw2.Write(ErrLine)
             sw2.Close()
-            System.Diagnostics.Process.Start(filepath)
+            System.Diagnostics.Process.Start("notepad.exe", """" & filepath & """")
         End If
 
         objSheet = Nothing

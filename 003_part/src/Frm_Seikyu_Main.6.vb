@@ -1453,8 +1453,8 @@ EXIT_SHORI2:
             swErrlog.Write(vLogWk)
             swErrlog.Close()
 
-            ' Opens the log with the program associated with .log files.
-            System.Diagnostics.Process.Start(ExcelErrFile)
+            ' Shows the log in Notepad.
+            System.Diagnostics.Process.Start("notepad.exe", """" & ExcelErrFile & """")
         End If
 
 EXIT_SEIKYU:

@@ -40,8 +40,7 @@ Public Class Msg2TEXT
     Public Sub End_MSG()
         Writer.Write(Message)
         Writer.Close()
-        ' Opens the log with its associated program; call only once, since the writer is closed
-        ' above.
-        Process.Start(LOGFile)
+        ' Shows the log in Notepad; call only once, since the writer is closed above.
+        Process.Start("notepad.exe", """" & LOGFile & """")
     End Sub
 End Class
