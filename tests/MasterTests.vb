@@ -308,12 +308,17 @@ Public Class MasterTests
         AddShisetsu("202404", Nothing, "新名称")
         Dim frm As Frm_Shisetsu_Master = OpenShisetsuMaster(0)
         Dim aryName As New List(Of String)
+        Dim aryCell As New List(Of String)
 
         Run(Sub() Handler(frm, "Button1_Click"),
             Sub(f)
                 If TypeOf f Is Frm_View_Shisetsu Then
-                    For Each row As DataGridViewRow In CType(f, Frm_View_Shisetsu).dgvData.Rows
+                    Dim dgv As DataGridView = CType(f, Frm_View_Shisetsu).dgvData
+                    '画面の書式処理の後で、表示する値と背景色を見る
+                    AddHandler dgv.CellFormatting, Sub(s, e) aryCell.Add(e.Value & ":" & e.CellStyle.BackColor.Name)
+                    For Each row As DataGridViewRow In dgv.Rows
                         aryName.Add(CType(row.DataBoundItem, DataRowView)("施設名称").ToString)
+                        Dim objShown As Object = row.Cells("施設名称").FormattedValue
                     Next
                     f.Close()
                 End If
@@ -322,6 +327,8 @@ Public Class MasterTests
         Assert.Equal(2, aryName.Count)
         Assert.Contains("旧名称☆", aryName)
         Assert.Contains("新名称★", aryName)
+        Assert.Contains("新名称:Yellow", aryCell)
+        Assert.DoesNotContain("旧名称:Yellow", aryCell)
         frm.Close()
     End Sub
 

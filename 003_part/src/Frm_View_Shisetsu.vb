@@ -189,7 +189,7 @@ Public Class Frm_View_Shisetsu
                 ' Mode 1 appends ★ to a value that differs from the previous period's value. The
                 ' cell is then painted yellow and the marker is cut off, so only the colour shows
                 ' the change.
-                If Strings.Right(strdbNull(e.Value).ToString, 1) = "★" Then
+                If Strings.Right(e.Value.ToString, 1) = "★" Then
                     e.CellStyle.BackColor = Color.Yellow
 
                     If Not IsDBNull(e.Value) Then
