@@ -294,7 +294,8 @@ Public Class JidouMasterTests
 
     <Fact>
     Public Sub 全選択して退所で年度の児童に退所日が入る()
-        SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
+        SeedJidou(JIDOU, "202404", "202503", #4/1/2024#)
+        SeedJidou(JIDOU, "202504", Nothing, #4/1/2024#)
         SeedJidou(JIDOU2, "202404", "202503", #4/1/2024#, #3/15/2025#)
         Dim frm = OpenMaster()
         frm.chkTaisho.Checked = False
@@ -312,7 +313,9 @@ Public Class JidouMasterTests
                                                 End Sub
         frm.btnTaisho.PerformClick()
 
-        Assert.Equal({"202404,202503,2025-03-31"}, Rireki(JIDOU))
+        '最新の履歴が退所日より後に始まる児童は退所にせず、他の児童は退所にする
+        Assert.Contains("指定した退所日は同一入所日の最新履歴の適用期間(開始）より過去の日付です。", lstMessage)
+        Assert.Equal({"202404,202503,", "202504,,"}, Rireki(JIDOU))
         Assert.Equal({"202404,202503,2025-03-31"}, Rireki(JIDOU2))
     End Sub
 

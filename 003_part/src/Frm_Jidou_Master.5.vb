@@ -874,6 +874,14 @@ Partial Public Class Frm_Jidou_Master
                 cmd.Parameters.AddWithValue("@SHISETSU_NO", txtShisetsuCd.Text)
                 cmd.Parameters.AddWithValue("@NINTEISHO_NO", row.Cells(NINTEISHO_NO).Value.ToString)
                 cmd.Parameters.AddWithValue("@NYUSHO_DATE", row.Cells(NYUSHO_DATE).Value)
+                '退所日が同一入所日の最新履歴の適用期間(開始)より前の児童は、単独の退所と同じく更新しない
+                Dim strUpdate As String = cmd.CommandText
+                cmd.CommandText = "SELECT MAX(JIDOU_TEKIYOU_START) FROM M_JIDOUJOHO WHERE SHISETSU_NO = @SHISETSU_NO AND NINTEISHO_NO = @NINTEISHO_NO AND NYUSHO_DATE = @NYUSHO_DATE"
+                If Format(frmTaisho.dtpTaishoYMD.Value, "yyyyMM") < cmd.ExecuteScalar().ToString Then
+                    MsgBox("指定した退所日は同一入所日の最新履歴の適用期間(開始）より過去の日付です。", MsgBoxStyle.Exclamation, "エラー")
+                    Continue For
+                End If
+                cmd.CommandText = strUpdate
                 If Data_Koushin(cmd) = False Then
                     Exit Sub
                 End If
