@@ -457,8 +457,12 @@ Public Class JidouMasterTests
 
     <Fact>
     Public Sub 負担区分は保育必要量に合う区分だけから選べる()
+        '負担区分（市）を選べる施設（小規模保育）にする
+        Sql("UPDATE M_SHISETSUJOHO SET SHISETSU_SBT = '07' WHERE SHISETSU_NO = @S")
+        ShisetsuInf("WHERE SHISETSU_NO = '" & SHISETSU & "'")
         Dim frm = OpenMaster()
         Dim dicHutanKb As New Dictionary(Of String, String())
+        Dim lstGenmen As New List(Of String)
         dicDialog(NameOf(Frm_Jidou_Master_Main)) = Sub(dlg)
                                                        Dim main = DirectCast(dlg, Frm_Jidou_Master_Main)
                                                        main.cmbNinteiKb.SelectedIndex = 1
@@ -466,12 +470,18 @@ Public Class JidouMasterTests
                                                            main.cboHoikuHituyoRyo.SelectedIndex = main.cboHoikuHituyoRyo.FindString(strHoiku)
                                                            dicHutanKb(strHoiku) = main.cmbHutanKb.Items.Cast(Of String).Select(Function(t) t.Substring(t.Length - 3).Trim).ToArray
                                                        Next
+                                                       '負担区分を選ぶと減免区分がそれに合わせて変わる
+                                                       For i As Integer = 0 To 1
+                                                           main.cmbHutanKb.SelectedIndex = i
+                                                           lstGenmen.Add(Strings.Right(main.cboGenmenKb.Text, 2))
+                                                       Next
                                                        main.btnBackSansho.PerformClick()
                                                    End Sub
         frm.btnShinki.PerformClick()
 
         Assert.Equal({"21", "22"}, dicHutanKb("保育標準時間"))
         Assert.Equal({"48", "49"}, dicHutanKb("保育短時間"))
+        Assert.Equal({"01", "02"}, lstGenmen)
     End Sub
 
     <Fact>

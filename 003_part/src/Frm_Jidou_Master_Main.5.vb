@@ -699,6 +699,25 @@ Partial Public Class Frm_Jidou_Master_Main
 
     End Sub
 
+    Private Sub cmbHutanKb_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbHutanKb.SelectedIndexChanged
+
+        If cmbHutanKb.Text <> "" Then
+
+            ' The 減免区分 follows the chosen 負担区分 as in Excel取込 and DB更新処理: 01/21/48 give
+            ' "01", 02/22/49 give "02", any other gives "00".
+            Select Case cmbHutanKb.Text.Substring(cmbHutanKb.Text.Length - 3).Trim
+                Case "01", "21", "48"
+                    CSet(cboGenmenKb, "SK0010", "01", False)
+                Case "02", "22", "49"
+                    CSet(cboGenmenKb, "SK0010", "02", False)
+                Case Else
+                    CSet(cboGenmenKb, "SK0010", "00", False)
+            End Select
+
+        End If
+
+    End Sub
+
     Public Sub Control_Location()
 
         ' Lists the layout of a new, unshown instance, not the controls on the screen now open.
