@@ -411,6 +411,16 @@ Public Class ExcelTests
             Assert.Equal("1/", jikangai.Cell(8, 3).GetString())
             Assert.Equal("/1", jikangai.Cell(8, 4).GetString())
         End Using
+
+        '職員配置数計算ツールの起動（引数7つ）は画面を表示せずに出力する。作成日は画面と同じく当日
+        File.Delete(savePath)
+        Dim ds As New DataSet
+        ds.Tables.Add("Dt_p_eo保育所情報").Columns.AddRange({New DataColumn, New DataColumn})
+        ds.Tables(0).Rows.Add("", "2")
+        RunWithDialogs(Sub() Call New Frm_Print_KoyouJyoukyou().Call_ExcelOutput_KoyouJyoukyou(New List(Of String) From {"2026/05"}, ds))
+        Using wb As New XLWorkbook(SavedFile())
+            Assert.Equal(Today, wb.Worksheet(1).Cell(5, 2).GetDateTime())
+        End Using
     End Sub
 
     ''' <summary>在籍児童名簿の CSV 出力：在籍する児童ごとに1行（カナ順）</summary>

@@ -184,6 +184,7 @@ Public Class Frm_Print_KoyouJyoukyou
             End If
         End If
 
+        dtpOutputYMD.Value = Today
         Call ExcelOutput_KoyouJyoukyou(strListTaishouYMD, dsParam)
     End Sub
 
