@@ -295,7 +295,8 @@ Public Class JidouMasterTests
 
     <Fact>
     Public Sub 全選択して退所で年度の児童に退所日が入る()
-        SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
+        SeedJidou(JIDOU, "202404", "202503", #4/1/2024#)
+        SeedJidou(JIDOU, "202504", Nothing, #4/1/2024#)
         SeedJidou(JIDOU2, "202404", "202503", #4/1/2024#, #3/15/2025#)
         Dim frm = OpenMaster()
         frm.chkTaisho.Checked = False
@@ -313,7 +314,9 @@ Public Class JidouMasterTests
                                                 End Sub
         frm.btnTaisho.PerformClick()
 
-        Assert.Equal({"202404,202503,2025-03-31"}, Rireki(JIDOU))
+        '最新の履歴が退所日より後に始まる児童は退所にせず、他の児童は退所にする
+        Assert.Contains("指定した退所日は同一入所日の最新履歴の適用期間(開始）より過去の日付です。", lstMessage)
+        Assert.Equal({"202404,202503,", "202504,,"}, Rireki(JIDOU))
         Assert.Equal({"202404,202503,2025-03-31"}, Rireki(JIDOU2))
     End Sub
 
@@ -457,8 +460,12 @@ Public Class JidouMasterTests
 
     <Fact>
     Public Sub 負担区分は保育必要量に合う区分だけから選べる()
+        '負担区分（市）を選べる施設（小規模保育）にする
+        Sql("UPDATE M_SHISETSUJOHO SET SHISETSU_SBT = '07' WHERE SHISETSU_NO = @S")
+        ShisetsuInf("WHERE SHISETSU_NO = '" & SHISETSU & "'")
         Dim frm = OpenMaster()
         Dim dicHutanKb As New Dictionary(Of String, String())
+        Dim lstGenmen As New List(Of String)
         dicDialog(NameOf(Frm_Jidou_Master_Main)) = Sub(dlg)
                                                        Dim main = DirectCast(dlg, Frm_Jidou_Master_Main)
                                                        main.cmbNinteiKb.SelectedIndex = 1
@@ -466,12 +473,18 @@ Public Class JidouMasterTests
                                                            main.cboHoikuHituyoRyo.SelectedIndex = main.cboHoikuHituyoRyo.FindString(strHoiku)
                                                            dicHutanKb(strHoiku) = main.cmbHutanKb.Items.Cast(Of String).Select(Function(t) t.Substring(t.Length - 3).Trim).ToArray
                                                        Next
+                                                       '負担区分を選ぶと減免区分がそれに合わせて変わる
+                                                       For i As Integer = 0 To 1
+                                                           main.cmbHutanKb.SelectedIndex = i
+                                                           lstGenmen.Add(Strings.Right(main.cboGenmenKb.Text, 2))
+                                                       Next
                                                        main.btnBackSansho.PerformClick()
                                                    End Sub
         frm.btnShinki.PerformClick()
 
         Assert.Equal({"21", "22"}, dicHutanKb("保育標準時間"))
         Assert.Equal({"48", "49"}, dicHutanKb("保育短時間"))
+        Assert.Equal({"01", "02"}, lstGenmen)
     End Sub
 
     <Fact>
