@@ -24,7 +24,7 @@ Public Class SeikyuTests
         Thread.CurrentThread.CurrentUICulture = CultureInfo.GetCultureInfo("ja-JP")
         strUser_Id = "T081" : strUser_Name = "テスト" : strUser_Pw = "pw081"
         For Each strTable As String In {"T_SEIKYUM_J_M", "T_SEIKYUM_JS_CODE", "T_SEIKYUM_J_RIYOJ", "T_SEIKYUM_S_M", "T_SEIKYUM_SS_CODE", "T_SEIKYUM_KIHON", "M_JIDOUJOHO", "M_CALENDAR", "M_SHISETSUJOHO", "M_SHISETSUJOHO_DJ"}
-            Sql("DELETE FROM " & strTable & " WHERE SHISETSU_NO = @S")
+            Sql("DELETE FROM " & strTable & " WHERE SHISETSU_NO IN (@S, @S || '1')")
         Next
         Sql(SeikyuJidouTests.ShisetsuInsert("999081"))
         Sql("INSERT INTO M_SHISETSUJOHO_DJ (SHISETSU_NO, SHISETSU_TEKIYOU_START, UKEIRE_SHUNIN_HOIKUSHI_KSN) VALUES (@S, '202204', '0')")
@@ -375,7 +375,28 @@ Public Class SeikyuTests
     Public Sub 児童別の検索で選択児童の月ごとの請求が出る()
         SeedJidou(1, Nothing, "1")
         SeedJidou(0)
-        Dim frm = OpenJidou()
+        SeedJidou(0, Nothing, "0", "0000000099082")
+        '施設が２件以上あるとメニューは施設・事業所検索を開く
+        Sql("INSERT INTO M_SHISETSUJOHO (SHISETSU_NO, SHISETSU_NAME, SHISETSU_SBT, SHISETSU_TYPE, SHISETSU_TEKIYOU_START) VALUES (@S || '1', 'テスト第二保育園', '01', '01', '201504')")
+        dicDialog(GetType(Frm_Serch_Shisetsu)) = Sub(dlg)
+                                                     Dim serch = DirectCast(dlg, Frm_Serch_Shisetsu)
+                                                     serch.txtShisetsuCd.Text = SHISETSU
+                                                     serch.btnShisetsuKensaku.PerformClick()
+                                                     serch.btnExec.PerformClick()
+                                                 End Sub
+        dicDialog(GetType(Frm_Serch_Jidou)) = Sub(dlg)
+                                                  Dim serch = DirectCast(dlg, Frm_Serch_Jidou)
+                                                  serch.dgvJidou.CurrentCell = serch.dgvJidou(0, 0)
+                                                  serch.btnExec.PerformClick()
+                                              End Sub
+        intFormCnt = 1
+        Dim menu As New Frm_Menu
+        menu.Show()
+        menu.btnJidouMeisai.PerformClick()
+        Dim frm = OpenForm(Of Frm_Jidou)()
+        frm.dtpKaishiYM.Value = New Date(2024, 4, 1)
+        frm.dtpSyuryoYM.Value = New Date(2024, 4, 1)
+        frm.btnJidouKensaku.PerformClick()
         '月の各版が版の降順に出て、最大版を持つ
         Assert.Equal(2, frm.dgvJidou.RowCount)
         Assert.Equal("2024年4月", frm.dgvJidou(5, 0).Value)

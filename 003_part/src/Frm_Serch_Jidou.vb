@@ -43,8 +43,6 @@ Public Class Frm_Serch_Jidou
 
 		' RowIndex is -1 for a header double-click.
 		If e.RowIndex > -1 Then
-			' Set before Exec_Set so the result is still OK when it closes the form.
-			Me.DialogResult = DialogResult.OK
 			Exec_Set()
 		End If
 
@@ -82,7 +80,8 @@ Public Class Frm_Serch_Jidou
 
 		lblJidouCd.Text = dgvJidou(JIDOUCD_NO, curCell.RowIndex).Value
 
-		Me.Close()
+		' Set last: Mono raises FormClosed (intFormCnt -= 1) as soon as DialogResult is set.
+		Me.DialogResult = DialogResult.OK
 
 	End Sub
 
