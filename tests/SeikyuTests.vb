@@ -93,6 +93,15 @@ Public Class SeikyuTests
         Return Application.OpenForms.OfType(Of T).Last
     End Function
 
+    ''' <summary>確定のチェックボックスをマウスでクリックし、対象年月のセルに移る（グリッドの編集・確定を通る）</summary>
+    Private Sub ClickCheck(ByVal dgv As DataGridView, ByVal intRow As Integer)
+        Dim rect = dgv.GetCellDisplayRectangle(1, intRow, False)
+        For Each strOn In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            GetType(DataGridView).GetMethod(strOn, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(dgv, {New MouseEventArgs(MouseButtons.Left, 1, rect.X + rect.Width \ 2, rect.Y + rect.Height \ 2, 0)})
+        Next
+        dgv.CurrentCell = dgv(2, intRow)
+    End Sub
+
     '==================== 請求明細登録（Frm_Seikyu） ====================
 
     <Fact>
@@ -211,10 +220,16 @@ Public Class SeikyuTests
         SeedJidou(1)
         SeedShisetsu(1)
         Dim frm = OpenSeikyu()
-        frm.dgvSeikyu(1, 0).Value = "1"
+        ClickCheck(frm.dgvSeikyu, 0)
         frm.btnKakutei.PerformClick()
         Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 1 AND KAKUTEI_FLG = '1'"))
         Assert.Equal(1, Count("T_SEIKYUM_S_M", " AND HAN_NO = 1 AND KAKUTEI_FLG = '1'"))
+        '検索し直すとチェックありで出て、クリックで外して確定すると戻る
+        frm.btnSearch_Kikan.PerformClick()
+        ClickCheck(frm.dgvSeikyu, 0)
+        frm.btnKakutei.PerformClick()
+        Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 1 AND KAKUTEI_FLG = '0'"))
+        Assert.Equal(1, Count("T_SEIKYUM_S_M", " AND HAN_NO = 1 AND KAKUTEI_FLG = '0'"))
     End Sub
 
     <Fact>
@@ -223,10 +238,7 @@ Public Class SeikyuTests
         SeedJidou(2)
         Dim frm = OpenSeikyu()
         Dim intRow = Enumerable.Range(0, frm.dgvSeikyu.RowCount).First(Function(i) frm.dgvSeikyu(6, i).Value = "1")
-        frm.dgvSeikyu.CurrentCell = frm.dgvSeikyu(1, intRow)
-        frm.dgvSeikyu.BeginEdit(False)
-        frm.dgvSeikyu(1, intRow).Value = "1"
-        frm.dgvSeikyu.CurrentCell = frm.dgvSeikyu(2, intRow)
+        ClickCheck(frm.dgvSeikyu, intRow)
         Assert.Contains("エラー", lstCaption)
         Assert.Equal("0", frm.dgvSeikyu(1, intRow).Value.ToString)
     End Sub

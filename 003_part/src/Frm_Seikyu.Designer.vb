@@ -51,7 +51,7 @@ Partial Class Frm_Seikyu
         Me.grpGroupBox3 = New System.Windows.Forms.GroupBox()
         Me.dgvSeikyu = New System.Windows.Forms.DataGridView()
         Me.dgcKakutei_Seikyu_Hikaku = New System.Windows.Forms.DataGridViewCheckBoxColumn()
-        Me.dgcKakutei_Seikyu = New System.Windows.Forms.DataGridViewCheckBoxColumn()
+        Me.dgcKakutei_Seikyu = New CheckBoxColumn()
         Me.dgcTaishouYM_Seikyu = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.dgcSeikyuSbtCd_Seikyu = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.dgcSeikyuSbtNm_Seikyu = New System.Windows.Forms.DataGridViewTextBoxColumn()
