@@ -182,13 +182,20 @@ Public Class SeikyuJidouTests
     <Fact>
     Public Sub 利用実績一括で時刻が不正なら閉じずに残る()
         Dim dlg As New Frm_Dialog_Encho_Input
-        dlg.Show()
-        dlg.chkRiyou_Sat.Checked = True
-        dlg.txtRiyouTime_Sat_S.Text = "18:00"
-        dlg.txtRiyouTime_Sat_E.Text = "08:00"
-        dlg.btnExec.PerformClick()
+        dicDialog(GetType(Frm_Dialog_Encho_Input)) = Sub(f)
+                                                        dlg.chkRiyou_Sat.Checked = True
+                                                        dlg.txtRiyouTime_Sat_S.Text = "18:00"
+                                                        dlg.txtRiyouTime_Sat_E.Text = "08:00"
+                                                        dlg.btnExec.PerformClick()
+                                                        '開いたままなら終了時刻だけを直して決定する
+                                                        dicDialog(GetType(Frm_Dialog_Encho_Input)) = Sub(f2)
+                                                                                                        dlg.txtRiyouTime_Sat_E.Text = "19:00"
+                                                                                                        dlg.btnExec.PerformClick()
+                                                                                                    End Sub
+                                                    End Sub
+        Assert.Equal(DialogResult.OK, dlg.ShowDialog())
         Assert.Contains("エラー", lstCaption)
-        Assert.Equal(DialogResult.None, dlg.DialogResult)
+        Assert.Equal("18:00", dlg.txtRiyouTime_Sat_S.Text)
     End Sub
 
     <Fact>
@@ -203,9 +210,22 @@ Public Class SeikyuJidouTests
         frm.btnHosei_Koutei.PerformClick()
         Assert.Equal(intRows + 1, frm.dgvKouteiKakaku.RowCount)
         Assert.StartsWith("848", CStr(frm.dgvKouteiKakaku(0, intRows).Value))
-        Assert.False(frm.dgvKouteiKakaku(2, intRows).ReadOnly)
         frm.btnHosei_Koutei.PerformClick()
         Assert.Equal(intRows, frm.dgvKouteiKakaku.RowCount)
+        '再度追加した行の算定額だけがグリッドで入力でき、合計に入って登録される
+        frm.btnHosei_Koutei.PerformClick()
+        With frm.dgvKouteiKakaku
+            .CurrentCell = .Item(2, 0)
+            Assert.False(.BeginEdit(True))
+            .CurrentCell = .Item(2, intRows)
+            Assert.True(.BeginEdit(True))
+            .EditingControl.Text = "-3000"
+            .CurrentCell = .Item(0, 0)
+        End With
+        Assert.Equal("97,000", frm.txtKouteiKakakuSouGaku1.Text)
+        frm.pAutoMode = 1
+        frm.btnBaseExec_Click(Nothing, Nothing)
+        Assert.Equal(-3000, CInt(Sql("SELECT KINGAKU FROM T_SEIKYUM_JS_CODE WHERE SHISETSU_NO = @S AND SEIKYUCD LIKE '848%'")))
     End Sub
 
     <Fact>

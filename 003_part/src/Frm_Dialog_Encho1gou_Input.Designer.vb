@@ -301,7 +301,6 @@ Partial Class Frm_Dialog_Encho1gou_Input
         'btnExec
         '
         Me.btnExec.BackColor = System.Drawing.Color.FromArgb(CType(CType(40, Byte), Integer), CType(CType(82, Byte), Integer), CType(CType(74, Byte), Integer))
-        Me.btnExec.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnExec.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnExec.Font = New System.Drawing.Font("メイリオ", 11.0!, System.Drawing.FontStyle.Bold)
         Me.btnExec.ForeColor = System.Drawing.Color.WhiteSmoke

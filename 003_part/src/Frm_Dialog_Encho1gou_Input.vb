@@ -126,6 +126,7 @@ Partial Public Class Frm_Dialog_Encho1gou_Input
                 Exit Sub
             End If
         Next
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     ''' <summary>

@@ -98,6 +98,8 @@ Partial Public Class Frm_Dialog_Encho_Input
            (chkRiyou_Sun.Checked AndAlso Not chkRiyouTime(txtRiyouTime_Sun_S, txtRiyouTime_Sun_E)) Then
             MessageBox.Show("正しい時刻（開始＜終了）を入力してください。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.DialogResult = DialogResult.None
+        Else
+            Me.DialogResult = DialogResult.OK
         End If
     End Sub
 

@@ -38,7 +38,6 @@ Partial Class Frm_Dialog_Shinki
         'btnExec
         '
         Me.btnExec.BackColor = System.Drawing.Color.FromArgb(40, 82, 74)
-        Me.btnExec.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnExec.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnExec.Font = New System.Drawing.Font("メイリオ", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.btnExec.ForeColor = System.Drawing.Color.WhiteSmoke

@@ -55,8 +55,6 @@ Public Class Frm_Dialog_Shinki
             ' The outer SUM adds both tables' counts, so 3 + 0 = 3 blocks the run.
             If CDbl(DataCount(sql1.ToString)) > 0 Then
                 MessageBox.Show("請求データが既に存在するため、データを作成できません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                ' The button's DialogResult is OK, so without None the dialog would close after
-                ' the error.
                 Me.DialogResult = System.Windows.Forms.DialogResult.None
                 Exit Sub
             End If

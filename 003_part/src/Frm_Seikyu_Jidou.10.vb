@@ -40,6 +40,10 @@ Partial Public Class Frm_Seikyu_Jidou
             = CInt(sender(sender.CurrentCellAddress.X, sender.CurrentCellAddress.Y).Value)
         End If
     End Sub
+    '算定額は行ごとに読取専用（補正などで開けたセルだけ入力できる。Mono は読取専用の列のセルを開けない）
+    Private Sub dgv_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles dgvKouteiKakaku.RowsAdded, dgvJosei.RowsAdded
+        sender(2, e.RowIndex).ReadOnly = True
+    End Sub
 #End Region
     '利用実績Buttonクリック
     Private Sub btnIkkatu_Click(sender As Object, e As EventArgs) Handles btnIkkatu.Click

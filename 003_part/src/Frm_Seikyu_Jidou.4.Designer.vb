@@ -891,7 +891,6 @@ Partial Class Frm_Seikyu_Jidou
         Me.dgcKinGaku_Koutei.HeaderText = "算定額"
         Me.dgcKinGaku_Koutei.MaxInputLength = 9
         Me.dgcKinGaku_Koutei.Name = "dgcKinGaku_Koutei"
-        Me.dgcKinGaku_Koutei.ReadOnly = True
         Me.dgcKinGaku_Koutei.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.dgcKinGaku_Koutei.Width = 110
         '
@@ -1138,7 +1137,6 @@ Partial Class Frm_Seikyu_Jidou
         Me.dgcKinGaku_Josei.HeaderText = "算定額"
         Me.dgcKinGaku_Josei.MaxInputLength = 9
         Me.dgcKinGaku_Josei.Name = "dgcKinGaku_Josei"
-        Me.dgcKinGaku_Josei.ReadOnly = True
         Me.dgcKinGaku_Josei.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.dgcKinGaku_Josei.Width = 110
         '

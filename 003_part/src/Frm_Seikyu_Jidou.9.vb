@@ -15,9 +15,9 @@ Partial Public Class Frm_Seikyu_Jidou
         '追加2009/07/24 加算追加時に減算されない対応
         'チェック用の算定額に初期値をセット
         strKingaku = Nothing
-        ' Only runs when the cell was actually edited; leaving an unchanged cell does no
-        ' arithmetic.
-        If DirectCast(sender, DataGridView).IsCurrentCellDirty Then
+        ' Only runs when the cell was in edit; leaving a cell not edited does no arithmetic.
+        ' (Mono never reports the current cell dirty.)
+        If DirectCast(sender, DataGridView).IsCurrentCellInEditMode Then
             If intValivatingFlg <> 1 Then
                 ' Only column 2, the amount column, is checked and totalled.
                 If DirectCast(sender, DataGridView).CurrentCellAddress.X = 2 Then
@@ -169,7 +169,7 @@ Partial Public Class Frm_Seikyu_Jidou
 
         For i As Integer = 0 To dgvJosei.RowCount - 1
             '入力中の行のみ（助成グリッドの編集時）
-            If intShoriFlg = 1 AndAlso (Not dgvJosei.IsCurrentCellDirty OrElse i <> dgvJosei.CurrentCellAddress.Y) Then Continue For
+            If intShoriFlg = 1 AndAlso (Not dgvJosei.IsCurrentCellInEditMode OrElse i <> dgvJosei.CurrentCellAddress.Y) Then Continue For
 
             Select Case Strings.Left(CStr(dgvJosei(0, i).Value), 3)
                 Case "831", "832"
