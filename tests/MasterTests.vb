@@ -186,6 +186,7 @@ Public Class MasterTests
                     main.txtSHISETSU_NO.Text = cShisetsuNo
                     SetKoumokuValue(main.dgvKoumoku, "M", "SHISETSU_NAME", "新規施設")
                     SetKoumokuValue(main.dgvKoumoku, "M", "SHISETSU_TEKIYOU_START", "202404")
+                    SetKoumokuValue(main.dgvKoumoku, "M", "KAISHOTIME_23_WEEKDAY_START_HON", "07:00")
                     Handler(main, "btnExec_Click")
                 End If
             End Sub)
@@ -194,6 +195,8 @@ Public Class MasterTests
         Assert.Equal("202404-", Periods("M_SHISETSUJOHO"))
         Assert.Equal("202404-", Periods("M_SHISETSUJOHO_DJ"))
         Assert.Equal("新規施設", SelectTable("SELECT SHISETSU_NAME FROM M_SHISETSUJOHO WHERE SHISETSU_NO = @P0", cShisetsuNo).Rows(0)(0))
+        '入力しなかった列のうち請求が数値・時刻として読む列は、「無し」の値（0、00:00）で登録される
+        Assert.Equal("07:00|00:00|00:00|0|0|0|0|0", SelectTable("SELECT CONCAT_WS('|', KAISHOTIME_23_WEEKDAY_START_HON, KAISHOTIME_1_MON_START, STDTIME_23_SUN_END_HON, KAISHOYOUBI_23_SUT, KASANRITSU, RIYOTEIINN_1_SHOUKEI_BUN, RIYOTEIINN_2_3_HON, TEAM_HOIKUSUISHIN_HAICHI) FROM M_SHISETSUJOHO WHERE SHISETSU_NO = @P0", cShisetsuNo).Rows(0)(0))
         frm.Close()
     End Sub
 
@@ -382,9 +385,14 @@ Public Class MasterTests
         main.Show()
 
         Dim booKyujitsu As Boolean
+        Dim intSaved As Integer
         Run(Sub() Handler(main, "btnCalendar_Click"),
             Sub(f)
                 If TypeOf f Is Frm_Calendar Then
+                    '開いた直後、セルを選ばずに登録しても（Mono では現在のセルがない）その月が登録される
+                    CType(f, Frm_Calendar).dgvCalendar.CurrentCell = Nothing
+                    Handler(f, "btnBaseExec_Click")
+                    intSaved = SelectTable("SELECT 1 FROM M_CALENDAR WHERE SHISETSU_NO = @P0", cShisetsuNo).Rows.Count
                     '利用者のクリックと同じく、1日の2・3号の欄を編集状態にして休日のチェックを切り替え、確定する
                     Dim dgvCalendar As DataGridView = CType(f, Frm_Calendar).dgvCalendar
                     dgvCalendar.CurrentCell = dgvCalendar(2, 0)
@@ -399,6 +407,7 @@ Public Class MasterTests
             End Sub)
 
         Dim dt As DataTable = SelectTable("SELECT GOU_KBN, BUNEN_KBN, DAY01 FROM M_CALENDAR WHERE SHISETSU_NO = @P0 AND CALENDAR_YEAR = @P1 AND CALENDAR_MONTH = @P2", cShisetsuNo, CStr(Today.Year), CStr(Today.Month))
+        Assert.Equal(1, intSaved)
         Assert.Equal(1, dt.Rows.Count)
         Assert.Equal("2", dt.Rows(0)("GOU_KBN").ToString)
         Assert.Equal(If(booKyujitsu, "0", "1"), dt.Rows(0)("DAY01").ToString)

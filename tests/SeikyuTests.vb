@@ -140,8 +140,8 @@ Public Class SeikyuTests
 
     <Fact>
     Public Sub 一括登録で在籍児童の請求明細が作成される()
-        '4月は新年度（4月開始）の履歴が要る
-        Sql("UPDATE M_SHISETSUJOHO SET SHISETSU_TEKIYOU_START = '202404' WHERE SHISETSU_NO = @S")
+        '4月は新年度（4月開始）の履歴が要る。１号の利用定員には３～５歳の内訳が要る
+        Sql("UPDATE M_SHISETSUJOHO SET SHISETSU_TEKIYOU_START = '202404', RIYOTEIINN_1_3_HON = 20 WHERE SHISETSU_NO = @S")
         Sql("UPDATE M_SHISETSUJOHO_DJ SET SHISETSU_TEKIYOU_START = '202404' WHERE SHISETSU_NO = @S")
         Sql("INSERT INTO M_CALENDAR (SHISETSU_NO, CALENDAR_YEAR, CALENDAR_MONTH, GOU_KBN, BUNEN_KBN) VALUES (@S, '2024', '4', '2', '1')")
         Dim frm = OpenSeikyu()

@@ -524,8 +524,8 @@ Public Class Frm_Calendar
     Private Sub btnBaseExec_Click(sender As Object, e As EventArgs) Handles btnExec.Click
 
         ' The current row's pending edit is committed first, otherwise its last change would be
-        ' missing from wDT.
-        wDT.Rows(dgvCalendar.CurrentCell.RowIndex).EndEdit()
+        ' missing from wDT. Under Mono no cell is current until one is clicked: nothing is pending.
+        If dgvCalendar.CurrentCell IsNot Nothing Then wDT.Rows(dgvCalendar.CurrentCell.RowIndex).EndEdit()
         wDT.AcceptChanges()
 
         ' Rows follow the ss index of CreateSQL_Insert: 0 1号 main, 1 2・3号 main, 2 1号 branch, 3

@@ -45,12 +45,16 @@ Public Class Frm_Shisetsu_Master_Main
     End Sub
 
     ''' <summary>
-    ''' lblShisetsuMasterPkの期間を読込み、画面に表示する（新規の場合は空の一覧）
+    ''' lblShisetsuMasterPkの期間を読込み、画面に表示する（新規の場合は既定値の一覧）
     ''' </summary>
     Friend Sub ShowData()
         Dim lngPK As Long = Val(lblShisetsuMasterPk.Text)
 
         dtShisetsu = SelectTable("SELECT * FROM M_SHISETSUJOHO WHERE SISETSUKANRI_MASTER_PK = @P0", lngPK)
+        '新規の一覧は、列の既定値（DEFAULT。請求が数値・時刻として読む列の「無し」の値）から始める
+        For Each row As DataRow In SelectTable("SELECT column_name, BTRIM(SPLIT_PART(column_default, '::', 1), '''') FROM information_schema.columns WHERE table_name = 'm_shisetsujoho' AND column_default NOT LIKE 'nextval%'").Rows
+            dtShisetsu.Columns(row(0).ToString).DefaultValue = row(1)
+        Next
         dtShisetsuDj = SelectTable("SELECT DJ.* FROM M_SHISETSUJOHO_DJ DJ INNER JOIN M_SHISETSUJOHO M ON DJ.SHISETSU_NO = M.SHISETSU_NO AND DJ.SHISETSU_TEKIYOU_START = M.SHISETSU_TEKIYOU_START WHERE M.SISETSUKANRI_MASTER_PK = @P0", lngPK)
 
         dgvKoumoku.Rows.Clear()

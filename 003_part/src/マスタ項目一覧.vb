@@ -35,14 +35,14 @@ Module マスタ項目一覧
     ''' テーブルの列を一覧に追加する（strHideColに含まれる列と登録・更新情報は除く）
     ''' </summary>
     ''' <param name="dgv">項目一覧</param>
-    ''' <param name="dt">対象テーブル（行があれば１行目の値を表示）</param>
+    ''' <param name="dt">対象テーブル（行があれば１行目の値、無ければ列の既定値を表示）</param>
     ''' <param name="strTag">テーブルの識別（行のTagに設定）</param>
     Friend Sub SetKoumoku(ByVal dgv As DataGridView, ByVal dt As DataTable, ByVal strTag As String, ByVal ParamArray strHideCol As String())
         For Each col As DataColumn In dt.Columns
             If col.Ordinal = 0 OrElse strHideCol.Contains(col.ColumnName.ToLower) OrElse aryKanriCol.Contains(col.ColumnName.ToLower) Then
                 Continue For
             End If
-            Dim objValue As Object = If(dt.Rows.Count > 0, dt.Rows(0)(col), "")
+            Dim objValue As Object = If(dt.Rows.Count > 0, dt.Rows(0)(col), col.DefaultValue)
             '日付のみの値は年月日で表示する
             If TypeOf objValue Is Date AndAlso CDate(objValue).TimeOfDay = TimeSpan.Zero Then
                 objValue = Format(objValue, "yyyy/MM/dd")
