@@ -93,9 +93,9 @@ Public Class SeikyuTests
         Return Application.OpenForms.OfType(Of T).Last
     End Function
 
-    ''' <summary>確定のチェックボックスをマウスでクリックし、対象年月のセルに移る（グリッドの編集・確定を通る）</summary>
-    Private Sub ClickCheck(ByVal dgv As DataGridView, ByVal intRow As Integer)
-        Dim rect = dgv.GetCellDisplayRectangle(1, intRow, False)
+    ''' <summary>チェックボックス（既定は確定）をマウスでクリックし、対象年月のセルに移る（グリッドの編集・確定を通る）</summary>
+    Private Sub ClickCheck(ByVal dgv As DataGridView, ByVal intRow As Integer, Optional ByVal intCol As Integer = 1)
+        Dim rect = dgv.GetCellDisplayRectangle(intCol, intRow, False)
         For Each strOn In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
             GetType(DataGridView).GetMethod(strOn, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(dgv, {New MouseEventArgs(MouseButtons.Left, 1, rect.X + rect.Width \ 2, rect.Y + rect.Height \ 2, 0)})
         Next
@@ -447,7 +447,7 @@ Public Class SeikyuTests
         SeedJidou(1, Nothing, "1")
         SeedShisetsu(1, "1")
         Dim frm = OpenJidou()
-        frm.dgvJidou(11, 0).Value = "1"
+        ClickCheck(frm.dgvJidou, 0, 11)
         frm.btnExec.PerformClick()
         Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 0 AND KAGO_FLG = 1 AND SEIKYUGOUKEIGAKU_JIDOU = 0"))
         Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 1 AND KAGO_FLG = 1"))
