@@ -112,6 +112,14 @@ Public Class SeikyuJidouTests
         Return frm
     End Function
 
+    ''' <summary>セルにグリッドの編集で入力し、先頭列へ移って確定する</summary>
+    Private Shared Sub TypeCell(ByVal dgv As DataGridView, ByVal intCol As Integer, ByVal intRow As Integer, ByVal strText As String)
+        dgv.CurrentCell = dgv(intCol, intRow)
+        Assert.True(dgv.BeginEdit(True))
+        dgv.EditingControl.Text = strText
+        dgv.CurrentCell = dgv(0, 0)
+    End Sub
+
     Private Shared Sub RaiseControlEvent(ByVal ctl As Control, ByVal strMethod As String)
         GetType(Control).GetMethod(strMethod, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ctl, {EventArgs.Empty})
     End Sub
@@ -177,6 +185,13 @@ Public Class SeikyuJidouTests
         '総時間は 7:30～18:30 の 11 時間
         Assert.Equal("11.0", frm.dgvRiyouZisseki(14, 0).Value)
         Assert.Equal("", frm.dgvRiyouZisseki(14, 1).Value)
+        '入力した終了時刻は整えられて総時間が変わり、その他の算定額は差額と総額に入る
+        TypeCell(frm.dgvRiyouZisseki, 7, 0, "1730")
+        Assert.Equal("17:30", frm.dgvRiyouZisseki(7, 0).Value)
+        Assert.Equal("10.0", frm.dgvRiyouZisseki(14, 0).Value)
+        TypeCell(frm.dgvSonota, 3, 0, "3000")
+        Assert.Equal("3,000", frm.dgvSonota(5, 0).Value)
+        Assert.Equal("3,000", frm.txtSonotaSouGaku1.Text)
     End Sub
 
     <Fact>
@@ -315,6 +330,12 @@ Public Class SeikyuJidouTests
         Dim frm = NewShisetsu("請求（施設明細）情報参照", "2024年4月")
         frm.Show()
         frm.pAutoMode = 1
+        '修正中と同じ状態で補正の行を足し、その算定額をグリッドで入力する
+        frm.btnExec.Enabled = True
+        frm.btnHosei_Josei.Enabled = True
+        frm.btnHosei_Josei.PerformClick()
+        TypeCell(frm.dgvJosei, 4, 1, "2000")
+        Assert.Equal("9,000", frm.txtSeikyuGaku.Text)
         '延長利用時間が上限（夕1時間）を超える児童があると、ログをメモ帳で見せて登録しない
         Sql("INSERT INTO T_PRE_ENCHOUTIME (SHISETSU_NO, NINTEISHO_NO, TAISYO_DATE, ENCHOURIYOU_TIME_YU) VALUES (@S, @J, @YM, 2)")
         frm.btnBaseExec_Click(Nothing, Nothing)
@@ -323,7 +344,8 @@ Public Class SeikyuJidouTests
         frm.btnBaseExec_Click(Nothing, Nothing)
         Assert.Equal(1, Count("T_SEIKYUM_KIHON", " AND HAN_NO = 0"))
         Assert.Equal(1, Count("T_SEIKYUM_S_M", " AND HAN_NO = 0"))
-        Assert.Equal(2, Count("T_SEIKYUM_SS_CODE", " AND HAN_NO = 0"))
+        Assert.Equal(3, Count("T_SEIKYUM_SS_CODE", " AND HAN_NO = 0"))
+        Assert.Equal(2000, CInt(Sql("SELECT KINGAKU FROM T_SEIKYUM_SS_CODE WHERE SHISETSU_NO = @S AND SEIKYUCD LIKE '899%'")))
     End Sub
 
     ''' <summary>物価高騰の調整額を入力する</summary>
@@ -339,12 +361,10 @@ Public Class SeikyuJidouTests
 
     <Fact>
     Public Sub 物価高騰で給食費と光熱費の行が追加され再計算では上書きされる()
-        Dim frm = NewShisetsu("請求（施設明細）情報参照", "2022年10月")
+        Dim frm = NewShisetsu("請求（施設明細）情報修正", "2022年10月")
         frm.Show()
         frm.tabShisetsu.SelectedTab = frm.tapSonota
         Assert.True(frm.btnHosei_Josei_Keisan.Visible)
-        '修正中と同じ状態（物価高騰ボタンが押せる）にする
-        frm.btnHosei_Josei_Keisan.Enabled = True
         frm.dgvSonota.Rows.Clear()
         AnswerChoseigaku(1000, 2000, 500)
         frm.btnHosei_Josei_Keisan.PerformClick()
@@ -355,6 +375,10 @@ Public Class SeikyuJidouTests
         Assert.StartsWith("917", lstCd(1))
         Assert.Equal("500", frm.dgvSonota(3, 1).Value)
         Assert.Equal("3,500", frm.txtSonotaSouGaku1.Text)
+        'グリッドで入力した算定額が差額と総額に入る
+        TypeCell(frm.dgvSonota, 3, 1, "800")
+        Assert.Equal("800", frm.dgvSonota(5, 1).Value)
+        Assert.Equal("3,800", frm.txtSonotaSouGaku1.Text)
 
         '既に行があるので再計算の確認が出る
         strAnswer = "OK"

@@ -25,7 +25,7 @@ Partial Public Class Frm_Seikyu_Jidou
         strOldTime = Nothing
 
         ' pEditFlg stays 1 after any rejected entry, after a blank entry over a blank cell, and
-        ' when the cell is not dirty. It goes back to 0 only when a time is cleared or every check
+        ' when the cell is not in edit. It goes back to 0 only when a time is cleared or every check
         ' passes.
         pEditFlg = 1
         strOldTime = CStr(dgvRiyouZisseki(e.ColumnIndex, e.RowIndex).Value)
@@ -41,7 +41,7 @@ Partial Public Class Frm_Seikyu_Jidou
 
         End If
 
-        If dgv1.IsCurrentCellDirty Then
+        If dgv1.IsCurrentCellInEditMode Then
             Select Case dgvRiyouZisseki.CurrentCellAddress.X
                 Case 6, 7
                     If strTime.Trim = "" Then

@@ -191,8 +191,8 @@ Partial Public Class Frm_Seikyu_Jidou
         ' field, so they only restore while it holds a value.
         strKingaku = Nothing
 
-        '値が変更されているかを調べ、選択が解除されようとしている場合のみ検証する
-        If CType(sender, DataGridView).IsCurrentCellDirty = True AndAlso intValivatingFlg <> 1 Then
+        '編集中のセルで、選択が解除されようとしている場合のみ検証する（Mono は入力中のセルを変更ありとしない）
+        If CType(sender, DataGridView).IsCurrentCellInEditMode = True AndAlso intValivatingFlg <> 1 Then
 
             If dgvSonota.CurrentCellAddress.X = 3 Or dgvSonota.CurrentCellAddress.X = 4 Or dgvSonota.CurrentCellAddress.X = 5 Then
 
@@ -265,8 +265,8 @@ Partial Public Class Frm_Seikyu_Jidou
         End If
     End Sub
 
-    'グリッドの検証完了イベント
-    Private Sub dgvSonota_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSonota.CellValidated
+    'グリッドの検証完了・編集終了イベント（Mono は入力値を格納する前に検証完了を起こす）
+    Private Sub dgvSonota_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSonota.CellValidated, dgvSonota.CellEndEdit
         If intValivatingFlg <> 1 Then
             If dgvSonota.CurrentCellAddress.X = 3 Or dgvSonota.CurrentCellAddress.X = 4 Or dgvSonota.CurrentCellAddress.X = 5 Then
                 If CStr(dgvSonota.Item(dgvSonota.CurrentCellAddress.X, e.RowIndex).Value) <> "" Then

@@ -11,10 +11,10 @@ Partial Public Class Frm_Seikyu_Shisetsu
         strSuryo = Nothing
         strKingaku = Nothing
 
-        ' Validation runs only when the value was changed. Leaving a cell without editing skips
-        ' every check and every recalculation.
-        If DirectCast(sender, DataGridView).IsCurrentCellDirty Then
-            '値に変更がある場合のみチェック
+        ' Validation runs only when the cell was in edit. Leaving a cell without editing skips
+        ' every check and every recalculation. (Mono never reports the current cell dirty.)
+        If DirectCast(sender, DataGridView).IsCurrentCellInEditMode Then
+            '編集した場合のみチェック
 
             If intValivatingFlg = 1 Then
                 ' While intValivatingFlg is 1, nothing is checked and no total is touched.

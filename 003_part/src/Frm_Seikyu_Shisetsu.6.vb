@@ -64,6 +64,11 @@ Partial Public Class Frm_Seikyu_Shisetsu
 
     End Sub
 
+    '単価・数量・算定額は行ごとに読取専用（開けたセルだけ入力できる。Mono は読取専用の列のセルを開けない）
+    Private Sub dgvJosei_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles dgvJosei.RowsAdded
+        For i As Integer = 2 To 4 : dgvJosei(i, e.RowIndex).ReadOnly = True : Next
+    End Sub
+
     Private Sub dgvJosei_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvJosei.SelectionChanged
 
         Dim obj As DataGridViewCell

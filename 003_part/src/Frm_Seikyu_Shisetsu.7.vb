@@ -228,8 +228,9 @@ Partial Public Class Frm_Seikyu_Shisetsu
 
     Private Sub dgvSonota_CellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs) Handles dgvSonota.CellValidating
         strKingaku = Nothing
-        ' Only changed cells are checked, and checks are suspended while intValivatingFlg is 1.
-        If CType(sender, DataGridView).IsCurrentCellDirty = True AndAlso intValivatingFlg <> 1 Then
+        ' Only cells in edit are checked (Mono never reports the current cell dirty), and checks
+        ' are suspended while intValivatingFlg is 1.
+        If CType(sender, DataGridView).IsCurrentCellInEditMode = True AndAlso intValivatingFlg <> 1 Then
 
             If dgvSonota.CurrentCellAddress.X = 3 Or dgvSonota.CurrentCellAddress.X = 4 Or dgvSonota.CurrentCellAddress.X = 5 Then
                 strKingaku = e.FormattedValue.ToString
@@ -273,7 +274,8 @@ Partial Public Class Frm_Seikyu_Shisetsu
         End If
     End Sub
 
-    Private Sub dgvSonota_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles dgvSonota.CellValidated
+    ' Also on CellEndEdit: Mono raises CellValidated before the typed value is stored.
+    Private Sub dgvSonota_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles dgvSonota.CellValidated, dgvSonota.CellEndEdit
         If intValivatingFlg <> 1 Then
             If dgvSonota.CurrentCellAddress.X = 3 Or dgvSonota.CurrentCellAddress.X = 4 Or dgvSonota.CurrentCellAddress.X = 5 Then
                 If CStr(dgvSonota(dgvSonota.CurrentCellAddress.X, e.RowIndex).Value) <> "" Then

@@ -441,7 +441,6 @@ Partial Class Frm_Seikyu_Shisetsu
         Me.dgcTanka_Josei.HeaderText = "単価"
         Me.dgcTanka_Josei.MaxInputLength = 9
         Me.dgcTanka_Josei.Name = "dgcTanka_Josei"
-        Me.dgcTanka_Josei.ReadOnly = True
         Me.dgcTanka_Josei.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.dgcTanka_Josei.Width = 110
         '
@@ -453,7 +452,6 @@ Partial Class Frm_Seikyu_Shisetsu
         Me.dgcSuryo_Josei.HeaderText = "数量"
         Me.dgcSuryo_Josei.MaxInputLength = 5
         Me.dgcSuryo_Josei.Name = "dgcSuryo_Josei"
-        Me.dgcSuryo_Josei.ReadOnly = True
         Me.dgcSuryo_Josei.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.dgcSuryo_Josei.Width = 65
         '
@@ -464,7 +462,6 @@ Partial Class Frm_Seikyu_Shisetsu
         Me.dgcKinGaku_Josei.HeaderText = "算定額"
         Me.dgcKinGaku_Josei.MaxInputLength = 9
         Me.dgcKinGaku_Josei.Name = "dgcKinGaku_Josei"
-        Me.dgcKinGaku_Josei.ReadOnly = True
         Me.dgcKinGaku_Josei.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.dgcKinGaku_Josei.Width = 110
         '
