@@ -20,7 +20,7 @@ if [ -z "$DISPLAY" ]; then
   XVFB_PID=$!
   trap 'kill $XVFB_PID' EXIT
   export DISPLAY=:$n
-  sleep 1
+  for i in $(seq 50); do [ -e /tmp/.X11-unix/X$n ] && break; sleep 0.1; done
   echo "run.sh: no display given; running on Xvfb $DISPLAY"
 fi
 cd out/請求ソフト

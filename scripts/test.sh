@@ -15,6 +15,6 @@ if [ -z "$DISPLAY" ]; then
   XVFB_PID=$!
   trap 'kill $XVFB_PID' EXIT
   export DISPLAY=:$n
-  sleep 1
+  for i in $(seq 50); do [ -e /tmp/.X11-unix/X$n ] && break; sleep 0.1; done
 fi
 timeout ${SEIKYU_TEST_TIMEOUT:-45m} dotnet test tests/Tests.vbproj --no-build -nologo "$@"
