@@ -67,16 +67,7 @@ Public Class CommonTests
     End Sub
 
     Private Function Sql(ByVal strSql As String, ParamArray prm As Object()) As Object
-        Using cn As New NpgsqlConnection(DBCONNECTION), cmd As New NpgsqlCommand(strSql, cn)
-            cmd.Parameters.AddWithValue("@S", SHISETSU)
-            cmd.Parameters.AddWithValue("@J", JIDOU)
-            cmd.Parameters.AddWithValue("@U", USER_ID)
-            For i As Integer = 0 To prm.Length - 1
-                cmd.Parameters.AddWithValue("@P" & i, prm(i))
-            Next
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
+        Return Scalar(strSql, prm, "@S", SHISETSU, "@J", JIDOU, "@U", USER_ID)
     End Function
 
     ''' <summary>処理を呼び、出るメッセージには Yes（無ければ先頭のボタン）で答えて本文を残し、登録したモーダル画面を操作する</summary>

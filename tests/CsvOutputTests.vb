@@ -74,16 +74,7 @@ Public Class CsvOutputTests
     End Sub
 
     Private Function Sql(ByVal strSql As String, ByVal strShisetsu As String, ParamArray prm As Object()) As Object
-        Using cn As New NpgsqlConnection(DBCONNECTION), cmd As New NpgsqlCommand(strSql, cn)
-            cmd.Parameters.AddWithValue("@S", strShisetsu)
-            cmd.Parameters.AddWithValue("@J", JIDOU)
-            cmd.Parameters.AddWithValue("@YM", YM)
-            For i As Integer = 0 To prm.Length - 1
-                cmd.Parameters.AddWithValue("@P" & i, prm(i))
-            Next
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
+        Return Scalar(strSql, prm, "@S", strShisetsu, "@J", JIDOU, "@YM", YM)
     End Function
 
     ''' <summary>施設と、その月の児童１人・施設の請求明細（未送信の版 0）を作る。金額は施設ごとに変える。</summary>

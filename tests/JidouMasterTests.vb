@@ -85,14 +85,7 @@ Public Class JidouMasterTests
     End Sub
 
     Private Function Sql(ByVal strSql As String, ParamArray prm As Object()) As Object
-        Using cn As New NpgsqlConnection(DBCONNECTION), cmd As New NpgsqlCommand(strSql, cn)
-            cmd.Parameters.AddWithValue("@S", SHISETSU)
-            For i As Integer = 0 To prm.Length - 1
-                cmd.Parameters.AddWithValue("@P" & i, prm(i))
-            Next
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
+        Return Scalar(strSql, prm, "@S", SHISETSU)
     End Function
 
     ''' <summary>児童の履歴を１件作成する（2021年生まれ、2号標準）</summary>

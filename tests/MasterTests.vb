@@ -37,14 +37,7 @@ Public Class MasterTests
 
 #Region "共通"
     Private Sub Exec(strSQL As String, ParamArray aryParam As Object())
-        Using cn As New NpgsqlConnection(DBCONNECTION)
-            cn.Open()
-            Dim cmd As New NpgsqlCommand(strSQL, cn)
-            For i As Integer = 0 To aryParam.Length - 1
-                cmd.Parameters.AddWithValue("@P" & i, aryParam(i))
-            Next
-            cmd.ExecuteNonQuery()
-        End Using
+        Scalar(strSQL, aryParam)
     End Sub
 
     ''' <summary>施設の期間（本体とDJ）を作る</summary>

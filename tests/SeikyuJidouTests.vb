@@ -229,14 +229,9 @@ Public Class SeikyuJidouTests
         Assert.Equal(intRows, frm.dgvKouteiKakaku.RowCount)
         '再度追加した行の算定額だけがグリッドで入力でき、合計に入って登録される
         frm.btnHosei_Koutei.PerformClick()
-        With frm.dgvKouteiKakaku
-            .CurrentCell = .Item(2, 0)
-            Assert.False(.BeginEdit(True))
-            .CurrentCell = .Item(2, intRows)
-            Assert.True(.BeginEdit(True))
-            .EditingControl.Text = "-3000"
-            .CurrentCell = .Item(0, 0)
-        End With
+        frm.dgvKouteiKakaku.CurrentCell = frm.dgvKouteiKakaku(2, 0)
+        Assert.False(frm.dgvKouteiKakaku.BeginEdit(True))
+        TypeCell(frm.dgvKouteiKakaku, 2, intRows, "-3000")
         Assert.Equal("97,000", frm.txtKouteiKakakuSouGaku1.Text)
         frm.pAutoMode = 1
         frm.btnBaseExec_Click(Nothing, Nothing)

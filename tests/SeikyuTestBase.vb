@@ -58,15 +58,6 @@ Public MustInherit Class SeikyuTestBase
     End Sub
 
     Protected Function Sql(ByVal strSql As String, ParamArray prm As Object()) As Object
-        Using cn As New NpgsqlConnection(DBCONNECTION), cmd As New NpgsqlCommand(strSql, cn)
-            cmd.Parameters.AddWithValue("@S", strShisetsu)
-            cmd.Parameters.AddWithValue("@J", strJidou)
-            cmd.Parameters.AddWithValue("@YM", strYM)
-            For i As Integer = 0 To prm.Length - 1
-                cmd.Parameters.AddWithValue("@P" & i, prm(i))
-            Next
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
+        Return Scalar(strSql, prm, "@S", strShisetsu, "@J", strJidou, "@YM", strYM)
     End Function
 End Class
