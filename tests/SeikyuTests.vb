@@ -96,6 +96,7 @@ Public Class SeikyuTests
     ''' <summary>チェックボックス（既定は確定）をマウスでクリックし、対象年月のセルに移る（グリッドの編集・確定を通る）</summary>
     Private Sub ClickCheck(ByVal dgv As DataGridView, ByVal intRow As Integer, Optional ByVal intCol As Integer = 1)
         Dim rect = dgv.GetCellDisplayRectangle(intCol, intRow, False)
+        Assert.InRange(rect.Right, 1, dgv.ClientSize.Width)   '画面に出ているセルだけクリックできる
         For Each strOn In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
             GetType(DataGridView).GetMethod(strOn, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(dgv, {New MouseEventArgs(MouseButtons.Left, 1, rect.X + rect.Width \ 2, rect.Y + rect.Height \ 2, 0)})
         Next
@@ -447,6 +448,10 @@ Public Class SeikyuTests
         SeedJidou(1, Nothing, "1")
         SeedShisetsu(1, "1")
         Dim frm = OpenJidou()
+        '取消は横スクロールバーのつまみを右端まで動かして出す
+        frm.dgvJidou.Refresh()
+        Dim bar = frm.dgvJidou.Controls.OfType(Of HScrollBar).First
+        GetType(ScrollBar).GetMethod("OnScroll", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(bar, {New ScrollEventArgs(ScrollEventType.ThumbPosition, bar.Maximum - bar.LargeChange + 1)})
         ClickCheck(frm.dgvJidou, 0, 11)
         frm.btnExec.PerformClick()
         Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 0 AND KAGO_FLG = 1 AND SEIKYUGOUKEIGAKU_JIDOU = 0"))

@@ -573,7 +573,7 @@ Partial Class Frm_Jidou
         Me.dgcSeikyuSbtCd.HeaderText = "種別(コード)"
         Me.dgcSeikyuSbtCd.Name = "dgcSeikyuSbtCd"
         Me.dgcSeikyuSbtCd.Visible = False
-        Me.dgcSeikyuSbtCd.Width = 150
+        Me.dgcSeikyuSbtCd.Width = 5
         '
         'dgcSeikyuSbtNm
         '
