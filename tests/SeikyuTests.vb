@@ -378,7 +378,7 @@ Public Class SeikyuTests
     Private Function OpenJidou() As Frm_Jidou
         Dim frm As New Frm_Jidou
         frm.dtpKaishiYM.Value = New Date(2024, 4, 1)
-        frm.dtpSyuryoYM.Value = New Date(2024, 4, 1)
+        frm.dtpSyuryoYM.Value = New Date(2024, 5, 1)
         frm.lblJidouCd_Kensaku.Text = JIDOU
         frm.cmbNenrei.Tag = ""
         aryFormNm(2) = JIDOU_NM
@@ -443,14 +443,31 @@ Public Class SeikyuTests
     End Sub
 
     <Fact>
-    Public Sub 児童別の登録で取消の0版が作られる()
+    Public Sub 児童別の登録で取消の0版が月ごとに作られ外すと消える()
+        '5月と4月（他の児童の0版あり）の確定した1版
         SeedJidou(1, Nothing, "1")
         SeedShisetsu(1, "1")
+        For Each strTable As String In {"T_SEIKYUM_J_M", "T_SEIKYUM_JS_CODE", "T_SEIKYUM_J_RIYOJ", "T_SEIKYUM_S_M", "T_SEIKYUM_KIHON"}
+            Sql("UPDATE " & strTable & " SET SHIKYUTAISYO_DATE = '202405' WHERE SHISETSU_NO = @S")
+        Next
+        SeedJidou(1, Nothing, "1")
+        SeedShisetsu(1, "1")
+        SeedJidou(0, Nothing, "0", "0000000099082")
         Dim frm = OpenJidou()
+        '両月の取消を付けて１回の登録
         ClickCheck(frm.dgvJidou, 0, 11)
+        ClickCheck(frm.dgvJidou, 1, 11)
         frm.btnExec.PerformClick()
-        Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 0 AND KAGO_FLG = 1 AND SEIKYUGOUKEIGAKU_JIDOU = 0"))
+        Dim strKihon0 = "SELECT STRING_AGG(SHIKYUTAISYO_DATE, ',' ORDER BY SHIKYUTAISYO_DATE) FROM T_SEIKYUM_KIHON WHERE SHISETSU_NO = @S AND HAN_NO = 0"
+        Assert.Equal(2L, Sql("SELECT COUNT(*) FROM T_SEIKYUM_J_M WHERE SHISETSU_NO = @S AND NINTEISHO_NO = @J AND HAN_NO = 0 AND KAGO_FLG = 1 AND SEIKYUGOUKEIGAKU_JIDOU = 0"))
         Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 1 AND KAGO_FLG = 1"))
+        Assert.Equal("202404,202405", Sql(strKihon0))
+        '両月の取消を外して登録（最後に4月をクリック）：0版が消え、基本情報は他の0版が残る4月だけ残る
+        ClickCheck(frm.dgvJidou, 0, 11)
+        ClickCheck(frm.dgvJidou, 2, 11)
+        frm.btnExec.PerformClick()
+        Assert.Equal(0L, Sql("SELECT COUNT(*) FROM T_SEIKYUM_J_M WHERE SHISETSU_NO = @S AND NINTEISHO_NO = @J AND (HAN_NO = 0 OR KAGO_FLG = 1)"))
+        Assert.Equal("202404", Sql(strKihon0))
     End Sub
 
 End Class

@@ -453,7 +453,7 @@ Public Class Frm_Jidou
             End If
 
             '　請求基本情報（T_SEIKYUM_KIHON）の削除
-            Call Ins_Del_Kihon_Del(dgvJidou(HAN_NO, CurrentCell.RowIndex).Value)
+            Call Ins_Del_Kihon_Del(dgvJidou(HAN_NO, CurrentCell.RowIndex).Value, CurrentCell.RowIndex)
 
             Call LogClass.OutDebugLog(strUser_Id & " " & "【請求明細（児童）削除】　", "")
 
@@ -574,7 +574,7 @@ Public Class Frm_Jidou
                             Call Update_J_M(dgvJidou(MAX_HAN_NO_NO, index2).Value, 0, 0, index2)
 
                             '　請求基本情報（T_SEIKYUM_KIHON）の登録
-                            Call Ins_Del_Kihon_Check(0)
+                            Call Ins_Del_Kihon_Check(0, index2)
 
                         Case 1
                             '　請求マスターT_SEIKYUM_J_M、請求詳細T_SEIKYUM_JS_CODE、T_SEIKYUM_J_RIYOJに新しいデータをインサート
@@ -586,7 +586,7 @@ Public Class Frm_Jidou
                             Call Update_J_M(dgvJidou(MAX_HAN_NO_NO, index2).Value, 0, 1, index2)
 
                             '　請求基本情報（T_SEIKYUM_KIHON）の登録
-                            Call Ins_Del_Kihon_Check(1)
+                            Call Ins_Del_Kihon_Check(1, index2)
 
                     End Select
                 End If
@@ -599,7 +599,7 @@ Public Class Frm_Jidou
                             '　データグリッドの請求マスター用版の数字を最大版に更新する
                             Call Update_J_M(dgvJidou(MAX_HAN_NO_NO, index2).Value, 1, 0, index2)
                             '　請求基本情報（T_SEIKYUM_KIHON）の登録
-                            Call Ins_Del_Kihon_Check(0)
+                            Call Ins_Del_Kihon_Check(0, index2)
                         Case 1
 
                             '　請求マスターT_SEIKYUM_J_M、請求詳細T_SEIKYUM_JS_CODE、T_SEIKYUM_J_RIYOJに新しいデータをインサート
@@ -610,7 +610,7 @@ Public Class Frm_Jidou
                             '　データグリッドの請求マスター用版の数字を最大版に更新する
                             Call Update_J_M(dgvJidou(MAX_HAN_NO_NO, index2).Value, 1, 1, index2)
                             '　請求基本情報（T_SEIKYUM_KIHON）の登録
-                            Call Ins_Del_Kihon_Check(1)
+                            Call Ins_Del_Kihon_Check(1, index2)
                     End Select
                 End If
             Next index2
@@ -1351,10 +1351,11 @@ Public Class Frm_Jidou
     '　請求基本情報 削除　
     '　数値入力パラメーター
     '　 1.版数
+    '　 2.データグリッド行
     '　請求基本情報を削除する
     '------------------------------------------------------
-    Friend Sub Delete_Kihon(ByVal intHan As Integer)
-        Dim CurrentCell As System.Windows.Forms.DataGridViewCell = Me.dgvJidou.CurrentCell
+    Friend Sub Delete_Kihon(ByVal intHan As Integer, ByVal intCnt As Integer)
+        Dim CurrentCell As System.Windows.Forms.DataGridViewCell = Me.dgvJidou(0, intCnt)
         Dim sql As New StringBuilder
 
         sql.Append("DELETE ")
@@ -1370,24 +1371,24 @@ Public Class Frm_Jidou
     '------------------------------------------------------
     '　請求基本情報の削除・追加判定
     '------------------------------------------------------
-    Private Sub Ins_Del_Kihon_Check(ByVal intCheckFlg As Integer)
+    Private Sub Ins_Del_Kihon_Check(ByVal intCheckFlg As Integer, ByVal intCnt As Integer)
         Dim sql As New StringBuilder
 
-        Dim CurrentCell As System.Windows.Forms.DataGridViewCell = Me.dgvJidou.CurrentCell
+        Dim CurrentCell As System.Windows.Forms.DataGridViewCell = Me.dgvJidou(0, intCnt)
         If intCheckFlg = 0 Then
             If dgvJidou(HAN_NO, CurrentCell.RowIndex).Value = 0 Then
                 '　基本請求情報の削除
-                Call Ins_Del_Kihon_Del(0)
+                Call Ins_Del_Kihon_Del(0, intCnt)
             Else
                 '　基本請求情報の削除
-                Call Ins_Del_Kihon_Del(0)
+                Call Ins_Del_Kihon_Del(0, intCnt)
             End If
         Else
             '　基本請求情報の削除
-            Call Delete_Kihon(0)
+            Call Delete_Kihon(0, intCnt)
 
             '　基本請求情報の追加
-            Call Insert_Kihon(dgvJidou(MAX_HAN_NO_NO, CurrentCell.RowIndex).Value)
+            Call Insert_Kihon(dgvJidou(MAX_HAN_NO_NO, CurrentCell.RowIndex).Value, intCnt)
         End If
 
     End Sub
@@ -1396,12 +1397,13 @@ Public Class Frm_Jidou
     '　他のデータが無い場合に請求基本情報を削除する
     '　数値入力パラメーター
     '　 1.版数
+    '　 2.データグリッド行
     '------------------------------------------------------
-    Private Sub Ins_Del_Kihon_Del(ByVal intHan As Integer)
+    Private Sub Ins_Del_Kihon_Del(ByVal intHan As Integer, ByVal intCnt As Integer)
 
         Dim sql As New StringBuilder
 
-        Dim CurrentCell As System.Windows.Forms.DataGridViewCell = Me.dgvJidou.CurrentCell
+        Dim CurrentCell As System.Windows.Forms.DataGridViewCell = Me.dgvJidou(0, intCnt)
 
         Dim intSyukei As Integer = 0
 
@@ -1429,7 +1431,7 @@ Public Class Frm_Jidou
 
         If intSyukei = 0 Then
             '　基本請求情報の削除
-            Call Delete_Kihon(intHan)
+            Call Delete_Kihon(intHan, intCnt)
         End If
 
     End Sub
@@ -1438,10 +1440,11 @@ Public Class Frm_Jidou
     '　請求基本情報のデータを作成する
     '　数値入力パラメーター
     '　 1.版数
+    '　 2.データグリッド行
     '　請求基本（T_SEIKYUM_KIHON）Insert
     '------------------------------------------------------
-    Friend Sub Insert_Kihon(ByVal intHan As Integer)
-        Dim CurrentCell As System.Windows.Forms.DataGridViewCell = Me.dgvJidou.CurrentCell
+    Friend Sub Insert_Kihon(ByVal intHan As Integer, ByVal intCnt As Integer)
+        Dim CurrentCell As System.Windows.Forms.DataGridViewCell = Me.dgvJidou(0, intCnt)
 
         Dim sqlB As New StringBuilder
 
