@@ -245,6 +245,19 @@ Public Class SeikyuTests
         Assert.Equal("0", frm.dgvSeikyu(1, intRow).Value.ToString)
     End Sub
 
+    <Fact>
+    Public Sub 再申請のある月の確定を外すと拒まれチェックが戻る()
+        SeedJidou(1, Nothing, "1")
+        SeedShisetsu(1, "1")
+        Sql("UPDATE T_SEIKYUM_J_M SET ER_FLG = 1 WHERE SHISETSU_NO = @S")
+        Dim frm = OpenSeikyu()
+        ClickCheck(frm.dgvSeikyu, 0)
+        Assert.Equal("1", frm.dgvSeikyu(1, 0).Value.ToString)
+        '戻ったチェックは次の操作を止めない（確定は変更なしと答える）
+        frm.btnKakutei.PerformClick()
+        Assert.Equal({"エラー", "情報"}, lstCaption)
+    End Sub
+
     '==================== 請求情報（Frm_Seikyu_Main） ====================
 
     <Fact>
@@ -295,6 +308,21 @@ Public Class SeikyuTests
         Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 0 AND RIREKI_NO = 1 AND ER_FLG = 1 AND SEIKYU_SBT = '02' AND KAKUTEI_FLG = '0'"))
         Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 1 AND ER_FLG = 1"))
         Assert.Equal(1, Count("T_SEIKYUM_J_RIYOJ", " AND HAN_NO = 0 AND RIREKI_NO = 1"))
+    End Sub
+
+    <Fact>
+    Public Sub 拒まれた再申請のチェックが外れ他の児童の再申請を登録できる()
+        SeedJidou(1, Nothing, "1")
+        SeedJidou(0)
+        SeedJidou(1, Nothing, "1", "0000000099082")
+        SeedShisetsu(1, "1")
+        Dim main = OpenMain(1)
+        main.dgvJidou.CurrentCell = main.dgvJidou(14, 1)   '再申請の列まで横に送る
+        ClickCheck(main.dgvJidou, 0, 14)
+        Assert.Equal("0", main.dgvJidou(14, 0).Value.ToString)
+        ClickCheck(main.dgvJidou, 1, 14)
+        main.btnExec.PerformClick()
+        Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 0 AND ER_FLG = 1 AND NINTEISHO_NO = '0000000099082'"))
     End Sub
 
     <Fact>
@@ -451,6 +479,16 @@ Public Class SeikyuTests
         frm.btnExec.PerformClick()
         Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 0 AND KAGO_FLG = 1 AND SEIKYUGOUKEIGAKU_JIDOU = 0"))
         Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND HAN_NO = 1 AND KAGO_FLG = 1"))
+    End Sub
+
+    <Fact>
+    Public Sub 児童別で未確定の再申請は拒まれチェックが外れる()
+        SeedJidou(0)
+        Dim frm = OpenJidou()
+        ClickCheck(frm.dgvJidou, 0, 9)
+        Assert.Equal("0", frm.dgvJidou(9, 0).Value.ToString)
+        frm.btnExec.PerformClick()
+        Assert.Equal({"エラー", "情報"}, lstCaption)
     End Sub
 
 End Class

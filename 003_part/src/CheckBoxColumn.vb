@@ -34,10 +34,25 @@ Public Class CheckBoxCell
     'クリック・スペースキーは今のチェックから切り替え、すぐ値にする（Windows では CurrentCellDirtyStateChanged からの CommitEdit で値になる）
     Protected Overrides Sub OnContentClick(ByVal e As DataGridViewCellEventArgs)
         If [ReadOnly] Then Exit Sub
+        Dim objKore As Object = Value
         EditingCellFormattedValue = GetEditingCellFormattedValue(0)
         EditingCellValueChanged = True
         MyBase.OnContentClick(e)
-        If IsInEditMode Then DataGridView.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        If Not IsInEditMode OrElse Not DataGridView.CommitEdit(DataGridViewDataErrorContexts.Commit) Then Exit Sub
+        objMae = objKore
+        RemoveHandler DataGridView.CellValidating, AddressOf Modosu
+        AddHandler DataGridView.CellValidating, AddressOf Modosu
+    End Sub
+
+    '切替前の値（CommitEdit の CellValidating は格納前の値を見るため、切替の検証はその後の CellValidating：セルを離れる時、
+    '現在のセルのクリック、または続けてのスペースキーの CommitEdit）
+    Private objMae As Object
+
+    '切替の後の CellValidating で画面の検証（先に登録済み）の後に動き、拒まれた（e.Cancel）切替は前の値に戻す
+    '（Mono では現在のセルのクリックは切替の前に CellValidating を起こすため、拒まれた値のままでは切り替えられない）
+    Private Sub Modosu(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs)
+        RemoveHandler DirectCast(sender, DataGridView).CellValidating, AddressOf Modosu
+        If e.Cancel Then Value = objMae : EditingCellValueChanged = False
     End Sub
 
     Protected Overrides Sub OnKeyUp(ByVal e As KeyEventArgs, ByVal rowIndex As Integer)
