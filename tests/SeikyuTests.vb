@@ -162,10 +162,12 @@ Public Class SeikyuTests
                                                    inyou.dtpInyouSaki.Value = New Date(2024, 4, 1)
                                                    inyou.btnExec.PerformClick()
                                                    Sql("DELETE FROM T_PRE_ENCHOUTIME WHERE SHISETSU_NO = @S")
-                                                   inyou.btnExec.PerformClick()
+                                                   '止めた後もダイアログは開いたままで、選んだ年月のまま実行できる
+                                                   dicDialog(GetType(Frm_Dialog_Inyou)) = Sub(dlg2) inyou.btnExec.PerformClick()
                                                End Sub
         frm.btnInyou.PerformClick()
         Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND NINTEISHO_NO = '" & JIDOU & "' AND HAN_NO = 0 AND SEIKYU_SBT = '01'"))
+        Assert.Equal(1, frm.dgvSeikyu.RowCount)
     End Sub
 
     ''' <summary>処理中ダイアログはＯＫが押せるようになったら閉じる</summary>

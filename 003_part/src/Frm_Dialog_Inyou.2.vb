@@ -29,6 +29,7 @@ Partial Public Class Frm_Dialog_Inyou
         Next
         ' Returns the picker to the start month once every month has passed the checks.
         dtpInyouSaki.Value = dtpInyousakiBk
+        Me.DialogResult = DialogResult.OK
 
         intFormCnt = intFormCnt + 1
         aryFormNm(intFormCnt) = "処理中です..."

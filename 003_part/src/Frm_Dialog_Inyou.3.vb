@@ -145,7 +145,7 @@ Partial Public Class Frm_Dialog_Inyou
             'エラー内容の表示
             MessageBox.Show("エラーが発生しました。" & vbCrLf & vbCrLf & e.Error.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             LogClass.OutDebugLog(strUser_Id & " エラー【請求明細一括登録】" & e.Error.Message, "")
-            ' None keeps this dialog open after the error.
+            ' None undoes btnExec_Click's OK: its Me.Close() then ends the dialog with Cancel.
             Me.DialogResult = Windows.Forms.DialogResult.None
 
             'プログレス画面更新

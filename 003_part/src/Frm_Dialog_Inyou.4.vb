@@ -4,8 +4,8 @@ Partial Public Class Frm_Dialog_Inyou
     Inherits Frm_Base_Dialog
 
     ''' <summary>
-    ''' Returns True to stop. Most stops set DialogResult to None so the dialog stays open. False is
-    ''' returned only after every check has passed.
+    ''' Returns True to stop, and the dialog stays open with its choices (btnExec_Click sets OK only
+    ''' after every month has passed). False is returned only after every check has passed.
     ''' </summary>
     Private Function IsError(ByVal param As Integer) As Boolean
         Dim sb As New StringBuilder()

@@ -61,7 +61,6 @@ Partial Public Class Frm_Dialog_Inyou
         'btnExec
         '
         Me.btnExec.BackColor = System.Drawing.Color.FromArgb(CType(CType(40, Byte), Integer), CType(CType(82, Byte), Integer), CType(CType(74, Byte), Integer))
-        Me.btnExec.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnExec.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnExec.Font = New System.Drawing.Font("メイリオ", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.btnExec.ForeColor = System.Drawing.Color.WhiteSmoke
