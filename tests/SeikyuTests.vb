@@ -512,6 +512,7 @@ Public Class SeikyuTests
     Public Sub 児童別で未確定の再申請は拒まれチェックが外れる()
         SeedJidou(0)
         Dim frm = OpenJidou()
+        frm.dgvJidou.CurrentCell = frm.dgvJidou(9, 0)   '再申請の列まで横に送る
         ClickCheck(frm.dgvJidou, 0, 9)
         Assert.Equal("0", frm.dgvJidou(9, 0).Value.ToString)
         frm.btnExec.PerformClick()
