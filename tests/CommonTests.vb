@@ -49,11 +49,7 @@ Public Class CommonTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        intValivatingFlg = 1
-        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
-            frm.Close()
-        Next
-        intValivatingFlg = 0
+        CloseForms()
         NpgsqlConnection.ClearAllPools()
         Cleanup()
         ncnShisetsuConn.Close()

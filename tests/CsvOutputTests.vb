@@ -51,11 +51,7 @@ Public Class CsvOutputTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         tmrAuto.Stop()
-        intValivatingFlg = 1
-        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
-            frm.Close()
-        Next
-        intValivatingFlg = 0
+        CloseForms()
         intDataTransmissionFlg = 0
     End Sub
 

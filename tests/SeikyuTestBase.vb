@@ -31,11 +31,7 @@ Public MustInherit Class SeikyuTestBase
 
     Public Sub Dispose() Implements IDisposable.Dispose
         tmrAuto.Stop()
-        intValivatingFlg = 1
-        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
-            frm.Close()
-        Next
-        intValivatingFlg = 0
+        CloseForms()
         ndrShisetsuData.Close()
         ncnShisetsuConn.Close()
     End Sub

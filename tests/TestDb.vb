@@ -1,7 +1,7 @@
 Imports Npgsql
 Imports 請求ソフト
 
-''' <summary>テストの SQL 実行（全テストクラス共通）</summary>
+''' <summary>テストの SQL 実行と画面の後始末（テストクラス共通）</summary>
 Friend Module TestDb
     ''' <summary>SQL を実行して先頭の値を返す。prm は @P0、@P1 …、named は名前と値の組（"@S", 施設番号, …）</summary>
     Friend Function Scalar(ByVal strSql As String, ByVal prm As Object(), ParamArray named As Object()) As Object
@@ -16,4 +16,13 @@ Friend Module TestDb
             Return cmd.ExecuteScalar()
         End Using
     End Function
+
+    ''' <summary>開いている画面をすべて閉じる（閉じる時の検証は行わない）</summary>
+    Friend Sub CloseForms()
+        intValivatingFlg = 1
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
+            frm.Close()
+        Next
+        intValivatingFlg = 0
+    End Sub
 End Module
