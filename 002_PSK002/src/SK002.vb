@@ -301,7 +301,7 @@ Public Class SK002
                 strSQL.Append("     LEFT JOIN ")
                 strSQL.Append("             (SELECT" & vbTab & "* ")
                 strSQL.Append("             FROM" & vbTab & """FNコード"" MS ")
-                strSQL.Append("             WHERE" & vbTab & "@TAISYO_DATE BETWEEN MS.""開始年月日"" AND MS.""終了年月日"" ")
+                strSQL.Append("             WHERE" & vbTab & "@TAISYO_DATE BETWEEN COALESCE(MS.""開始年月日"",'10000101') AND COALESCE(MS.""終了年月日"",'99981231') ")
                 strSQL.Append("             )C ")
                 ' Code names are matched on the first three characters of SEIKYUCD only.
                 strSQL.Append("     ON" & vbTab & "C.""システムコード"" = SUBSTR(B.SEIKYUCD,1,3) ")
