@@ -192,11 +192,13 @@ Partial Public Class Frm_CSV_Output
             Sql.Append("SELECT MAX(RIREKI_NO) ")
             Sql.Append("FROM T_SEIKYUM_S_M ")
             Sql.Append("WHERE SHIKYUTAISYO_DATE BETWEEN '" & Format(CDate(Me.dtpKaishiYM.Text), "yyyyMM") & "' AND '" & Format(CDate(Me.dtpSyuryoYM.Text), "yyyyMM") & "' AND ")
-            ' This subquery is matched on facility only. It returns the highest RIREKI_NO for each
-            ' month and edition of that facility in the range, and a row passes if it equals any
-            ' of them.
+            ' This subquery is matched on facility, month and KAGO_FLG. It returns the highest
+            ' RIREKI_NO for each edition of that facility and month, and a row passes if it equals
+            ' any of them.
             Sql.Append("SHISETSU_NO = A.SHISETSU_NO AND ")
-            Sql.Append("SEIKYU_DATE IS NOT NULL ")
+            Sql.Append("SEIKYU_DATE IS NOT NULL AND ")
+            Sql.Append("SHIKYUTAISYO_DATE = A.SHIKYUTAISYO_DATE AND ")
+            Sql.Append("KAGO_FLG = A.KAGO_FLG ")
             Sql.Append("GROUP BY SHISETSU_NO,SHIKYUTAISYO_DATE,HAN_NO ")
             Sql.Append(") ")
             Sql.Append("GROUP BY SHISETSU_NO,SHIKYUTAISYO_DATE,HAN_NO ")
