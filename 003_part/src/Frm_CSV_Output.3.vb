@@ -167,8 +167,8 @@ Partial Public Class Frm_CSV_Output
                             cmdDB.Parameters.AddWithValue("@SHISETSU_NO", If(aryShisetsuData_NotNull(2, i), ""))
                             cmdDB.Parameters.AddWithValue("@SHIKYUTAISYO_DATE", If(aryShisetsuData_NotNull(0, i), ""))
                             ' CInt throws on a non-numeric version. The Catch below shows the
-                            ' error and stops reading, but the rows already in dtTable are still
-                            ' processed after Finally.
+                            ' error, clears the rows already in dtTable and leaves the handler
+                            ' after Finally.
                             cmdDB.Parameters.AddWithValue("@HAN_NO", CInt(aryShisetsuData_NotNull(1, i)))
                             ' Each reader is closed before the next ExecuteReader, because Npgsql
                             ' allows only one open reader per connection.
@@ -271,7 +271,7 @@ Partial Public Class Frm_CSV_Output
                                 Next
 
                                 For iTemp As Integer = 0 To intShisetsuData_NotNull - 1
-                                    If dgvDataSentaku(0, iTemp).Value = 1 _
+                                    If IsSentakuChecked(aryShisetsuData_NotNull(0, iTemp), aryShisetsuData_NotNull(1, iTemp), aryShisetsuData_NotNull(2, iTemp)) _
                                         AndAlso (drDB("SHIKYUTAISYO_DATE") = aryShisetsuData_NotNull(0, iTemp) _
                                         And drDB("SHISETSU_NO") = aryShisetsuData_NotNull(2, iTemp)) Then
                                         blnDataSonzai = True
@@ -438,7 +438,7 @@ Partial Public Class Frm_CSV_Output
                             Next
 
                             For iTemp As Integer = 0 To intShisetsuData_Null - 1
-                                If dgvDataSentaku(0, iTemp).Value = 1 _
+                                If IsSentakuChecked(aryShisetsuData_Null(0, iTemp), aryShisetsuData_Null(1, iTemp), aryShisetsuData_Null(2, iTemp)) _
                                     AndAlso (drDB("SHIKYUTAISYO_DATE") = aryShisetsuData_Null(0, iTemp) _
                                     And drDB("SHISETSU_NO") = aryShisetsuData_Null(2, iTemp)) Then
                                     blnDataSonzai = True
@@ -645,7 +645,7 @@ Partial Public Class Frm_CSV_Output
                                     End If
                                 Next
                                 For iTemp As Integer = 0 To intJidouData_NotNull - 1
-                                    If dgvDataSentaku(0, iTemp).Value = 1 _
+                                    If IsSentakuChecked(aryJidouData_NotNull(0, iTemp), aryJidouData_NotNull(1, iTemp), aryJidouData_NotNull(2, iTemp)) _
                                         AndAlso (drDB("SHIKYUTAISYO_DATE") = aryJidouData_NotNull(0, iTemp) _
                                         And drDB("SHISETSU_NO") = aryJidouData_NotNull(2, iTemp)) Then
                                         blnDataSonzai = True
@@ -829,7 +829,7 @@ Partial Public Class Frm_CSV_Output
                                 End If
                             Next
                             For iTemp As Integer = 0 To intJidouData_Null - 1
-                                If dgvDataSentaku(0, iTemp).Value = 1 _
+                                If IsSentakuChecked(aryJidouData_Null(0, iTemp), aryJidouData_Null(1, iTemp), aryJidouData_Null(2, iTemp)) _
                                     AndAlso (drDB("SHIKYUTAISYO_DATE") = aryJidouData_Null(0, iTemp) _
                                     And drDB("SHISETSU_NO") = aryJidouData_Null(2, iTemp)) Then
                                     blnDataSonzai = True
@@ -869,6 +869,9 @@ Partial Public Class Frm_CSV_Output
                 MessageBox.Show("エラーが発生しました。" & vbCrLf & ex.Message, _
                                 "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 LogClass.OutDebugLog(Module1.strUser_Id + " " + ex.Message, "")
+                dtTable.Clear()
+                Me.Cursor = Cursors.Default
+                Exit Sub
             Finally
                 ' cmdDB was created with New when declared, so Dispose here never runs on Nothing,
                 ' even when Open fails.
@@ -1057,4 +1060,19 @@ Partial Public Class Frm_CSV_Output
                     "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub
+
+    ''' <summary>
+    ''' Returns the tick of the selection row matching the given yyyyMM, version and facility.
+    ''' </summary>
+    Private Function IsSentakuChecked(ByVal objTaishoYM As Object, ByVal objHanNo As Object, ByVal objShisetsuNo As Object) As Boolean
+        For j As Integer = 0 To dgvDataSentaku.RowCount - 1
+            Dim dtTaishoYM As String = Format(CDate(dgvDataSentaku(1, j).Value), "yyyyMM")
+            Dim strHanNo As String = dgvDataSentaku(3, j).Value
+            Dim strShisetsuNo As String = dgvDataSentaku(4, j).Value
+            If objTaishoYM = dtTaishoYM And objHanNo = strHanNo And objShisetsuNo = strShisetsuNo Then
+                Return CBool(dgvDataSentaku(0, j).Value = 1)
+            End If
+        Next
+        Return False
+    End Function
 End Class
