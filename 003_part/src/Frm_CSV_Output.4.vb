@@ -163,6 +163,7 @@ Partial Public Class Frm_CSV_Output
             MessageBox.Show("エラーが発生しました。" & vbCrLf & ex.Message, "エラー",
                              MessageBoxButtons.OK, MessageBoxIcon.Error)
             Call LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "")
+            Exit Sub
 
         Finally
             NpgsqlCom.Dispose()
