@@ -24,6 +24,8 @@ Public Class Frm_Dialog_Hutangaku
 
     Private koshinKijunDate As Date
 
+    Private koshinError As Boolean
+
     Private Sub Frm_Dialog_Hutangaku_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
@@ -53,12 +55,13 @@ Public Class Frm_Dialog_Hutangaku
         intFormCnt += 1
         aryFormNm(intFormCnt) = "利用者負担額更新"
         strDialogTitle = "利用者負担額更新"
+        koshinError = False
         Me.HutangakuKoushinBackgroundWorker.RunWorkerAsync()
 
         ' プログレスフォームを表示
         Dim result As DialogResult = FrmDialogProgress.ShowDialog()
 
-        If result = DialogResult.OK Then
+        If result = DialogResult.OK AndAlso Not koshinError Then
             Me.DialogResult = result
         End If
     End Sub
@@ -108,6 +111,7 @@ Public Class Frm_Dialog_Hutangaku
             ' エラー発生時の処理をここに記述します。
             MessageBox.Show("エラーが発生しました。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             ' None keeps this dialog open after a failure.
+            koshinError = True
             Me.DialogResult = System.Windows.Forms.DialogResult.None
             Exit Sub
         ElseIf e.Cancelled Then
