@@ -24,6 +24,8 @@ Partial Public Class Frm_Dialog_Inyou
             Cursor.Current = Cursors.WaitCursor
             If IsError(i) Then
                 Cursor.Current = Cursors.Default
+                dtpInyouSaki.Value = dtpInyousakiBk
+                NumericUpDown1.Value = sakuseiTsukisuBk
                 Exit Sub
             End If
         Next
