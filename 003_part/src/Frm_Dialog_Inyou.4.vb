@@ -332,9 +332,9 @@ IKOU:
                                 sb.Append("and " & tempDate.AddMonths(-3).Year & " - date_part('year', to_date(to_char(jidou_seinen_date + interval '-1 day', 'yyyy-mm-01'), 'yyyy-mm-dd') + interval '-3 month') > 3 ")
                             End If
                             ' Children whose tokurei_gaitou_jiyu is '99' are exempt. A row where
-                            ' that column is null is not counted either, because <> on null is
-                            ' never true in SQL.
-                            sb.Append("and tokurei_gaitou_jiyu <> '99' ")
+                            ' that column is null is counted as not exempt, through the
+                            ' coalesce to an empty string.
+                            sb.Append("and coalesce(tokurei_gaitou_jiyu, '') <> '99' ")
                             If DataCount(sb.ToString()) > 0 Then
                                 MessageBox.Show("卒園対象の児童が在籍しています。" & vbCrLf & "児童情報に退所日を登録するか特例区分に「その他」を入力してください。", "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 Me.DialogResult = Windows.Forms.DialogResult.None
@@ -556,7 +556,7 @@ IKOU:
                                 Return True
                             End If
                         ElseIf ndrShisetsuData("EIYOUKANRI_KSN").ToString = "1" Then
-                            txtEiyoshiHaichiKbn.Text = ndrShisetsuData("eiyoshihaichi_kbn")
+                            txtEiyoshiHaichiKbn.Text = ndrShisetsuData("eiyoshihaichi_kbn").ToString
                         End If
                         ' param is 1-based; slot param - 1 receives this facility's placement
                         ' value, possibly empty.
