@@ -191,6 +191,8 @@ Public Class Frm_Dialog_NendoKoushin
 
         End If
 
+        Me.Cursor = Cursors.Default
+
     End Sub
 
 
