@@ -366,6 +366,8 @@ Public Class Frm_Dialog_Update
 
         Data_Koushin_End()
 
+        e.Result = True
+
     End Sub
 
 
@@ -378,9 +380,15 @@ Public Class Frm_Dialog_Update
         FrmDialogProgress.prgProgressBar.Value = FrmDialogProgress.prgProgressBar.Maximum
         FrmDialogProgress.prgProgressBar.Style = ProgressBarStyle.Continuous
 
-        FrmDialogProgress.lblMessage1.Text = "DB更新処理が完了しました。"
-        FrmDialogProgress.lblMessage2.Text = ""
-        FrmDialogProgress.lblBaseHeader.Text = "DB更新完了"
+        If e.Error IsNot Nothing OrElse Not Equals(e.Result, True) Then
+            FrmDialogProgress.lblMessage1.Text = "DB更新処理に失敗しました。"
+            FrmDialogProgress.lblMessage2.Text = ""
+            FrmDialogProgress.lblBaseHeader.Text = "DB更新エラー"
+        Else
+            FrmDialogProgress.lblMessage1.Text = "DB更新処理が完了しました。"
+            FrmDialogProgress.lblMessage2.Text = ""
+            FrmDialogProgress.lblBaseHeader.Text = "DB更新完了"
+        End If
 
         FrmDialogProgress.btnOK.Enabled = True
         FrmDialogProgress.btnOK.Focus()
