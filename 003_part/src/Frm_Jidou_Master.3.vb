@@ -170,7 +170,7 @@ Partial Public Class Frm_Jidou_Master
                             Dim hogoNameSi As String
                             Dim hogoNameMei As String
                             If reader("JIDOU_HOGOSHA_KANA_NAME").ToString <> "" Then
-                                hogoNameSi = reader("JIDOU_HOGOSHA_KANA_NAME").ToString.Substring(0, reader("JIDOU_HOGOSHA_KANA_NAME").IndexOf(" "))
+                                hogoNameSi = reader("JIDOU_HOGOSHA_KANA_NAME").ToString.Substring(0, Math.Max(0, reader("JIDOU_HOGOSHA_KANA_NAME").ToString.IndexOf(" ")))
                                 hogoNameMei = reader("JIDOU_HOGOSHA_KANA_NAME").ToString.Substring(reader("JIDOU_HOGOSHA_KANA_NAME").IndexOf(" ") + 1)
                             Else
                                 hogoNameSi = ""
@@ -193,7 +193,7 @@ Partial Public Class Frm_Jidou_Master
                                 False,
                                     seinen,
                                     reader("JIDOU_NAME").ToString,
-                                    reader("JIDOU_KANA_NAME").ToString.Substring(0, reader("JIDOU_KANA_NAME").IndexOf(" ")),
+                                    reader("JIDOU_KANA_NAME").ToString.Substring(0, Math.Max(0, reader("JIDOU_KANA_NAME").ToString.IndexOf(" "))),
                                     reader("JIDOU_KANA_NAME").ToString.Substring(reader("JIDOU_KANA_NAME").IndexOf(" ") + 1),
                                     reader("JIDOU_SEINEN_DATE"),
                                     NameSet("022001", reader("NINTEI_KBN").ToString),
@@ -450,7 +450,7 @@ Partial Public Class Frm_Jidou_Master
                     Dim hogoNameSi As String
                     Dim hogoNameMei As String
                     If reader("JIDOU_HOGOSHA_KANA_NAME").ToString <> "" Then
-                        hogoNameSi = reader("JIDOU_HOGOSHA_KANA_NAME").ToString.Substring(0, reader("JIDOU_HOGOSHA_KANA_NAME").IndexOf(" "))
+                        hogoNameSi = reader("JIDOU_HOGOSHA_KANA_NAME").ToString.Substring(0, Math.Max(0, reader("JIDOU_HOGOSHA_KANA_NAME").ToString.IndexOf(" ")))
                         hogoNameMei = reader("JIDOU_HOGOSHA_KANA_NAME").ToString.Substring(reader("JIDOU_HOGOSHA_KANA_NAME").IndexOf(" ") + 1)
                     Else
                         hogoNameSi = ""
@@ -469,7 +469,7 @@ Partial Public Class Frm_Jidou_Master
                         False,
                             seinen,
                             reader("JIDOU_NAME").ToString,
-                            reader("JIDOU_KANA_NAME").ToString.Substring(0, reader("JIDOU_KANA_NAME").IndexOf(" ")),
+                            reader("JIDOU_KANA_NAME").ToString.Substring(0, Math.Max(0, reader("JIDOU_KANA_NAME").ToString.IndexOf(" "))),
                             reader("JIDOU_KANA_NAME").ToString.Substring(reader("JIDOU_KANA_NAME").IndexOf(" ") + 1),
                             reader("JIDOU_SEINEN_DATE"),
                             DSet("022001", reader("NINTEI_KBN").ToString, False, 2),
