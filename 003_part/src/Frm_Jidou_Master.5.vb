@@ -105,7 +105,8 @@ Partial Public Class Frm_Jidou_Master
         Dim strGetSQL As String
         strGetSQL = ""
 
-        ' This method has no Try, so a failed open or query goes to the caller.
+        ' This method has no Catch, so a failed open or query goes to the caller.
+        Try
         objConnection.Open()
 
         'SQL文の作成
@@ -139,6 +140,12 @@ Partial Public Class Frm_Jidou_Master
             objConnection.Close()
             Return False
         End If
+
+        Finally
+            Call ObjCommand.Dispose()
+            If objReader IsNot Nothing Then objReader.Close()
+            objConnection.Close()
+        End Try
 
     End Function
 
@@ -194,7 +201,7 @@ Partial Public Class Frm_Jidou_Master
 
         Finally
             Call ObjCommand.Dispose()
-            objReader.Close()
+            If objReader IsNot Nothing Then objReader.Close()
             objConnection.Close()
 
         End Try
@@ -254,15 +261,15 @@ Partial Public Class Frm_Jidou_Master
             End If
 
         Catch ex As Exception
-            ' On error the method returns False, the same answer as "no duplicate", so the import
-            ' treats the row as new.
+            ' On error the method returns True, the same answer as a duplicate, so the import
+            ' does not register the row.
             MessageBox.Show("エラーが発生しました。" & vbCrLf & ex.Message, "エラー_DUP", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Call LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "")
-            Return False
+            Return True
 
         Finally
             Call ObjCommand.Dispose()
-            objReader.Close()
+            If objReader IsNot Nothing Then objReader.Close()
             objConnection.Close()
 
         End Try
@@ -554,6 +561,7 @@ Partial Public Class Frm_Jidou_Master
             'エラーログ出力
             MessageBox.Show("エラーが発生しました。" & vbCrLf & ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Call LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "")
+            Exit Sub
         Finally
             icommand.Dispose()
             iconnect.Close()
@@ -665,6 +673,7 @@ Partial Public Class Frm_Jidou_Master
 
         End If
 
+        intTaishoCnt = 0
         '削除を行った結果を対象にも反映する
         For intCnt = 0 To (dgvJidou_Master.RowCount - 1) Step 1
 
