@@ -125,7 +125,8 @@ Partial Public Class Frm_Jidou_Master
         SetTooltip(sender, ToolTip1)
     End Sub
     Private Sub dtp_ValueChanged2(sender As Object, e As EventArgs) Handles txtNendoShitei.TextChanged
-        If sender.text.Length = 4 AndAlso CInt(sender.text) >= 2000 Then
+        Dim nendo As Integer
+        If sender.text.Length = 4 AndAlso Integer.TryParse(CStr(sender.text), nendo) AndAlso nendo >= 2000 Then
             SetTooltip(sender, ToolTip1)
         End If
     End Sub
