@@ -206,9 +206,13 @@ Partial Public Class Frm_Jidou_Master_Main
                         '保護者情報の登録
                         If txtHogoshaShi.Text <> "" Then
                             sb.Append("JIDOU_HOGOSHANAME = '" & (txtHogoshaShi.Text & "　" & txtHogoshaMei.Text).Replace("'", "''") & "',")
+                        Else
+                            sb.Append("JIDOU_HOGOSHANAME = NULL,")
                         End If
                         If txtHogoshaShi_Kana.Text <> "" Then
                             sb.Append("JIDOU_HOGOSHA_KANA_NAME = '" & StrConv((txtHogoshaShi_Kana.Text & " " & txtHogoshaMei_Kana.Text), vbNarrow).Replace("'", "''") & "',")
+                        Else
+                            sb.Append("JIDOU_HOGOSHA_KANA_NAME = NULL,")
                         End If
                         sb.Append("ZIP = " & NullChk(txtZipCd1.Text & txtZipCd2.Text) & ",")
                         sb.Append("JIDOU_ADDRESS1 = " & NullChk(txtJusho1.Text) & ",")
