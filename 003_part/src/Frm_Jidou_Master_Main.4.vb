@@ -71,7 +71,7 @@ Partial Public Class Frm_Jidou_Master_Main
                     sql.Append(") ")
 
                     cm = New NpgsqlCommand(sql.ToString, cn)
-                    cm.Parameters.AddWithValue("@NINTEISHO_NO", txtJidouCd.Text)
+                    cm.Parameters.AddWithValue("@NINTEISHO_NO", strNinteisho_No_Taihi)
                     dr = cm.ExecuteReader(CommandBehavior.Default)
                     dr.Read()
 
@@ -486,7 +486,7 @@ Partial Public Class Frm_Jidou_Master_Main
                         sql.Append("AND JIDOU_TEKIYOU_END = '" & DateAdd("m", -1, Date.Parse(Format(CInt(strJidou_Tekiyou_Start_Taihi & hoikuTan), "0000/00/00"))).ToString("yyyyMM") & "' ")
 
                         cm = New NpgsqlCommand(sql.ToString, cn)
-                        cm.Parameters.AddWithValue("@NINTEISHO_NO", txtJidouCd.Text)
+                        cm.Parameters.AddWithValue("@NINTEISHO_NO", strNinteisho_No_Taihi)
                         dr = cm.ExecuteReader(CommandBehavior.Default)
                         dr.Read()
 
