@@ -41,11 +41,14 @@ Public Class Frm_Login
                     parser.Delimiters = New String() {","}
                     parser.HasFieldsEnclosedInQuotes = True
                     parser.TrimWhiteSpace = True
-                    While Not parser.EndOfData
-                        fields = parser.ReadFields()
-                        aryShisetsu.Add(fields)
-                    End While
-                    parser.Close()
+                    Try
+                        While Not parser.EndOfData
+                            fields = parser.ReadFields()
+                            aryShisetsu.Add(fields)
+                        End While
+                    Finally
+                        parser.Close()
+                    End Try
                 End If
 
                 strKijunYM = Environment.GetCommandLineArgs.GetValue(2).ToString().Trim()
@@ -689,7 +692,7 @@ Public Class Frm_Login
                 Dim nowStr As DateTime = Now.ToString("yyyy-MM-dd HH:mm:ss")
                 Dim nowStrNext As DateTime = Now.ToString("yyyy-MM-dd HH:mm:ss")
 
-                Dim kijunStrPreviousMonth As String = taishouDate.Year.ToString() & taishouDate.AddMonths(-1).Month.ToString("00")
+                Dim kijunStrPreviousMonth As String = taishouDate.AddMonths(-1).Year.ToString() & taishouDate.AddMonths(-1).Month.ToString("00")
 
                 For rowIndex As Integer = 0 To dsTaishousaki.Tables(0).Rows.Count - 1
                     If dsTaishousaki.Tables(0).Rows(rowIndex)("shisetsu_tekiyou_start") < kijunStr Then
@@ -708,7 +711,7 @@ Public Class Frm_Login
                             da.InsertCommand.Parameters.Add(New NpgsqlParameter("strUser_Name", DbType.String)).Value = CStr(strUser_Name)
                             da.InsertCommand.Parameters.Add(New NpgsqlParameter("strMasterVer", DbType.String)).Value = CStr(strMasterVer)
                             da.InsertCommand.Parameters.Add(New NpgsqlParameter("strSeikyuVer", DbType.String)).Value = CStr(strSeikyuVer)
-                            da.InsertCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int16)).Value = dsTaishousaki.Tables(0).Rows(rowIndex)("sisetsukanri_master_pk")
+                            da.InsertCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int32)).Value = dsTaishousaki.Tables(0).Rows(rowIndex)("sisetsukanri_master_pk")
 
                             da.UpdateCommand.Parameters.Add(New NpgsqlParameter("kijunStrPreviousMonth", DbType.String)).Value = CStr(kijunStrPreviousMonth)
                             da.UpdateCommand.Parameters.Add(New NpgsqlParameter("updateTime", DbType.DateTime2)).Value = CDate(nowStrNext)
@@ -716,7 +719,7 @@ Public Class Frm_Login
                             da.UpdateCommand.Parameters.Add(New NpgsqlParameter("strUser_Name", DbType.String)).Value = CStr(strUser_Name)
                             da.UpdateCommand.Parameters.Add(New NpgsqlParameter("strMasterVer", DbType.String)).Value = CStr(strMasterVer)
                             da.UpdateCommand.Parameters.Add(New NpgsqlParameter("strSeikyuVer", DbType.String)).Value = CStr(strSeikyuVer)
-                            da.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int16)).Value = dsTaishousaki.Tables(0).Rows(rowIndex)("sisetsukanri_master_pk")
+                            da.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int32)).Value = dsTaishousaki.Tables(0).Rows(rowIndex)("sisetsukanri_master_pk")
 
                             'デバッグ用　SQL生成
                             Dim sqlTextUp As String = da.UpdateCommand.CommandText
@@ -822,7 +825,7 @@ Public Class Frm_Login
                         da.UpdateCommand.Parameters.Add(New NpgsqlParameter("strUser_Name", DbType.String)).Value = CStr(strUser_Name)
                         da.UpdateCommand.Parameters.Add(New NpgsqlParameter("strMasterVer", DbType.String)).Value = CStr(strMasterVer)
                         da.UpdateCommand.Parameters.Add(New NpgsqlParameter("strSeikyuVer", DbType.String)).Value = CStr(strSeikyuVer)
-                        da.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int16)).Value = dsTaishousaki.Tables(0).Rows(rowIndex)("sisetsukanri_master_pk")
+                        da.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int32)).Value = dsTaishousaki.Tables(0).Rows(rowIndex)("sisetsukanri_master_pk")
                         'デバッグ用　SQL生成
                         Dim sqlTextUp As String = da.UpdateCommand.CommandText
                         Try
@@ -1469,7 +1472,7 @@ Public Class Frm_Login
                 Dim nowStr As DateTime = Now.ToString("yyyy-MM-dd HH:mm:ss")
                 Dim nowStrNext As DateTime = Now.ToString("yyyy-MM-dd HH:mm:ss")
 
-                Dim kijunStrPreviousMonth As String = koshinKijunDate.Year.ToString() & koshinKijunDate.AddMonths(-1).Month.ToString("00")
+                Dim kijunStrPreviousMonth As String = koshinKijunDate.AddMonths(-1).Year.ToString() & koshinKijunDate.AddMonths(-1).Month.ToString("00")
 
                 For rowIndex As Integer = 0 To dsTaishousaki.Tables(0).Rows.Count - 1
                     If dsTaishousaki.Tables(0).Rows(rowIndex)("shisetsu_tekiyou_start") < kijunStrNext Then
@@ -1497,7 +1500,7 @@ Public Class Frm_Login
                             da.InsertCommand.Parameters.Add(New NpgsqlParameter("hojozumi_ninzu_3_12", DbType.Decimal)).Value = shogu3.Item(6)
                             da.InsertCommand.Parameters.Add(New NpgsqlParameter("hojozumi_ninzu_3_0", DbType.Decimal)).Value = shogu3.Item(7)
                             da.InsertCommand.Parameters.Add(New NpgsqlParameter("hojozumi_tsukisu", DbType.Decimal)).Value = 6
-                            da.InsertCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int16)).Value = dsTaishousaki.Tables(0).Rows(rowIndex)("sisetsukanri_master_pk")
+                            da.InsertCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int32)).Value = dsTaishousaki.Tables(0).Rows(rowIndex)("sisetsukanri_master_pk")
 
                             da.UpdateCommand.Parameters.Add(New NpgsqlParameter("kijunStrPreviousMonth", DbType.String)).Value = CStr(kijunStrPreviousMonth)
                             da.UpdateCommand.Parameters.Add(New NpgsqlParameter("updateTime", DbType.DateTime2)).Value = CDate(nowStrNext)
@@ -1505,7 +1508,7 @@ Public Class Frm_Login
                             da.UpdateCommand.Parameters.Add(New NpgsqlParameter("strUser_Name", DbType.String)).Value = CStr(strUser_Name)
                             da.UpdateCommand.Parameters.Add(New NpgsqlParameter("strMasterVer", DbType.String)).Value = CStr(strMasterVer)
                             da.UpdateCommand.Parameters.Add(New NpgsqlParameter("strSeikyuVer", DbType.String)).Value = CStr(strSeikyuVer)
-                            da.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int16)).Value = dsTaishousaki.Tables(0).Rows(rowIndex)("sisetsukanri_master_pk")
+                            da.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int32)).Value = dsTaishousaki.Tables(0).Rows(rowIndex)("sisetsukanri_master_pk")
 
                             'デバッグ用　SQL生成
                             Dim sqlTextUp As String = da.UpdateCommand.CommandText
@@ -1618,7 +1621,7 @@ Public Class Frm_Login
                         da.UpdateCommand.Parameters.Add(New NpgsqlParameter("hojozumi_ninzu_3_12", DbType.Decimal)).Value = shogu3.Item(6)
                         da.UpdateCommand.Parameters.Add(New NpgsqlParameter("hojozumi_ninzu_3_0", DbType.Decimal)).Value = shogu3.Item(7)
                         da.UpdateCommand.Parameters.Add(New NpgsqlParameter("hojozumi_tsukisu", DbType.Decimal)).Value = 6
-                        da.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int16)).Value = dsTaishousaki.Tables(0).Rows(rowIndex)("sisetsukanri_master_pk")
+                        da.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int32)).Value = dsTaishousaki.Tables(0).Rows(rowIndex)("sisetsukanri_master_pk")
                         'デバッグ用　SQL生成
                         Dim sqlTextUp As String = da.UpdateCommand.CommandText
                         Try
