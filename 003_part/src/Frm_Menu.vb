@@ -615,7 +615,7 @@ Public Class Frm_Menu
                 ' PostgreSQLコマンドの実行
                 Process.Start(psiProcessStartInfo).WaitForExit()
 
-                lblPassWord.Text = FrmSeikyuDB.PassWord
+                Me.Invoke(New MethodInvoker(Sub() lblPassWord.Text = FrmSeikyuDB.PassWord))
 
                 ' 指定して圧縮
                 ZipFile_Create(sfdSaveFileDialog.FileName)
@@ -668,7 +668,7 @@ Public Class Frm_Menu
                         End If
                         ' PostgreSQLコマンドの実行
                         Process.Start(psiProcessStartInfo).WaitForExit()
-                        lblPassWord.Text = dtDbFukugen.Rows(0)("password")
+                        Me.Invoke(New MethodInvoker(Sub() lblPassWord.Text = dtDbFukugen.Rows(0)("password")))
                         ' 指定して圧縮
                         ZipFile_Create(stBackUpFileBasePath & dtDbFukugen.Rows(0)("shoridate") & "_" & dtDbFukugen.Rows(0)("filename"))
                         DeleteDBHozonData("")
@@ -694,6 +694,7 @@ Public Class Frm_Menu
                 stbSQL.Append("SELECT * ")
                 stbSQL.Append("FROM pg_stat_activity ")
                 stbSQL.Append("WHERE datname = 'SEIKYU_SOLNERA' ")
+                stbSQL.Append("AND pid <> pg_backend_pid() ")
                 ' SQLコマンドの設定
                 ncmComm = New NpgsqlCommand(stbSQL.ToString, ncnConn)
                 ' SQL文の実行（データリーダーの取得）
@@ -723,6 +724,7 @@ Public Class Frm_Menu
                 If Not ndrData Is Nothing Then
                     ndrData.Close()
                 End If
+                ncnConn.Close()
 
                 ' DB復元用処理
                 Dim psiRestoreStartInfo As ProcessStartInfo
@@ -847,7 +849,7 @@ Public Class Frm_Menu
                 zip.CompressionLevel = Ionic.Zlib.CompressionLevel.BestCompression
                 zip.AlternateEncoding = System.Text.Encoding.GetEncoding(&H3A4)
                 'パスワードの設定
-                zip.Password = lblPassWord.Text
+                zip.Password = CStr(Me.Invoke(New Func(Of String)(Function() lblPassWord.Text)))
                 zip.Encryption = EncryptionAlgorithm.WinZipAes256
 
                 'ファイルのパスの取得
@@ -866,6 +868,7 @@ Public Class Frm_Menu
 
             ' ログを出力
             LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "")
+            If shtDBFlg = 0 Then IsUpdateDbException = True
 
             ncnShisetsuConn = New NpgsqlConnection(DBCONNECTION)
             If (ncnShisetsuConn.State = ConnectionState.Closed) Then
@@ -873,7 +876,7 @@ Public Class Frm_Menu
             End If
 
         Finally
-            lblPassWord.Text = ""
+            Me.Invoke(New MethodInvoker(Sub() lblPassWord.Text = ""))
 
         End Try
 
@@ -1131,7 +1134,7 @@ Public Class Frm_Menu
                     ndrData2 = ncmComm2.ExecuteReader(CommandBehavior.Default)
                     If ndrData2.HasRows Then
                         While ndrData2.Read()
-                            If ndrData2("TIIKIKOSODATE_SHIEN_CENTER").ToString <> 1 Then
+                            If ndrData2("TIIKIKOSODATE_SHIEN_CENTER").ToString <> "1" Then
                                 int_flg = 1
                                 Exit While
                             End If
@@ -1385,6 +1388,7 @@ Public Class Frm_Menu
 
             ' ログを出力
             LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "")
+            Return 1
 
         Finally
             ncmComm.Dispose()
