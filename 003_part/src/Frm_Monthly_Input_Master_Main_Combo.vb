@@ -423,7 +423,7 @@ Public Class Frm_Monthly_Input_Master_Main_Combo
             strSQL.Append("VERSION = '" & strMasterVer & "',")
             strSQL.Append("S_VERSION = '" & strSeikyuVer & "' ")
             strSQL.Append("WHERE SHISETSU_NO = '" & lblSOURCE_SHISETSU_NO.Text & "' AND ")
-            strSQL.Append("CALENDAR_YEAR = '" & txtCALENDAR_YEAR.Text & "' AND ")
+            strSQL.Append("CALENDAR_YEAR = '" & NENDO & "' AND ")
             strSQL.Append("INPUT_SBT = " & NullChk(txtINPUT_SBT.Text.Substring(txtINPUT_SBT.Text.Length - 3).Trim))
             '分類項目
             If (lblLabel1.Text <> "") Then
