@@ -310,12 +310,11 @@ Public Class Frm_Print_ChinginKaizenJissekiHokoku
             MessageBox.Show("ファイルが見つかりませんでした。" & vbCrLf, "賃金改善実績報告書の出力を中止しました。", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
-        ' This path is relative to the current directory at call time, so it reaches the same
-        ' folder as CHINGIN_JISSEKIHOKOKU_FOLDER only while the current directory is the one used
-        ' at construction. Example name: tmp_<base>_<facility no>_20230401_20240615-103000.xlsx.
+        ' This path is built on CHINGIN_JISSEKIHOKOKU_FOLDER, so it does not depend on the
+        ' current directory at call time. Example name: tmp_<base>_<facility no>_20230401_20240615-103000.xlsx.
         ' All edits go into this copy, so the chosen report file is not written, and Finally
         ' deletes the copy.
-        newFilePath = "..\賃金改善実績報告\tmp_" & base & "_" & txtShisetsuCd.Text & "_" & dtpTaisyouYMD.Value.Year & dtpTaisyouYMD.Value.Month.ToString("00") & dtpTaisyouYMD.Value.Day.ToString("00") & "_" & Date.Now.ToString("yyyyMMdd-HHmmss") & ".xlsx"
+        newFilePath = CHINGIN_JISSEKIHOKOKU_FOLDER & "tmp_" & base & "_" & txtShisetsuCd.Text & "_" & dtpTaisyouYMD.Value.Year & dtpTaisyouYMD.Value.Month.ToString("00") & dtpTaisyouYMD.Value.Day.ToString("00") & "_" & Date.Now.ToString("yyyyMMdd-HHmmss") & ".xlsx"
         Dim outputFilePath_tmp = Path.GetFullPath(newFilePath)
 
         '　ファイル複写
@@ -458,7 +457,7 @@ Public Class Frm_Print_ChinginKaizenJissekiHokoku
             Dim teiinHon As Integer = 0
             Dim teiinHik As Integer = 0
             '　利用定員
-            riyoCnt = dsParam.Tables("M_SHISETSUJOHO").Rows(0)("RIYOTEIINN_1_SHOUKEI_HON").ToString.Trim + dsParam.Tables("M_SHISETSUJOHO").Rows(0)("RIYOTEIINN_23_GOUKEI_HON").ToString.Trim
+            riyoCnt = Val(dsParam.Tables("M_SHISETSUJOHO").Rows(0)("RIYOTEIINN_1_SHOUKEI_HON").ToString.Trim) + Val(dsParam.Tables("M_SHISETSUJOHO").Rows(0)("RIYOTEIINN_23_GOUKEI_HON").ToString.Trim)
             teiinHon = マスタ事業所情報.getTaenGokeiTeiin1(dsParam.Tables("M_SHISETSUJOHO").Rows(0)("BUNEN_KBN").ToString.Trim, dsParam.Tables("M_SHISETSUJOHO").Rows(0)("BUNEN_UMU").ToString.Trim,
                                                         dsParam.Tables("M_SHISETSUJOHO").Rows(0)("SHISETSU_NO").ToString.Trim, Me.dtpTaisyouYMD.Value, "")
             ' A negative result leaves teiinHik at 0 and teiinHon equal to riyoCnt.
@@ -880,7 +879,7 @@ Public Class Frm_Print_ChinginKaizenJissekiHokoku
                     MessageBox.Show("ファイルの取得に失敗しました。", "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub '処理終了
                 End If
-                Dim buf3 = New Byte(st2.Length) {}
+                Dim buf3 = New Byte(st2.Length - 1) {}
                 st2.Position = 0
                 st2.Read(buf3, 0, st2.Length)
                 If Not st2 Is Nothing Then
@@ -1026,6 +1025,7 @@ Public Class Frm_Print_ChinginKaizenJissekiHokoku
         jiten = ""
         MIN_TEKIYOU_START = ""
         jissiTsukisu = 0
+        shisetsuMasterNashi = False
 
         '種別チェック
         Select Case Module1.ndrShisetsuData.Item("SHISETSU_SBT")
