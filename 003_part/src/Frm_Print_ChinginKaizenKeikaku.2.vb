@@ -152,7 +152,7 @@ Partial Public Class Frm_Print_ChinginKaizenKeikaku
                 ' Only rows with an empty yobi_22, or with keisan_taisho set to "1", get a value.
                 ' All others are left blank.
                 If IsDBNull(dsChingin.Tables(0).Rows(Row)("yobi_22")) OrElse String.IsNullOrEmpty(dsChingin.Tables(0).Rows(Row)("yobi_22")) OrElse
-                        (Not dsChingin.Tables(0).Rows(Row)("keisan_taisho") Is Nothing AndAlso dsChingin.Tables(0).Rows(Row)("keisan_taisho") = "1") Then
+                        (Not IsDBNull(dsChingin.Tables(0).Rows(Row)("keisan_taisho")) AndAlso dsChingin.Tables(0).Rows(Row)("keisan_taisho") = "1") Then
                     drKenkin = dsChingin.Tables(0).Rows(Row)
                     Frm_Print_HeikinKinzokunensuu.GetGenKinzokuYM(drKenkin, kenkin_year, kenkin_month, todayDt, MIN_HEIKIN_KENKIN_YM)
 
