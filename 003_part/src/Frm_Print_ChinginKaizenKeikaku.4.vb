@@ -177,6 +177,9 @@ Partial Public Class Frm_Print_ChinginKaizenKeikaku
                             filepath = ""
                         ElseIf aryUnZipFiles.Length <= 1 AndAlso aryUnZipFiles.Length = 1 Then
                             filepath = aryUnZipFiles(0)
+                        Else
+                            kaitoSaki = ""
+                            filepath = ""
                         End If
 
                     Case Else
