@@ -15,6 +15,7 @@ Partial Public Class Frm_Print_ChinginKaizenKeikakuKisoData
         intFormCnt += 1
         aryFormNm(intFormCnt) = "施設・事業所検索"
         frm.ShowDialog(Me)
+        frm.Dispose()
 
         txtShisetsuCd.Text = ndrShisetsuData.Item("SHISETSU_NO")
         txtShisetsuNm.Text = ndrShisetsuData.Item("SHISETSU_NAME")
