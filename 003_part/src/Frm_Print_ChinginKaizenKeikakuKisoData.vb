@@ -133,11 +133,11 @@ Partial Public Class Frm_Print_ChinginKaizenKeikakuKisoData
             '利用請求テーブルに該当月のデータがあればcntに１を加算してゆく
 
             For i As Integer = 0 To 11
-                ' Counts are added for this month before the history check, so the month that ends
-                ' the loop is also added but not counted in cnt.
-                getNenreibetsuShojitsuJidosu((taishogetsu_frmt.Year).ToString & (taishogetsu_frmt.Month).ToString("00"), ds)
-
+                ' Counts are added for this month only after the history check, so every month
+                ' added is also counted in cnt.
                 If Not マスタ事業所情報.IsExistRireki(ndrShisetsuData("SHISETSU_NO"), taishogetsu_frmt.Year.ToString & taishogetsu_frmt.Month.ToString("00")) >= 1 Then Exit For
+
+                getNenreibetsuShojitsuJidosu((taishogetsu_frmt.Year).ToString & (taishogetsu_frmt.Month).ToString("00"), ds)
 
                 cnt += 1 '請求履歴が存在する月がある場合、ここでカウントup
 
@@ -150,7 +150,7 @@ Partial Public Class Frm_Print_ChinginKaizenKeikakuKisoData
 
 
             ' The summed counts are averaged over all_cnt months.
-            getNenreibetsuJidosuHeikin(ds, all_cnt)
+            If all_cnt > 0 Then getNenreibetsuJidosuHeikin(ds, all_cnt)
 
             heikinkeisan = "各月平均"
 
