@@ -140,7 +140,7 @@ Public Class Frm_Print_ChinginKaizenRinjiTokurei
             If dsShokuin.Tables(0).Rows(i).Item("yobi_17") >= 6 AndAlso dsShokuin.Tables(0).Rows(i).Item("yobi_18") >= 5 AndAlso
                     (IsDBNull(dsShokuin.Tables(0).Rows(i).Item("yobi_22")) OrElse
                         String.IsNullOrEmpty(dsShokuin.Tables(0).Rows(i).Item("yobi_22")) OrElse
-                            (dsShokuin.Tables(0).Rows(i).Item("keisan_taisho") IsNot Nothing AndAlso dsShokuin.Tables(0).Rows(i).Item("keisan_taisho") = "1")) Then
+                            (dsShokuin.Tables(0).Rows(i).Item("keisan_taisho") IsNot Nothing AndAlso Not IsDBNull(dsShokuin.Tables(0).Rows(i).Item("keisan_taisho")) AndAlso dsShokuin.Tables(0).Rows(i).Item("keisan_taisho") = "1")) Then
                 drbefore = dsShokuin.Tables(0).Rows(i)
                 Frm_Print_HeikinKinzokunensuu.GetGenKinzokuYM(drbefore, min_ruisekikeiken_year, min_ruisekikeiken_month, reDate, "999.00")
                 Integer.TryParse(drbefore("RUISEKIKEIKEN_YEAR").ToString(), ruisekikeiken_year)
@@ -216,9 +216,8 @@ Public Class Frm_Print_ChinginKaizenRinjiTokurei
             Exit Sub
         End If
 
-        ' The relative "..\" resolves against the current directory, the same base that
-        ' CHINGIN_KEIKAKU_FOLDER was built from.
-        Dim TEMP_PATH As String = "..\処遇臨時特例実績報告\tmp_" & shoriTaishoFileName & "_" & txtShisetsuCd.Text & "_" & Now.ToString("yyyyMMdd-HHmmss") & ".xlsx"
+        ' The temporary copy is placed in CHINGIN_KEIKAKU_FOLDER.
+        Dim TEMP_PATH As String = CHINGIN_KEIKAKU_FOLDER & "tmp_" & shoriTaishoFileName & "_" & txtShisetsuCd.Text & "_" & Now.ToString("yyyyMMdd-HHmmss") & ".xlsx"
         Dim fullTmpPath = IO.Path.GetFullPath(TEMP_PATH)
         ' Excel works on a timestamped copy, so the chosen source file is never modified. The copy
         ' is deleted in Finally whether or not the user saves.
@@ -408,7 +407,7 @@ Public Class Frm_Print_ChinginKaizenRinjiTokurei
             If startDate < CDate("2022/04/01") Then
                 shisetsuDate = "既存園"
             Else
-                shisetsuDate = CDate("2021/01/01").ToString("ggy年", dtfi) + "度新規開設園"
+                shisetsuDate = startDate.AddMonths(-3).ToString("ggy年", dtfi) + "度新規開設園"
             End If
 
             targetSheet.Cells(11, 11).Value = shisetsuDate
@@ -431,9 +430,9 @@ Public Class Frm_Print_ChinginKaizenRinjiTokurei
             targetSheet.Cells(1, 30).Value = If(startDate <= CDate("2022/03/01"), sumJisseki03J31, "0")
 
             Dim sumJisseki04J31 As String = "0" ' 3月
-            sumJisseki04J31 = GetHojoJissekigaku(txtShisetsuCd.Text, CDate("2022/10/1"), "898", keisanKubun)
+            sumJisseki04J31 = GetHojoJissekigaku(txtShisetsuCd.Text, CDate("2022/4/1"), "898", keisanKubun)
             If keisanKubun = "03" Then
-                sumJisseki04J31 = CLng(sumJisseki04J31) + CLng(GetHojoJissekigaku(txtShisetsuCd.Text, CDate("2022/10/1"), "898", "04"))
+                sumJisseki04J31 = CLng(sumJisseki04J31) + CLng(GetHojoJissekigaku(txtShisetsuCd.Text, CDate("2022/4/1"), "898", "04"))
             End If
             targetSheet.Cells(2, 30).Value = sumJisseki04J31
 
@@ -739,6 +738,9 @@ Public Class Frm_Print_ChinginKaizenRinjiTokurei
                             ' target.
                             SpecialName = retArry(0)
                         End If
+                    Else
+                        directoryName = ""
+                        SpecialName = ""
                     End If
                 Else
                     ' Copying is skipped when the file already sits in the work folder, since a
