@@ -167,7 +167,7 @@ Public Class Frm_Print_ChinginKaizenShokuinData
                         (ds.Tables(0).Rows(index).Item("yobi_19") >= datShugyou AndAlso ds.Tables(0).Rows(index).Item("yobi_06") >= DateValue("2023/04/01")) Then
                 ' A qualifying row is computed only when yobi_22 is empty or keisan_taisho is "1".
                 ' Otherwise it falls through and keiken_nensu is cleared to "".
-                If (IsDBNull(ds.Tables(0).Rows(index).Item("yobi_22")) OrElse String.IsNullOrEmpty(ds.Tables(0).Rows(index).Item("yobi_22"))) OrElse (ds.Tables(0).Rows(index).Item("keisan_taisho") IsNot Nothing AndAlso ds.Tables(0).Rows(index).Item("keisan_taisho") = "1") Then
+                If (IsDBNull(ds.Tables(0).Rows(index).Item("yobi_22")) OrElse String.IsNullOrEmpty(ds.Tables(0).Rows(index).Item("yobi_22"))) OrElse (ds.Tables(0).Rows(index).Item("keisan_taisho") IsNot Nothing AndAlso Not IsDBNull(ds.Tables(0).Rows(index).Item("keisan_taisho")) AndAlso ds.Tables(0).Rows(index).Item("keisan_taisho") = "1") Then
                     ndrKinzokuGen = ds.Tables(0).Rows(index)
                     Frm_Print_HeikinKinzokunensuu.GetGenKinzokuYM(ndrKinzokuGen, totalGenKinzokuYear, totalGenKinzokuMonth, targetYMD, datShugyou)
                     Integer.TryParse(ndrKinzokuGen.Item("RUISEKIKEIKEN_YEAR").ToString(), keikenYear)
@@ -377,6 +377,7 @@ J1:
             sfd.Filter = "Excelファイル|*.xlsx"
             sfd.CreatePrompt = False
             sfd.OverwritePrompt = True  '上書き確認は表示する
+            sfd.RestoreDirectory = True
             ' If the dialog is cancelled, nothing is saved and the temporary copy is still
             ' removed.
             If sfd.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
