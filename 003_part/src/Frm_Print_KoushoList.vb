@@ -888,6 +888,7 @@ Public Class Frm_Print_KoushoList
                             objFileDialog.FileName = Me.txtShisetsuCd.Text & "_" & Me.dtpZaisekiYMD.Value.Year.ToString & "_" & Me.dtpZaisekiYMD.Value.Month.ToString("00") & "_降所一覧.xlsx"
                             objFileDialog.Filter = "Excelファイル|*.xlsx"
                         End If
+                        objFileDialog.RestoreDirectory = True
 
                         objFileDialog.CreatePrompt = False      '新しいファイルを作成するかどうかを確認するメッセージボックスを表示する
                         objFileDialog.OverwritePrompt = True    '既存のファイルを上書きしようとしたときに、警告を表示する
