@@ -27,7 +27,7 @@ Public Class Frm_Print_ZaisekiJidouMeibo
             If DefaultCalendarName = "和暦" Then '和暦表示モードの場合
                 ' The era format only applies at run time, so the designer keeps the Western
                 ' format. Otherwise the picker shows year and month.
-                dtpZaisekiYMD.CustomFormat = "gg y年"
+                dtpZaisekiYMD.CustomFormat = "gg y年M月d日"
             End If
         End If
 
