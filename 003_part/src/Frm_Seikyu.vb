@@ -428,7 +428,14 @@ Public Class Frm_Seikyu
 
             'DBバックアップのZIPファイル作成。 ※zipファイル名は後から変更可能。
             Dim StrFileName_Zip As String = "請求データ削除時点のＤＢ保存データ"
-            ZipFile_Create(strFilePath & Now.ToString("yyyyMMdd-HHmmss") & "_" & StrFileName_Zip & "_" & ndrShisetsuData("SHISETSU_NAME").ToString, strUser_Pw)
+            Dim strZipFilePath As String = strFilePath & Now.ToString("yyyyMMdd-HHmmss") & "_" & StrFileName_Zip & "_" & ndrShisetsuData("SHISETSU_NAME").ToString & ".zip"
+            ZipFile_Create(strZipFilePath, strUser_Pw)
+
+            'ZIPファイルが作成できなかった場合は削除を中止する
+            If Not System.IO.File.Exists(strZipFilePath) Then
+                Me.Cursor = System.Windows.Forms.Cursors.Default
+                Exit Sub
+            End If
 
             'DBバックアップファイル（生の物）を削除
             Call DeleteDBHozonData(StrFileName_Zip)
