@@ -19,10 +19,10 @@ Partial Public Class Frm_Seikyu_Jidou
 
         If sender.RowCount > 0 Then
 
-            ' Only a selection past the first row and first column of dgvSonota records the
+            ' Only a selection past the first row and first column of the sender grid records the
             ' amount.
-            If dgvSonota.CurrentCellAddress.X > 0 And _
-               dgvSonota.CurrentCellAddress.Y > 0 Then
+            If sender.CurrentCellAddress.X > 0 And _
+               sender.CurrentCellAddress.Y > 0 Then
                 ' Column 2 of the sender's current row holds the amount kept as the previous
                 ' value.
                 strOldKingaku = sender(2, currentCell.RowIndex).Value
