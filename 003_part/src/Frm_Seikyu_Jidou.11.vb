@@ -94,6 +94,14 @@ Partial Public Class Frm_Seikyu_Jidou
                                 Exit Sub
                         End Select
 
+                        If Not IsNumeric(strTime.Substring(0, 2)) OrElse Not IsNumeric(strTime.Substring(3, 2)) Then
+                            MessageBox.Show("正しい時刻を入力してください。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            e.Cancel = True
+                            CType(dgvRiyouZisseki.EditingControl, TextBox).SelectAll()
+                            strTime = strOldTime
+                            Exit Sub
+                        End If
+
                         ' The hour must be 1 to 24 and the minutes below 60, so "00:30" fails here
                         ' while "24:00" passes this step.
                         If CInt(strTime.Substring(0, 2)) < 1 Then
