@@ -60,13 +60,13 @@ Partial Public Class Frm_Seikyu_Jidou
             ' These clamps bring columns 16 and 17 inside the range of columns 6 and 7, with
             ' column 16 no later than column 17. Times are compared as integers with the colon
             ' removed, so "08:30" becomes 830.
-            If CInt(sTsukihuModosi.Replace(":", "")) < CInt(Val(val1.Replace(":", ""))) Then
+            If CInt(Val(sTsukihuModosi.Replace(":", ""))) < CInt(Val(val1.Replace(":", ""))) Then
                 sTsukihuModosi = val1
             End If
         End If
         '標準記入欄が未入力でない場合、説明欄(夕)の値を計算して代入
         If val2.Trim() <> "" Then
-            If CInt(setumeiYu.Replace(":", "")) > CInt(Val(val2.Replace(":", ""))) Then
+            If CInt(Val(setumeiYu.Replace(":", ""))) > CInt(Val(val2.Replace(":", ""))) Then
                 setumeiYu = val2
             End If
         End If
@@ -275,7 +275,7 @@ Partial Public Class Frm_Seikyu_Jidou
                         Me.dgvRiyouZisseki(14, iRow).Value = decTimeAsa.ToString("0.0")     '総時間
                     Else
                         If intHoikujoFlg = 0 Then
-                            Me.dgvRiyouZisseki(14, iRow).Value = (decTimeAsa + decTimeYu + decTimeZennysi).ToString("0.0") '総時間
+                            Me.dgvRiyouZisseki(14, iRow).Value = (decTimeAsa + decTimeYu + decTimeZennysi + decTimeKouAsa + decTimeKouYu).ToString("0.0") '総時間
                         Else
                             ' The split-off parts were subtracted from the before and after times,
                             ' so adding them back keeps the total equal to the full span. For
