@@ -52,8 +52,8 @@ Partial Public Class Frm_Seikyu_Jidou
                 ' A missing month is sent as an empty string rather than Nothing.
                 cmd.Parameters.AddWithValue("@SHIKYUTAISYO_DATE", If(strShikyuTaishouYM, ""))
                 cmd.Parameters.AddWithValue("@NINTEISHO_NO", txtJidouCd_Inf.Text)
-                ' A non-numeric lblHan throws here. The Catch shows the error, and the checks
-                ' after the Try still run on whatever was gathered.
+                ' A non-numeric lblHan throws here. The Catch shows the error and the screen
+                ' stays open.
                 cmd.Parameters.AddWithValue("@HAN_NO", CInt(lblHan.Text))
                 cmd.Parameters.AddWithValue("@RIREKI_NO", intRireki)
                 dr = cmd.ExecuteReader(CommandBehavior.Default)
@@ -233,6 +233,7 @@ Partial Public Class Frm_Seikyu_Jidou
                             End If
 
                             intCardMatch = False
+                            blResultZen = True
 
                         End If
                     Next
@@ -242,6 +243,7 @@ Partial Public Class Frm_Seikyu_Jidou
             Catch ex As Exception
                 MessageBox.Show("エラーが発生しました。" & vbCrLf & ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Call LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "")
+                Exit Sub
             Finally
                 ' The command is disposed and the reader closed before the connection, even when
                 ' the query failed.
@@ -438,6 +440,7 @@ Partial Public Class Frm_Seikyu_Jidou
             DataSet(sql.ToString, 1)
 
         End If
+        frmSearch.Dispose()
 
     End Sub
 #End Region
