@@ -420,16 +420,16 @@ Partial Public Class Frm_Seikyu_Jidou
                             objSqlBuilder.Append("'99',")
                     End Select
                 Else
-                    Select Case Me.txtNenrei_Inf.Text.Substring(Me.txtNenrei_Inf.Text.Length - 3).Trim
-                        Case "0"
+                    Select Case CInt(Me.txtNenrei_Inf.Text.Substring(Me.txtNenrei_Inf.Text.Length - 3).Trim)
+                        Case 0
                             objSqlBuilder.Append("'40',")
-                        Case "1"
+                        Case 1
                             objSqlBuilder.Append("'31',")
-                        Case "2"
+                        Case 2
                             objSqlBuilder.Append("'30',")
-                        Case "3"
+                        Case 3
                             objSqlBuilder.Append("'02',")
-                        Case Is >= "4"
+                        Case Is >= 4
                             objSqlBuilder.Append("'01',")
                         Case Else
                             objSqlBuilder.Append("'99',")
