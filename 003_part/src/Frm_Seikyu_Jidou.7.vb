@@ -547,6 +547,8 @@ Partial Public Class Frm_Seikyu_Jidou
             dataGridViewComboBox = CType(e.Control, DataGridViewComboBoxEditingControl)
             AddHandler dataGridViewComboBox.SelectedIndexChanged,
             New System.EventHandler(AddressOf dataGridViewComboBox_SelectedIndexChanged)
+            AddHandler dataGridViewComboBox.KeyPress,
+            New System.Windows.Forms.KeyPressEventHandler(AddressOf dataGridViewComboBox_KeyPress)
         End If
     End Sub
 
@@ -558,8 +560,6 @@ Partial Public Class Frm_Seikyu_Jidou
             RemoveHandler dataGridViewComboBox.SelectedIndexChanged,
                 New System.EventHandler(AddressOf dataGridViewComboBox_SelectedIndexChanged)
             RemoveHandler dataGridViewComboBox.KeyPress,
-                New System.Windows.Forms.KeyPressEventHandler(AddressOf dataGridViewComboBox_KeyPress)
-            AddHandler dataGridViewComboBox.KeyPress,
                 New System.Windows.Forms.KeyPressEventHandler(AddressOf dataGridViewComboBox_KeyPress)
             dataGridViewComboBox = Nothing
         End If
