@@ -66,7 +66,8 @@ Partial Public Class Frm_Seikyu_Jidou
         '★★INS END 0007－2 2007/8/13 必須項目単価チェック
                     End If
                     '総額のオーバーチェック
-                    If (CInt(txtKouteiKakakuSouGaku1.Text) - CInt(txtHutanGaku.Text) + CInt(txtJoseiSouGaku1.Text) + CInt(txtSonotaSouGaku1.Text)) > 999999999 Then
+                    If (CInt(txtKouteiKakakuSouGaku1.Text) - CInt(txtHutanGaku.Text) + CInt(txtJoseiSouGaku1.Text) + CInt(txtSonotaSouGaku1.Text)) > 999999999 _
+                        OrElse (CInt(txtKouteiKakakuSouGaku1.Text) - CInt(txtHutanGaku.Text) + CInt(txtJoseiSouGaku1.Text) + CInt(txtSonotaSouGaku1.Text)) < -99999999 Then
                         MessageBox.Show("総額の入力可能金額は-99,999,999円～999,999,999円です。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         e.Cancel = True
                         CType(sender.EditingControl, TextBox).SelectAll()
@@ -92,7 +93,8 @@ Partial Public Class Frm_Seikyu_Jidou
 
                 ' Checked again after the difference and adjusted columns for this row are
                 ' written.
-                If CInt(txtKouteiKakakuSouGaku1.Text) - CInt(txtHutanGaku.Text) + CInt(txtJoseiSouGaku1.Text) + CInt(txtSonotaSouGaku1.Text) > 999999999 Then
+                If CInt(txtKouteiKakakuSouGaku1.Text) - CInt(txtHutanGaku.Text) + CInt(txtJoseiSouGaku1.Text) + CInt(txtSonotaSouGaku1.Text) > 999999999 _
+                    OrElse CInt(txtKouteiKakakuSouGaku1.Text) - CInt(txtHutanGaku.Text) + CInt(txtJoseiSouGaku1.Text) + CInt(txtSonotaSouGaku1.Text) < -99999999 Then
                     MessageBox.Show("合計(算定金額)の入力可能金額は-99,999,999円～999,999,999円です。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     e.Cancel = True
                     CType(sender.EditingControl, TextBox).SelectAll()
