@@ -333,9 +333,9 @@ Partial Public Class Frm_Seikyu_Main
 
             If txtHan.Text = 0 Then
                 If chkError_Hikaku.Checked <> chkError.Checked Or chkTorikeshi_Hikaku.Checked <> chkTorikeshi.Checked Then
-                    ' The facility fields are reset when a facility flag changed and cancellation
-                    ' is now off, whatever the resubmission box shows.
-                    If chkTorikeshi.Checked = False Then
+                    ' The facility fields are reset when a facility flag changed and both
+                    ' cancellation and resubmission are now off.
+                    If chkTorikeshi.Checked = False And chkError.Checked = False Then
                         chkError.Checked = False
                         chkError.Enabled = False
 
