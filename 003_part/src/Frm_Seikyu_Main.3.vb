@@ -214,7 +214,7 @@ Partial Public Class Frm_Seikyu_Main
             dgvJidou.DataSource = ds.Tables("JIDOU")
             dgvJidou.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
 
-            If intMsgflg = 1 And dgvJidou.RowCount = 0 Then
+            If dgvJidou.RowCount = 0 Then
                 'DATAが1件もない場合かつ前回チェックボックスONだった場合は処理は行わない。
                 '但し、初期表示はメッセージは表示しない。
 
@@ -222,7 +222,9 @@ Partial Public Class Frm_Seikyu_Main
                 btnJidouSansho.Enabled = False
                 btnSakujoJidou.Enabled = False
 
-                MessageBox.Show("データが存在しません。" & vbCrLf & "検索条件を再設定してください。", "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If intMsgflg = 1 Then
+                    MessageBox.Show("データが存在しません。" & vbCrLf & "検索条件を再設定してください。", "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End If
 
             Else
                 btnJidouSyusei.Enabled = True
