@@ -231,10 +231,10 @@ Partial Public Class Frm_Seikyu_Main
                 End If
                 If Trim(kihon_SHIKYUTAISHO_YM) = "" Then
                     If MessageBox.Show("支給対象年月が入力されていません。" & vbCrLf & "画面で選択した支給対象年月を使用して処理しますか？", "施設番号が入力されていません。", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                        ' Built from the screen text: its first four characters, "/", the single
-                        ' character at index 5 padded to two digits, and "/01". A "7" at index 5
-                        ' gives month "07".
-                        kihon_SHIKYUTAISHO_YM = txtTaishouYM.Text.Substring(0, 4) & "/" & Format(CInt(txtTaishouYM.Text.Substring(5, 1)), "00") & "/01"
+                        ' Built from the screen text: its first four characters, "/", the month
+                        ' Val reads from the two characters at index 5 padded to two digits, and
+                        ' "/01". "7/" at index 5 gives month "07" and "12" gives "12".
+                        kihon_SHIKYUTAISHO_YM = txtTaishouYM.Text.Substring(0, 4) & "/" & Format(CInt(Val(txtTaishouYM.Text.Substring(5, 2))), "00") & "/01"
                     Else
                         shisetuCheck = False
                         vErrLog = "支給対象年月が入力されていません。" & vbCrLf
@@ -249,7 +249,8 @@ Partial Public Class Frm_Seikyu_Main
                     vShikyu_Day = DateTime.ParseExact(kihon_SHIKYUTAISHO_YM, "yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture)
                 Catch
                     If MessageBox.Show("支給対象年月が日付ではありません" & vbCrLf & "画面で選択した支給対象年月を使用して処理しますか？", "施設番号が入力されていません。", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                        kihon_SHIKYUTAISHO_YM = txtTaishouYM.Text.Substring(0, 4) & "/" & Format(CInt(txtTaishouYM.Text.Substring(5, 1)), "00") & "/01"
+                        kihon_SHIKYUTAISHO_YM = txtTaishouYM.Text.Substring(0, 4) & "/" & Format(CInt(Val(txtTaishouYM.Text.Substring(5, 2))), "00") & "/01"
+                        vShikyu_Day = DateTime.ParseExact(kihon_SHIKYUTAISHO_YM, "yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture)
                     Else
                         shisetuCheck = False
                         vErrLog = "支給対象年月は日付を入力してください。" & vbCrLf
@@ -757,7 +758,8 @@ Partial Public Class Frm_Seikyu_Main
                                     If shisetuCheck = True Then
                                         ' Hours must be 1 to 24 and minutes 0 to 59, so "00:30" is
                                         ' rejected while "24:00" typed as text passes.
-                                        If CInt(vJissekiTime.Substring(0, 2)) < 1 Then
+                                        Dim vHour As Integer
+                                        If Not Integer.TryParse(vJissekiTime.Substring(0, 2), vHour) OrElse vHour < 1 Then
                                             shisetuCheck = False
                                             If jids = 1 Then
                                                 vLogWk = vLogWk & set_log(hanView, row, "利用開始時間", "時間の入力が間違っています", shisetuBase)
@@ -778,7 +780,8 @@ Partial Public Class Frm_Seikyu_Main
                                         End If
                                     End If
                                     If shisetuCheck = True Then
-                                        If CInt(vJissekiTime.Substring(3, 2)) >= 60 Then
+                                        Dim vMinute As Integer
+                                        If Not Integer.TryParse(vJissekiTime.Substring(3, 2), vMinute) OrElse vMinute >= 60 Then
                                             shisetuCheck = False
                                             If jids = 1 Then
                                                 vLogWk = vLogWk & set_log(hanView, row, "利用開始時間", "時間の入力が間違っています", shisetuBase)
@@ -1398,7 +1401,8 @@ NEXT_SEET:
                     .YOBI_10 = vYobi10                '予備10
 
                     If Data_Koushin(.SQL_Update) = False Then
-                        GoTo EXIT_SEIKYU
+                        vErrLog = vLogWk & "データの更新に失敗しました。" & vbCrLf
+                        GoTo EXIT_SHORI
                     End If
                     l_jisseki_upd = l_jisseki_upd + 1
                 End With
