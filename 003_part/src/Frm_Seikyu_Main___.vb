@@ -66,7 +66,7 @@ Partial Public Class Frm_Seikyu_Main
         sbSQL.Append("FROM T_SEIKYUM_J_RIYOJ ")
         sbSQL.Append("WHERE SHISETSU_NO = '" & ndrShisetsuData("SHISETSU_NO").ToString & "' AND ")
         sbSQL.Append("SHIKYUTAISYO_DATE = '" & Format(CDate(txtTaishouYM.Text), "yyyyMM") & "' AND ")
-        sbSQL.Append("NINTEISHO_NO = '" & dgvJidou(0, intCnt).Value & "' AND ")
+        sbSQL.Append("NINTEISHO_NO = '" & Convert.ToString(dgvJidou(0, intCnt).Value).Replace("'", "''") & "' AND ")
         sbSQL.Append("HAN_NO = " & intHan)
         Data_Koushin(sbSQL.ToString)
     End Sub
@@ -103,13 +103,13 @@ Partial Public Class Frm_Seikyu_Main
         sbKoushin.Append(sbkoushin_ER.ToString)
 
         sbKoushin.Append("UPDATE_TIME = '" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "',")
-        sbKoushin.Append("UPDATE_USER_ID = '" & strUser_Id & "',")
-        sbKoushin.Append("UPDATE_USER_NAME = '" & strUser_Name & "',")
+        sbKoushin.Append("UPDATE_USER_ID = '" & Convert.ToString(strUser_Id).Replace("'", "''") & "',")
+        sbKoushin.Append("UPDATE_USER_NAME = '" & Convert.ToString(strUser_Name).Replace("'", "''") & "',")
         sbKoushin.Append("VERSION = '" & strMasterVer & "',")
         sbKoushin.Append("S_VERSION = '" & strSeikyuVer & "' ")
         sbKoushin.Append("WHERE SHISETSU_NO = '" & ndrShisetsuData("SHISETSU_NO").ToString & "' AND ")
         sbKoushin.Append("SHIKYUTAISYO_DATE = '" & Format(CDate(txtTaishouYM.Text), "yyyyMM") & "' AND ")
-        sbKoushin.Append("NINTEISHO_NO = '" & dgvJidou(0, intCnt).Value & "' AND ")
+        sbKoushin.Append("NINTEISHO_NO = '" & Convert.ToString(dgvJidou(0, intCnt).Value).Replace("'", "''") & "' AND ")
         sbKoushin.Append("HAN_NO = " & intHan)
         Data_Koushin(sbKoushin.ToString)
 
@@ -125,7 +125,7 @@ Partial Public Class Frm_Seikyu_Main
         sbSQL.Append("FROM T_SEIKYUM_J_M ")
         sbSQL.Append("WHERE SHISETSU_NO = '" & ndrShisetsuData("SHISETSU_NO").ToString & "' AND ")
         sbSQL.Append("SHIKYUTAISYO_DATE = '" & Format(CDate(txtTaishouYM.Text), "yyyyMM") & "' AND ")
-        sbSQL.Append("NINTEISHO_NO = '" & dgvJidou(0, intCnt).Value & "' AND ")
+        sbSQL.Append("NINTEISHO_NO = '" & Convert.ToString(dgvJidou(0, intCnt).Value).Replace("'", "''") & "' AND ")
         sbSQL.Append("HAN_NO = " & intHan)
         If Data_Koushin(sbSQL.ToString) Then
 
@@ -134,7 +134,7 @@ Partial Public Class Frm_Seikyu_Main
             sbJS.Append("FROM T_SEIKYUM_JS_CODE ")
             sbJS.Append("WHERE SHISETSU_NO = '" & ndrShisetsuData("SHISETSU_NO").ToString & "' AND ")
             sbJS.Append("SHIKYUTAISYO_DATE = '" & Format(CDate(txtTaishouYM.Text), "yyyyMM") & "' AND ")
-            sbJS.Append("NINTEISHO_NO = '" & dgvJidou(0, intCnt).Value & "' AND ")
+            sbJS.Append("NINTEISHO_NO = '" & Convert.ToString(dgvJidou(0, intCnt).Value).Replace("'", "''") & "' AND ")
             sbJS.Append("HAN_NO = " & intHan)
             If Data_Koushin(sbJS.ToString) Then
 
@@ -144,7 +144,7 @@ Partial Public Class Frm_Seikyu_Main
                 sbSQL2.Append("FROM T_SEIKYUM_J_RIYOJ ")
                 sbSQL2.Append("WHERE SHISETSU_NO = '" & ndrShisetsuData("SHISETSU_NO").ToString & "' AND ")
                 sbSQL2.Append("SHIKYUTAISYO_DATE = '" & Format(CDate(txtTaishouYM.Text), "yyyyMM") & "' AND ")
-                sbSQL2.Append("NINTEISHO_NO = '" & dgvJidou(0, intCnt).Value & "' AND ")
+                sbSQL2.Append("NINTEISHO_NO = '" & Convert.ToString(dgvJidou(0, intCnt).Value).Replace("'", "''") & "' AND ")
                 sbSQL2.Append("HAN_NO = " & intHan)
                 Data_Koushin(sbSQL2.ToString)
             End If
@@ -309,7 +309,7 @@ Partial Public Class Frm_Seikyu_Main
             Dim sbSQL_ER As New StringBuilder
             sbSQL_ER.Append("SELECT COUNT(*) ")
             sbSQL_ER.Append("FROM T_SEIKYUM_S_M ")
-            sbSQL_ER.Append("WHERE SHISETSU_NO = '" & txtShisetsuCd.Text & "' AND ")
+            sbSQL_ER.Append("WHERE SHISETSU_NO = '" & txtShisetsuCd.Text.Replace("'", "''") & "' AND ")
             sbSQL_ER.Append("SHIKYUTAISYO_DATE = '" & Format(CDate(txtTaishouYM.Text), "yyyyMM") & "' AND ")
             sbSQL_ER.Append("HAN_NO = 0 ")
 
@@ -319,7 +319,7 @@ Partial Public Class Frm_Seikyu_Main
                 Dim sbSQL_ER_J As New StringBuilder
                 sbSQL_ER_J.Append("SELECT COUNT(*) ")
                 sbSQL_ER_J.Append("FROM T_SEIKYUM_J_M ")
-                sbSQL_ER_J.Append("WHERE SHISETSU_NO = '" & txtShisetsuCd.Text & "' AND ")
+                sbSQL_ER_J.Append("WHERE SHISETSU_NO = '" & txtShisetsuCd.Text.Replace("'", "''") & "' AND ")
                 sbSQL_ER_J.Append("SHIKYUTAISYO_DATE = '" & Format(CDate(txtTaishouYM.Text), "yyyyMM") & "' AND ")
                 sbSQL_ER_J.Append("HAN_NO = 0 ")
 
