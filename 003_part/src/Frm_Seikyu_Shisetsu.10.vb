@@ -69,13 +69,15 @@ Partial Public Class Frm_Seikyu_Shisetsu
 
                 ' Results are copied back only on OK. On Cancel, choseigakuShiInfo keeps its
                 ' earlier values, including selectFlg.
+                Dim dialogOk As Boolean = False
                 If frmDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     frmDialog.setEnchoTimeInfo(choseigakuShiInfo)
+                    dialogOk = True
                 End If
 
                 frmDialog.Dispose()
 
-                If choseigakuShiInfo.selectFlg = True Then
+                If dialogOk AndAlso choseigakuShiInfo.selectFlg = True Then
 
                     Dim Kyusyokuhi1_Edit As Boolean = False
                     Dim Kyusyokuhi1_Click As Boolean = False
