@@ -46,6 +46,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
                             JoseiKingakuSet()
                         End If
                     Case "n"c
+                        e.Handled = True                        'それ以外、入力を許可しない
                     Case Else
                         e.Handled = True                        'それ以外、入力を許可しない
                 End Select
