@@ -291,7 +291,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
                         End If
                     Case "881"
                         '数量セル 整数に丸めて上限23
-                        strSuryo = Math.Round(CDec(CInt(strSuryo)), 0, MidpointRounding.AwayFromZero).ToString
+                        strSuryo = Math.Round(CDec(strSuryo), 0, MidpointRounding.AwayFromZero).ToString
                         If CInt(strSuryo) > 23 Then
                             MessageBox.Show("数量は23以下の値を入力してください。", "エラー",
                                             MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -323,6 +323,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
                     DirectCast(dgvJosei.EditingControl, TextBox).SelectAll()
                     txtJoseiSouGaku1.Text = KinGakuChk(CLng(txtJoseiSouGaku1.Text) - CLng(strKingaku))
                     txtJoseiSouGaku1.Text = KinGakuChk(CLng(txtJoseiSouGaku1.Text) + CLng(strOldKingaku))
+                    dgvJosei(4, e.RowIndex).Value = KinGakuChk(CLng(strOldKingaku))
                     Exit Sub
                 ElseIf CInt(txtSeikyuGaku.Text) > 999999999 Then
                     '合計（請求金額）
@@ -331,6 +332,9 @@ Partial Public Class Frm_Seikyu_Shisetsu
                                     MessageBoxButtons.OK, MessageBoxIcon.Information)
                     e.Cancel = True
                     DirectCast(dgvJosei.EditingControl, TextBox).SelectAll()
+                    txtJoseiSouGaku1.Text = KinGakuChk(CLng(txtJoseiSouGaku1.Text) - CLng(strKingaku))
+                    txtJoseiSouGaku1.Text = KinGakuChk(CLng(txtJoseiSouGaku1.Text) + CLng(strOldKingaku))
+                    dgvJosei(4, e.RowIndex).Value = KinGakuChk(CLng(strOldKingaku))
                     Exit Sub
                 End If
 
@@ -353,10 +357,10 @@ Partial Public Class Frm_Seikyu_Shisetsu
                 If strKingaku = "" Then
                     strKingaku = 0
                 End If
-                strKingaku = CInt(dgvJosei(3, e.RowIndex).Value) * strTanka
+                strKingaku = CDbl(dgvJosei(3, e.RowIndex).Value) * strTanka
 
                 txtJoseiSouGaku1.Text = KinGakuChk(CInt(txtJoseiSouGaku1.Text) - CInt(strOldKingaku))
-                dgvJosei(4, e.RowIndex).Value = KinGakuChk(CInt(dgvJosei(3, e.RowIndex).Value) * strTanka)
+                dgvJosei(4, e.RowIndex).Value = KinGakuChk(CDbl(dgvJosei(3, e.RowIndex).Value) * strTanka)
                 Kasan_set1(1, strTanka, dgvJosei(3, e.RowIndex).Value, strKingaku, "", "", "")
                 txtJoseiSouGaku1.Text = KinGakuChk(CInt(txtJoseiSouGaku1.Text) + CInt(dgvJosei(4, e.RowIndex).Value))
 
@@ -417,7 +421,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
                         '助成金額チェック
                         Dim goukei_kingaku As Integer
 
-                        goukei_kingaku = CInt(dgvJosei(2, e.RowIndex).Value) * CInt(dgvJosei(3, e.RowIndex).Value)
+                        goukei_kingaku = CInt(dgvJosei(2, e.RowIndex).Value) * CDbl(dgvJosei(3, e.RowIndex).Value)
                         If e.FormattedValue <> "" Then
                             ' For example, a unit price of 5,000 with quantity 3 allows at most
                             ' 15,000.
