@@ -6,6 +6,8 @@ Imports 請求ソフト.LogClass
 Partial Public Class Frm_Seikyu_Shisetsu
     Inherits Frm_Base_Main
 
+    Private blnMeisaiInsErr As Boolean
+
     ''' <summary>
     ''' 上限管理費一覧　単価、数量が変わった時点で自動計算を行う
     ''' </summary>
@@ -75,7 +77,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
 
         obj = dgvJosei.CurrentCell
 
-        If dgvJosei.RowCount > 0 Then
+        If dgvJosei.RowCount > 0 AndAlso obj IsNot Nothing Then
             strOldTanka = dgvJosei.Item(2, obj.RowIndex).Value
             strOldSuryo = dgvJosei.Item(3, obj.RowIndex).Value
             strOldKingaku = dgvJosei.Item(4, obj.RowIndex).Value
@@ -266,7 +268,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
                     .Append("NULL,")                        '就学児減額	
                     .Append("NULL,")                        '就学児減額記録	
                     .Append("NULL,")                        '備考	
-                    .Append("'" & ndrShisetsuData("SHISETSU_NAME").ToString & "',")       '施設事業所名	
+                    .Append(ToSqlText(ndrShisetsuData("SHISETSU_NAME")) & ",")       '施設事業所名	
                     .Append("'" & ndrShisetsuData("SHISETSU_SBT").ToString & "',")        '施設事業所種別	
                     .Append("'" & ndrShisetsuData("KOURITSU_KBN").ToString & "',")        '実施主体区分	
                     .Append("" & CInt(txtSeikyuGaku.Text) & ",")            '請求合計額※減免額込み	
@@ -283,9 +285,9 @@ Partial Public Class Frm_Seikyu_Shisetsu
                     .Append("'" & Ndrtoday.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                     .Append("'" & Ndrtoday.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                     .Append("'" & strUser_Id & "',")
-                    .Append("'" & strUser_Name & "',")
+                    .Append(ToSqlText(strUser_Name) & ",")
                     .Append("'" & strUser_Id & "',")
-                    .Append("'" & strUser_Name & "',")
+                    .Append(ToSqlText(strUser_Name) & ",")
                     .Append("'" & strMasterVer & "',")
                     .Append("'" & strSeikyuVer & "',")
                     .Append("" & (CInt(txtKyufuGaku2.Text) - intRetKoukoujyo) & ",")                    '合計(給付額 - 公定価格)
@@ -307,6 +309,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
                     End With
 
                     If Data_Koushin(sb.ToString) = True Then
+                        blnMeisaiInsErr = False
                         If dgvJosei.RowCount > 0 Then
                             For i As Integer = 0 To dgvJosei.RowCount - 1
                                 If CInt(dgvJosei.Item(ConstItemkingaku, i).Value) <> 0 _
@@ -321,6 +324,9 @@ Partial Public Class Frm_Seikyu_Shisetsu
                                     Sonota_Shisetsu_Insert(i, Ndrtoday)
                                 End If
                             Next
+                        End If
+                        If blnMeisaiInsErr Then
+                            Exit Sub
                         End If
                         OutDebugLog(strUser_Id & " 【請求明細（施設）登録】　", "")
                         '登録が完了しました
@@ -443,7 +449,9 @@ Partial Public Class Frm_Seikyu_Shisetsu
 
         End With
 
-        Data_Koushin(sb.ToString)
+        If Data_Koushin(sb.ToString) = False Then
+            blnMeisaiInsErr = True
+        End If
     End Sub
 
     ''' <summary>
@@ -500,7 +508,9 @@ Partial Public Class Frm_Seikyu_Shisetsu
 
         End With
 
-        Data_Koushin(sb.ToString)
+        If Data_Koushin(sb.ToString) = False Then
+            blnMeisaiInsErr = True
+        End If
     End Sub
 
     ''' <summary>
