@@ -27,9 +27,9 @@ Partial Public Class Frm_Seikyu_Shisetsu
     Private Sub txtInPut_Validating(sender As Object, e As CancelEventArgs) Handles txtSonotaSouGaku1.Validating
         sender.Text = KinGakuChk(sender.Text)
 
-        ' CLng is used so the comparison itself cannot overflow Integer. Only the upper limit is
-        ' checked here.
-        If CLng(txtSonotaSouGaku1.Text) > 999999999 Then
+        ' CLng is used so the comparison itself cannot overflow Integer. Both the lower and the
+        ' upper limit are checked here.
+        If CLng(txtSonotaSouGaku1.Text) > 999999999 OrElse CLng(txtSonotaSouGaku1.Text) < -99999999 Then
             MessageBox.Show("その他総額の入力可能金額は-99,999,999円～999,999,999円です。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Information)
             intKinGakuFlg = 0
             e.Cancel = True
@@ -59,6 +59,8 @@ Partial Public Class Frm_Seikyu_Shisetsu
             If dataGridView.CurrentCell.OwningColumn.Name = "dgcSonotaSbt_Sonota" Then
                 dataGridViewComboBox = CType(e.Control, DataGridViewComboBoxEditingControl)
                 AddHandler dataGridViewComboBox.SelectedIndexChanged, AddressOf dataGridViewComboBox_SelectedIndexChanged
+                RemoveHandler dataGridViewComboBox.KeyPress, AddressOf dataGridViewComboBox_KeyPress
+                AddHandler dataGridViewComboBox.KeyPress, AddressOf dataGridViewComboBox_KeyPress
             End If
         End If
     End Sub
