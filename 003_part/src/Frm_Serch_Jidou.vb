@@ -57,6 +57,9 @@ Public Class Frm_Serch_Jidou
 		Dim strNendo As String
 
 		curCell = dgvJidou.CurrentCell
+		If curCell Is Nothing Then
+			Exit Sub
+		End If
 
 		'2022/04/05  >>>>>>>>>>>>>>>>>>>>>>
 		If aryFormNm(intFormCnt - 1) = "児童別請求情報検索" Then
