@@ -496,6 +496,7 @@ Public Class Frm_Shisetsu_Master
             Catch ex As Exception
                 MessageBox.Show("エラーが発生しました。" & vbCrLf & ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "")
+                Exit Sub
 
             Finally
                 cmd.Dispose()
@@ -566,7 +567,8 @@ Public Class Frm_Shisetsu_Master
                     Else
                         Exit Sub
                     End If
-
+                Else
+                    Data_Koushin_End()
                 End If
 
                 ' The row is removed from the grid without searching again, so the cleared end of
