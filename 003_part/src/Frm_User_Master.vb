@@ -55,6 +55,7 @@ Public Class Frm_User_Master
             MessageBox.Show("エラーが発生しました。" & vbNewLine & ex.Message, "エラー",
                                            MessageBoxButtons.OK, MessageBoxIcon.Error)
             Call LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "") 'ログ情報出力
+            Exit Sub
         Finally
             cm.Dispose()
             If dr IsNot Nothing Then dr.Close()
