@@ -200,9 +200,9 @@ Public Class Frm_View_Shisetsu
                 Else
 
                     If Not IsDBNull(e.Value) Then
-                        If mode = "1" Then
+                        If mode = "1" AndAlso Strings.Right(e.Value.ToString(), 1) = "☆" Then
                             ' Only the mode 1 SQL adds a trailing marker, so the last character is
-                            ' removed only in that mode.
+                            ' removed only in that mode and only when it is the ☆ marker.
                             e.Value = Strings.Left(e.Value.ToString(), e.Value.ToString().Length() - 1)
                         End If
                     Else
