@@ -54,12 +54,8 @@ Public Class LogClass
                 If Not System.IO.Directory.Exists(_DebugLogName) Then
                     '存在しない場合はログフォルダを作成
                     MkDir(_DebugLogName)
-                Else
-                    ' Writing happens only when the folder already exists; the call that creates
-                    ' it writes nothing.
-                    WriteDebugText(Format(Now, "yyyy/MM/dd HH:mm:ss ") & StrOutText)
-
                 End If
+                WriteDebugText(Format(Now, "yyyy/MM/dd HH:mm:ss ") & StrOutText)
 
                 'ログを画面に表示する
             Case 2
@@ -104,6 +100,18 @@ Public Class LogClass
             OutDebugLog(GetDebugLogName() & "にデバッグログの出力を開始しました")
         End Set
     End Property
+
+    Private Shared _InErrorLog As Boolean = False
+
+    Private Shared Sub OutErrorLog(ByVal StrOutText As String)
+        If _InErrorLog Then Return
+        _InErrorLog = True
+        Try
+            OutDebugLog(StrOutText)
+        Finally
+            _InErrorLog = False
+        End Try
+    End Sub
 
     ''' <summary>
     ''' デバッグログ書き込み
@@ -197,7 +205,7 @@ Public Class LogClass
                                 System.IO.File.Move(_DebugLogName & "seikyu_soft.log", _DebugLogName & "seikyu_soft1.log")
                             Else
                                 ' Array内の全ファイルを1つずつインクリメントに変更
-                                For x = FileNumber.Length To 1 Step -1
+                                For x = FileNumber(FileNumber.Length - 1) To 1 Step -1
                                     ' Renaming runs from the highest number down so each move
                                     ' targets a name already freed. With files 1 and 2, 2 becomes
                                     ' 3, 1 becomes 2, then the current log becomes 1. This relies
@@ -210,9 +218,9 @@ Public Class LogClass
 
                         Catch ex As Exception
                             MsgBox(ex.Message)
-                            ' The error is logged through OutDebugLog, which comes back into this
-                            ' method when the log type is 1.
-                            OutDebugLog(strUser_Id & " " & ex.Message)
+                            ' The error is logged through OutErrorLog, which comes back into this
+                            ' method only once when the log type is 1.
+                            OutErrorLog(strUser_Id & " " & ex.Message)
                         End Try
 
                     End If
@@ -232,7 +240,7 @@ Public Class LogClass
 
                             Catch ex As Exception
                                 MsgBox(ex.Message)
-                                OutDebugLog(strUser_Id & " " & ex.Message)
+                                OutErrorLog(strUser_Id & " " & ex.Message)
                             End Try
 
                             'max以下のファイル数の場合
@@ -245,7 +253,7 @@ Public Class LogClass
                                     System.IO.File.Move(_DebugLogName & "seikyu_soft.log", _DebugLogName & "seikyu_soft1.log")
                                 Else
                                     ' Array内の全ファイルを1つずつインクリメントに変更
-                                    For x = FileNumber.Length To 1 Step -1
+                                    For x = FileNumber(FileNumber.Length - 1) To 1 Step -1
                                         System.IO.File.Move(_DebugLogName & "seikyu_soft" & CStr(x) & ".log", _DebugLogName & "seikyu_soft" & CStr(x + 1) & ".log")
                                     Next
                                     System.IO.File.Move(_DebugLogName & "seikyu_soft.log", _DebugLogName & "seikyu_soft1.log")
@@ -253,7 +261,7 @@ Public Class LogClass
 
                             Catch ex As Exception
                                 MsgBox(ex.Message)
-                                OutDebugLog(strUser_Id & " " & ex.Message)
+                                OutErrorLog(strUser_Id & " " & ex.Message)
                             End Try
                         End If
 
@@ -272,7 +280,7 @@ Public Class LogClass
                 csLog.Close()
             Catch ex As System.IO.IOException
                 MsgBox(ex.Message)
-                OutDebugLog(strUser_Id & " " & ex.Message)
+                OutErrorLog(strUser_Id & " " & ex.Message)
             End Try
 
         End If
@@ -327,9 +335,11 @@ Public Class LogClass
 
         '各シートオブジェクト定義 
         objBook = oExcel.Workbooks.Add
-        ' Sheets 1 to 4 are named by index, so the new workbook's default sheets plus this added
-        ' one must number at least four.
+        ' Sheets 1 to 4 are named by index, so sheets are added until there are at least four.
         oExcel.Worksheets.Add
+        Do While oExcel.Worksheets.Count < 4
+            oExcel.Worksheets.Add
+        Loop
         oExcel.Worksheets(1).Name = "施設定員実員情報"
         oExcel.Worksheets(2).Name = "施設職員情報"
         oExcel.Worksheets(3).Name = "基準配置人数"
