@@ -16,9 +16,11 @@ Partial Module Module1
         If bunenKbn = "1" AndAlso bunenUmu = "1" Then
             '本園の場合
             chkTaenShiShuninHoikushiSenninKasan2_HON(shisetsuNo, taishouDate, ds)
+            If ds.Tables.Count = 0 Then returnSb.AppendLine("施設情報の取得に失敗したため、チェックできませんでした。")
         ElseIf bunenKbn = "2" AndAlso bunenUmu = "0" Then
             '分園の場合
             chkTaenShiShuninHoikushiSenninKasan3_BUN(shisetsuNo, taishouDate, ds)
+            If ds.Tables.Count = 0 Then returnSb.AppendLine("施設情報の取得に失敗したため、チェックできませんでした。")
         End If
 
         'データが存在する場合
@@ -104,7 +106,7 @@ Partial Module Module1
         sql.AppendLine("   BUN1.SHISETSU_NAME                                    as BUNEN1_SHISETSU_NAME, ")
         sql.AppendLine("   coalesce(BUN2.SHISETSU_NAME, '')                      as BUNEN2_SHISETSU_NAME, ")
         sql.AppendLine("   jien.SHUNINHOIKUSHISENNIN_KSN                         as JIEN_SHUNINHOIKUSHISENNIN_KSN, ")
-        sql.AppendLine("   jien.UKEIRE_SHUNIN_HOIKUSHI_KSN                       as JIEN_UKEIRE_SHUNIN_HOIKUSHI_KSN, ")
+        sql.AppendLine("   coalesce(jien.UKEIRE_SHUNIN_HOIKUSHI_KSN, '0')        as JIEN_UKEIRE_SHUNIN_HOIKUSHI_KSN, ")
         sql.AppendLine("   coalesce(BUN1.SHUNINHOIKUSHISENNIN_KSN, '0')          as BUNEN1_SHUNINHOIKUSHISENNIN_KSN, ")
         sql.AppendLine("   coalesce(BUN1.UKEIRE_SHUNIN_HOIKUSHI_KSN, '0')        as BUNEN1_UKEIRE_SHUNIN_HOIKUSHI_KSN, ")
         sql.AppendLine("   coalesce(BUN2.SHUNINHOIKUSHISENNIN_KSN, '0')          as BUNEN2_SHUNINHOIKUSHISENNIN_KSN, ")
@@ -215,14 +217,12 @@ Partial Module Module1
             End Try
 
             ' On any failure, the catch below shows a message and leaves retDataset without
-            ' tables. The caller then finds no data and returns an empty string, as if the checks
-            ' passed.
+            ' tables. The caller then treats the missing table as a failed check.
             da.Fill(retDataset, "taishouData")
 
         Catch ex As Exception
             MessageBox.Show("エラーが発生しました。" & vbCrLf & ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ' Nothing is rethrown, so the error only reaches the user through the message box and
-            ' the log.
+            ' Nothing is rethrown; the caller detects the failure from the missing table.
             LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "")
         Finally
             ' Close also runs when Open failed; the catch above has already reported the error.
@@ -261,14 +261,13 @@ Partial Module Module1
         sql.AppendLine("   hon.SHISETSU_NAME                                     as HONEN_SHISETSU_NAME, ")
         sql.AppendLine("   taen.SHISETSU_NAME                                    as TAEN_SHISETSU_NAME, ")
         sql.AppendLine("   jien.SHUNINHOIKUSHISENNIN_KSN                                                          as JIEN_SHUNINHOIKUSHISENNIN_KSN, ")
-        sql.AppendLine("   jien.UKEIRE_SHUNIN_HOIKUSHI_KSN                                                        as JIEN_UKEIRE_SHUNIN_HOIKUSHI_KSN, ")
-        ' When the linked main facility or the other branch is not found, the own site's flags are
-        ' copied in instead of '0'. The own flag is then counted again in the caller's totals,
-        ' while the name columns stay NULL.
-        sql.AppendLine("   coalesce(hon.SHUNINHOIKUSHISENNIN_KSN, jien.SHUNINHOIKUSHISENNIN_KSN)                  as HONEN_SHUNINHOIKUSHISENNIN_KSN, ")
-        sql.AppendLine("   coalesce(hon.UKEIRE_SHUNIN_HOIKUSHI_KSN, jien.UKEIRE_SHUNIN_HOIKUSHI_KSN)              as HONEN_UKEIRE_SHUNIN_HOIKUSHI_KSN, ")
-        sql.AppendLine("   coalesce(taen.SHUNINHOIKUSHISENNIN_KSN, jien.SHUNINHOIKUSHISENNIN_KSN)                 as TAEN_SHUNINHOIKUSHISENNIN_KSN, ")
-        sql.AppendLine("   coalesce(taen.UKEIRE_SHUNIN_HOIKUSHI_KSN, jien.UKEIRE_SHUNIN_HOIKUSHI_KSN)             as TAEN_UKEIRE_SHUNIN_HOIKUSHI_KSN ")
+        sql.AppendLine("   coalesce(jien.UKEIRE_SHUNIN_HOIKUSHI_KSN, '0')                                         as JIEN_UKEIRE_SHUNIN_HOIKUSHI_KSN, ")
+        ' When the linked main facility or the other branch is not found, '0' is used for its
+        ' flags, while the name columns stay NULL.
+        sql.AppendLine("   coalesce(hon.SHUNINHOIKUSHISENNIN_KSN, '0')                                            as HONEN_SHUNINHOIKUSHISENNIN_KSN, ")
+        sql.AppendLine("   coalesce(hon.UKEIRE_SHUNIN_HOIKUSHI_KSN, '0')                                          as HONEN_UKEIRE_SHUNIN_HOIKUSHI_KSN, ")
+        sql.AppendLine("   coalesce(taen.SHUNINHOIKUSHISENNIN_KSN, '0')                                           as TAEN_SHUNINHOIKUSHISENNIN_KSN, ")
+        sql.AppendLine("   coalesce(taen.UKEIRE_SHUNIN_HOIKUSHI_KSN, '0')                                         as TAEN_UKEIRE_SHUNIN_HOIKUSHI_KSN ")
         sql.AppendLine(" FROM ")
         '---------------------------------------------------------------------------------------
         '自園
