@@ -212,7 +212,7 @@ Partial Module Module1
             '分園ありの場合自園の相方を取得
             chkTaenTorokujokyo2_HON(shisetsuNo, taishouDate, ds)
 
-            If ds.Tables(0) IsNot Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then
+            If ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then
                 ReDim retAryStr(ds.Tables(0).Rows.Count - 1)
                 For i As Integer = 0 To ds.Tables(0).Rows.Count - 1
                     ' A facility with no branch still yields one row; its null number becomes ""
@@ -227,7 +227,7 @@ Partial Module Module1
 
             chkTaenTorokujokyo3_BUN(shisetsuNo, taishouDate, ds)
 
-            If ds.Tables(0) IsNot Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then
+            If ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then
                 ReDim retAryStr(ds.Tables(0).Rows.Count - 1)
                 For i As Integer = 0 To ds.Tables(0).Rows.Count - 1
                     retAryStr(i) = ds.Tables(0).Rows(i).Item("TAEN_SHISETSU_NO").ToString
