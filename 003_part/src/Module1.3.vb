@@ -325,6 +325,7 @@ Partial Module Module1
                 ' 999. A preselect code of 0 selects it.
                 If strSetdata.Trim = "0" Then
                     ctlControl.SelectedIndex = i
+                    i += 1
                 Else
                     i += 1
                 End If
@@ -852,6 +853,7 @@ Partial Module Module1
             If MM < 0 Then
                 YY -= 1
                 MM += 12
+                dtTemp = DateAdd(DateInterval.Year, YY, iSaiyouDt)
             End If
             dtTemp = DateAdd(DateInterval.Month, MM, dtTemp)
             ' DateDiff counts calendar boundaries, so any part of a month is counted. A positive
