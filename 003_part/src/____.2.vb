@@ -101,6 +101,7 @@ Module 単価取得
         If "" <> p_str適用年月 Then
             str検索 = str検索 & vbCrLf & " AND A.""区分１２"" <= ('" & Replace(p_str適用年月, "'", "''") & "')"
         End If
+        str検索 = str検索 & vbCrLf & " ORDER BY A.""区分１２"" DESC "
 
         ' The connection is never opened here. DataAdapter.Fill opens a closed connection itself
         ' and closes it again when it finishes.
@@ -248,7 +249,7 @@ Module 単価取得
 
     End Function
     ''' <summary>
-    ''' Same lookup, inputs and return codes as j. The only difference is the ORDER BY below, which
+    ''' Same lookup, inputs and return codes as j, including the ORDER BY below, which
     ''' decides which matching row is copied.
     ''' </summary>
     Public Function 単価取得2( _
