@@ -132,7 +132,7 @@ Partial Module メイン処理
                         strWHERE_KAISEKIJUN_NENGETSU_HIYOU_KOUMOKU = "'" & iParam.Rows(cnt).Item(0).ToString.Trim.Replace("'", "''") & "'"
                     End If
                 Else
-                    strWHERE_KAISEKIJUN_NENGETSU_HIYOU_KOUMOKU = strWHERE_KAISEKIJUN_NENGETSU_HIYOU_KOUMOKU & ",'" & iParam.Rows(cnt).Item(0).ToString.Trim.Replace("'", "''") & "'"
+                    strWHERE_KAISEKIJUN_NENGETSU_HIYOU_KOUMOKU = strWHERE_KAISEKIJUN_NENGETSU_HIYOU_KOUMOKU & If(strWHERE_KAISEKIJUN_NENGETSU_HIYOU_KOUMOKU = "", "", ",") & "'" & iParam.Rows(cnt).Item(0).ToString.Trim.Replace("'", "''") & "'"
                 End If
             Next
 
