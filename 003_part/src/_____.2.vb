@@ -297,7 +297,7 @@ Partial Module メイン処理
         ' is the 1st.
         If iregularPattern = 0 Then
             '入所月で入所日が基準日と異なる場合は日割り対象とする
-            If iKijunDT.Month = CDate(drJidouH.Item("NYUSHO_DATE").ToString.Trim).Month Then
+            If Format(iKijunDT, "yyyyMM") = Format(CDate(drJidouH.Item("NYUSHO_DATE").ToString.Trim), "yyyyMM") Then
                 If CDate(drJidouH.Item("NYUSHO_DATE").ToString.Trim).Day <> iKijunDT.Day Then
                     iregularPattern = 1
                     shinki = True
@@ -474,9 +474,8 @@ Partial Module メイン処理
                         Dim strKTotal As String = .get最終加算額()
                         Select Case .get保育所変数種別()
                             Case "061"
-                                ' This is an assignment, not a sum, so with several "061" entries
-                                ' the last one wins.
-                                ketaKasan1_H = CLng(strKTotal)
+                                ' This is a sum, so several "061" entries are all counted.
+                                ketaKasan1_H += CLng(strKTotal)
                             Case Else
                                 KAKAKU_HIWARI += CDbl(strKTotal)
                         End Select
@@ -778,7 +777,7 @@ Partial Module メイン処理
                     ' On an entry in an adjusted month, the excess-reduction difference is folded
                     ' into both keta and keta_H, so the difference is prorated along with the
                     ' rest.
-                    keta = keta_H + (keta_teiinchouka - HKAKAKU_HIWARI)
+                    keta = keta_H + keta_H_H + (keta_teiinchouka - HKAKAKU_HIWARI)
                     keta_H = keta_H + (keta_teiinchouka - HKAKAKU_HIWARI)
                 End If
             End If
@@ -817,14 +816,13 @@ Partial Module メイン処理
             Dim strKasanKBN2 As String = "01"
             Dim strKArea2 As String = 0
             Dim strKankyu2 As String = 0
-            ' The amount does not depend on i, so each price entry gets a row with the same
-            ' difference.
+            ' The amount does not depend on i; it is the total difference.
             Dim strKTotal2 As String = keta_A - keta
             Dim strKTotalGosa2 As String = 0
             Dim strKKijun2 As String = 0
             Dim strKTsuki2 As String = 1
-            ' The row is written only when the difference is non-zero.
-            If keta_A - keta <> 0 Then
+            ' The row is written once, for the first price entry, and only when the difference is non-zero.
+            If keta_A - keta <> 0 AndAlso i = 0 Then
 
                 oDataTable.Rows.Add(strSyokenshu_Cd,
                                     NINTEISYOU_NO,
