@@ -390,7 +390,7 @@ Partial Module メイン処理
                 location = "57-" & drShisetsu.Item("RIYOTEIINN_1_SHOUKEI_HON")
                 pkg定員数 = Val(drShisetsu.Item("RIYOTEIINN_1_SHOUKEI_HON"))
                 location = "58-" & pkg定員数
-                pkg定員区分 = FZ事業変数情報.get事業変数150_定員区分(.get事業コード, "150", .get年度, .get改正区分, "03", .get定員数, "区分０３").ToString.Trim
+                pkg定員区分 = FZ事業変数情報.get事業変数150_定員区分(.get事業コード, "150", .get年度, .get改正区分, "03", pkg定員数, "区分０３").ToString.Trim
                 location = "59-" & pkg定員区分
                 .setＰＫＧ予備０３(pkg定員区分)
 
