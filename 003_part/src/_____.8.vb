@@ -493,7 +493,7 @@ Partial Module メイン処理
                             ' rule.
                             If iKijunDT < CDate("2023/04/01") OrElse _
                                 (strShinKyuuTanka = 2 AndAlso iKijunDT <= CDate("2024/01/01")) OrElse _
-                                (drSyussekiShisetsu.Item("SHOGU3_NINZU").ToString.Trim = 0 AndAlso iKijunDT < CDate("2024/04/01")) Then
+                                (Val(drSyussekiShisetsu.Item("SHOGU3_NINZU").ToString.Trim) = 0 AndAlso iKijunDT < CDate("2024/04/01")) Then
                                 Dim eoFNB公定加算２wk As New 単価取得ロジック.eo.EOFNBKoteiKasan2Joho
                                 eoFNB公定加算２wk = eoFNB公定加算２.Clone
                                 With p_eoFNB公定施設情報
