@@ -1056,8 +1056,8 @@ Module マスタ児童情報
         Dim updateTime As DateTime = nowTime.ToString("yyyy-MM-dd HH:mm:ss")
         Dim kijunStr04 As String = taishouDate.Year.ToString + taishouDate.Month.ToString("00")
         ' For a target in April, kijunStr04 is 'yyyy04' and kijunStr03 is 'yyyy03'. kijunStr03
-        ' combines the target's own year with the month before the target.
-        Dim kijunStr03 As String = taishouDate.Year.ToString + taishouDate.AddMonths(-1).Month.ToString("00")
+        ' is the month before the target, taken with that month's own year.
+        Dim kijunStr03 As String = taishouDate.AddMonths(-1).Year.ToString + taishouDate.AddMonths(-1).Month.ToString("00")
 
         Dim insertSQL As String = updateNendoKoushin1_insertSQL()
 
@@ -1229,7 +1229,7 @@ Module マスタ児童情報
         Dim createTime As DateTime = nowTime.ToString("yyyy-MM-dd HH:mm:ss")
         Dim updateTime As DateTime = nowTime.ToString("yyyy-MM-dd HH:mm:ss")
         Dim kijunStr04 As String = taishouDate.Year.ToString + taishouDate.Month.ToString("00")
-        Dim kijunStr03 As String = taishouDate.Year.ToString + taishouDate.AddMonths(-1).Month.ToString("00")
+        Dim kijunStr03 As String = taishouDate.AddMonths(-1).Year.ToString + taishouDate.AddMonths(-1).Month.ToString("00")
 
         Dim insertSQL As String = updateNendoKoushin2_insertSQL()
         Dim updateSQL As String = updateNendoKoushin2_updateSQL()
@@ -1457,7 +1457,7 @@ Module マスタ児童情報
         Dim nowTime As DateTime = Now()
         Dim updateTime As DateTime = nowTime.ToString("yyyy-MM-dd HH:mm:ss")
         Dim kijunStr04 As String = taishouDate.Year.ToString + taishouDate.Month.ToString("00")
-        Dim kijunStr03 As String = taishouDate.Year.ToString + taishouDate.AddMonths(-1).Month.ToString("00")
+        Dim kijunStr03 As String = taishouDate.AddMonths(-1).Year.ToString + taishouDate.AddMonths(-1).Month.ToString("00")
 
         Dim updateSQL As String = updateNendoKoushin3_updateSQL()
 
@@ -1629,7 +1629,7 @@ Module マスタ児童情報
                 Dim nowTime As DateTime = Now()
                 Dim createTime As DateTime = nowTime.ToString("yyyy-MM-dd HH:mm:ss")
                 Dim updateTime As DateTime = nowTime.ToString("yyyy-MM-dd HH:mm:ss")
-                Dim kijunStr03 As String = taishouDate.Year.ToString + taishouDate.AddMonths(-1).Month.ToString("00")
+                Dim kijunStr03 As String = taishouDate.AddMonths(-1).Year.ToString + taishouDate.AddMonths(-1).Month.ToString("00")
 
                 For i As Integer = 0 To dsNendokoushin.Tables(0).Rows.Count - 1
 
@@ -1660,7 +1660,7 @@ Module マスタ児童情報
                             dbAdapter.InsertCommand.Parameters.Add(New NpgsqlParameter("strMasterVer", DbType.String)).Value = strMasterVer
                             dbAdapter.InsertCommand.Parameters.Add(New NpgsqlParameter("strSeikyuVer", DbType.String)).Value = strSeikyuVer
                             dbAdapter.InsertCommand.Parameters.Add(New NpgsqlParameter("jogaiClear", DbType.String)).Value = jogaiClear
-                            dbAdapter.InsertCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int16)).Value = dsNendokoushin.Tables(0).Rows(i).Item("sisetsujidou_master_pk")
+                            dbAdapter.InsertCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int64)).Value = dsNendokoushin.Tables(0).Rows(i).Item("sisetsujidou_master_pk")
 
                             dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("kijunStr03", DbType.String)).Value = kijunStr03
                             dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("updateTime", DbType.DateTime2)).Value = updateTime
@@ -1668,7 +1668,7 @@ Module マスタ児童情報
                             dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("strUser_Name", DbType.String)).Value = strUser_Name
                             dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("strMasterVer", DbType.String)).Value = strMasterVer
                             dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("strSeikyuVer", DbType.String)).Value = strSeikyuVer
-                            dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int16)).Value = dsNendokoushin.Tables(0).Rows(i).Item("sisetsujidou_master_pk")
+                            dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int64)).Value = dsNendokoushin.Tables(0).Rows(i).Item("sisetsujidou_master_pk")
 
                             ' Converts jogaiClear from Nothing to DBNull before the two commands
                             ' run, as in the other steps.
@@ -1732,7 +1732,7 @@ Module マスタ児童情報
                         dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("strMasterVer", DbType.String)).Value = strMasterVer
                         dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("strSeikyuVer", DbType.String)).Value = strSeikyuVer
                         dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("jogaiClear", DbType.String)).Value = jogaiClear
-                        dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int16)).Value = dsNendokoushin.Tables(0).Rows(i).Item("sisetsujidou_master_pk")
+                        dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int64)).Value = dsNendokoushin.Tables(0).Rows(i).Item("sisetsujidou_master_pk")
 
                         Try
                             Dim cmdTxtUpdate As String = dbAdapter.UpdateCommand.CommandText
@@ -2075,7 +2075,7 @@ Module マスタ児童情報
         Dim createTime As DateTime = nowTime.ToString("yyyy-MM-dd HH:mm:ss")
         Dim updateTime As DateTime = nowTime.ToString("yyyy-MM-dd HH:mm:ss")
         Dim kijunStr10 As String = taishouDate.Year.ToString + taishouDate.Month.ToString("00")
-        Dim kijunStr09 As String = taishouDate.Year.ToString + taishouDate.AddMonths(-1).Month.ToString("00")
+        Dim kijunStr09 As String = taishouDate.AddMonths(-1).Year.ToString + taishouDate.AddMonths(-1).Month.ToString("00")
 
         Dim insertSQL As String = updRiyoshaHutangaku0_1_insertSQL()
 
@@ -2215,7 +2215,7 @@ Module マスタ児童情報
         Dim createTime As DateTime = nowTime.ToString("yyyy-MM-dd HH:mm:ss")
         Dim updateTime As DateTime = nowTime.ToString("yyyy-MM-dd HH:mm:ss")
         Dim kijunStr10 As String = taishouDate.Year.ToString + taishouDate.Month.ToString("00")
-        Dim kijunStr09 As String = taishouDate.Year.ToString + taishouDate.AddMonths(-1).Month.ToString("00")
+        Dim kijunStr09 As String = taishouDate.AddMonths(-1).Year.ToString + taishouDate.AddMonths(-1).Month.ToString("00")
 
         Dim insertSQL As String = updRiyoshaHutangaku0_2_insertSQL()
         Dim updateSQL As String = updRiyoshaHutangaku0_2_updateSQL()
@@ -2425,7 +2425,7 @@ Module マスタ児童情報
         Dim nowTime As DateTime = Now()
         Dim updateTime As DateTime = nowTime.ToString("yyyy-MM-dd HH:mm:ss")
         Dim kijunStr10 As String = taishouDate.Year.ToString + taishouDate.Month.ToString("00")
-        Dim kijunStr09 As String = taishouDate.Year.ToString + taishouDate.AddMonths(-1).Month.ToString("00")
+        Dim kijunStr09 As String = taishouDate.AddMonths(-1).Year.ToString + taishouDate.AddMonths(-1).Month.ToString("00")
 
         Dim updateSQL As String = updRiyoshaHutangaku0_3_updateSQL()
 
@@ -2579,7 +2579,7 @@ Module マスタ児童情報
                 Dim nowTime As DateTime = Now()
                 Dim createTime As DateTime = nowTime.ToString("yyyy-MM-dd HH:mm:ss")
                 Dim updateTime As DateTime = nowTime.ToString("yyyy-MM-dd HH:mm:ss")
-                Dim kijunStr09 As String = taishouDate.Year.ToString + taishouDate.AddMonths(-1).Month.ToString("00")
+                Dim kijunStr09 As String = taishouDate.AddMonths(-1).Year.ToString + taishouDate.AddMonths(-1).Month.ToString("00")
 
                 For i As Integer = 0 To dsNendokoushin.Tables(0).Rows.Count - 1
 
@@ -2608,7 +2608,7 @@ Module マスタ児童情報
                             dbAdapter.InsertCommand.Parameters.Add(New NpgsqlParameter("strUser_Name", DbType.String)).Value = strUser_Name
                             dbAdapter.InsertCommand.Parameters.Add(New NpgsqlParameter("strMasterVer", DbType.String)).Value = strMasterVer
                             dbAdapter.InsertCommand.Parameters.Add(New NpgsqlParameter("strSeikyuVer", DbType.String)).Value = strSeikyuVer
-                            dbAdapter.InsertCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int16)).Value = dsNendokoushin.Tables(0).Rows(i).Item("sisetsujidou_master_pk")
+                            dbAdapter.InsertCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int64)).Value = dsNendokoushin.Tables(0).Rows(i).Item("sisetsujidou_master_pk")
 
 
                             dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("kijunStr09", DbType.String)).Value = kijunStr09
@@ -2617,7 +2617,7 @@ Module マスタ児童情報
                             dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("strUser_Name", DbType.String)).Value = strUser_Name
                             dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("strMasterVer", DbType.String)).Value = strMasterVer
                             dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("strSeikyuVer", DbType.String)).Value = strSeikyuVer
-                            dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int16)).Value = dsNendokoushin.Tables(0).Rows(i).Item("sisetsujidou_master_pk")
+                            dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int64)).Value = dsNendokoushin.Tables(0).Rows(i).Item("sisetsujidou_master_pk")
 
                             Try
                                 Dim cmdTxtUpdate As String = dbAdapter.UpdateCommand.CommandText
@@ -2674,7 +2674,7 @@ Module マスタ児童情報
                         dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("strUser_Name", DbType.String)).Value = strUser_Name
                         dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("strMasterVer", DbType.String)).Value = strMasterVer
                         dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("strSeikyuVer", DbType.String)).Value = strSeikyuVer
-                        dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int16)).Value = dsNendokoushin.Tables(0).Rows(i).Item("sisetsujidou_master_pk")
+                        dbAdapter.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int64)).Value = dsNendokoushin.Tables(0).Rows(i).Item("sisetsujidou_master_pk")
 
                         Try
                             Dim cmdTxtUpdate As String = dbAdapter.UpdateCommand.CommandText
