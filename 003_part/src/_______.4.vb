@@ -4,7 +4,7 @@ Partial Module マスタ職員情報
     ''' </summary>
     ''' <param name="iTaishouYM">対象年月</param>
     ''' <param name="iShisetsu_No">施設事業所コード</param>
-    ''' <returns>0 : 取得行数が0件 それ以外は正常</returns>
+    ''' <returns>0 : 取得行数が0件 -1 : エラー それ以外は正常</returns>
     Public Function Get_Kan_Jun_HoikushiKansan(ByVal iTaishouYM As String, ByVal iShisetsu_No As String, ByRef dt_list職員看保 As DataTable) As Integer
         Dim sSQL As String = ""
         Dim sWhere100personOver As String = ""
@@ -165,10 +165,10 @@ Partial Module マスタ職員情報
             ' the check below.
             sqlDataAdapterSt.Fill(dt_list職員看保)
         Catch ex As Exception
-            ' Errors are shown and logged but not rethrown. The return value then depends only on
-            ' the table's row count.
+            ' Errors are shown and logged but not rethrown. The function then returns -1.
             MessageBox.Show("エラーが発生しました。" & vbCrLf & ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "")
+            Return -1
         Finally
             sqlCommandSt.Dispose()
             sqlConnectionSt.Close()
