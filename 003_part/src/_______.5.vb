@@ -340,8 +340,8 @@ Partial Module マスタ職員情報
             & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "     ) "
         ' Requires the yobi_22 code in force on the first of the month to be '12', and the target
-        ' month ≥ '201704'. The extra yobi_19 grouping gives one row per distinct yobi_19 of the
-        ' staff member.
+        ' month ≥ '201704'. Grouping by facility and staff alone gives one row per staff
+        ' member.
         AN1_数 = vbCrLf & " ( " _
             & vbCrLf & "     select  " & 配置状況_キー項目 & "," & 配置状況_日数日割計算_常勤_条件満たす & " 人月数                                                                    " _
             & vbCrLf & "       from  " & 配置状況_m_shokuinjoho & "                                                      " _
@@ -355,7 +355,7 @@ Partial Module マスタ職員情報
             & vbCrLf & "                                      and '" & 対象年月 & "01' >= ""開始年月日"" and ""終了年月日"" >= '" & 対象年月 & "01' " _
             & vbCrLf & "                                      and trim(""システムコード"") = F1.yobi_22),'0') = '12') " _
             & vbCrLf & "        and  " & 施設が判断する日数条件_0 _
-            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット & ",F1.yobi_19" _
+            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "     )  "
         AN2_数 = vbCrLf & " ( " _
             & vbCrLf & "     select  " & 配置状況_キー項目 & "," & 配置状況_日数日割計算_常勤_条件満たす & " 人月数                                                                    " _
