@@ -323,6 +323,7 @@ Partial Module マスタ職員情報
 
         Catch ex As Exception
             LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "")
+            Throw
 
         End Try
 
@@ -486,6 +487,7 @@ Partial Module マスタ職員情報
             Command1.Dispose()
             dbConnection.Close()
         End Try
+        If dtSet.Tables.Count = 0 Then Return 0
         Return dtSet.Tables(0).Rows.Count
     End Function
 
