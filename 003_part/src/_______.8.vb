@@ -153,7 +153,7 @@ Partial Module マスタ職員情報
 
         ' Counts the first table of dtSet, which is "dt" only when the caller passes a dataset
         ' with no tables yet.
-        Return dtSet.Tables(0).Rows.Count
+        Return If(dtSet.Tables.Count > 0, dtSet.Tables(0).Rows.Count, 0)
 
     End Function
 
@@ -198,8 +198,8 @@ Partial Module マスタ職員情報
             Try
                 strLog = da.SelectCommand.CommandText
                 For Each p As NpgsqlParameter In da.SelectCommand.Parameters
-                    strLog = strLog.Replace(p.ParameterName, p.Value.ToString())
                     If p.Value Is Nothing Then p.Value = DBNull.Value
+                    strLog = strLog.Replace(p.ParameterName, p.Value.ToString())
                 Next
                 strLog = strLog
             Catch ex As Exception
