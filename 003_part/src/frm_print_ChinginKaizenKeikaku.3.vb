@@ -35,7 +35,7 @@ Partial Public Class Frm_Print_ChinginKaizenKeikaku
 
         Dim fileNameTo As String
         '出力作業用コピーファイル作成
-        fileNameTo = Path.GetFullPath("..\賃金改善計画\tmp_" & K_F_NAME & "_" & txtShisetsuCd.Text & "_" & dtpTaisyouYMD.Value.Year & dtpTaisyouYMD.Value.Month.ToString("00") & dtpTaisyouYMD.Value.Day.ToString("00") & "_" & Now.ToString("yyyyMMdd-HHmmss") & ".xlsx")
+        fileNameTo = Path.GetFullPath(CHINGIN_KEIKAKU_FOLDER & "tmp_" & K_F_NAME & "_" & txtShisetsuCd.Text & "_" & dtpTaisyouYMD.Value.Year & dtpTaisyouYMD.Value.Month.ToString("00") & dtpTaisyouYMD.Value.Day.ToString("00") & "_" & Now.ToString("yyyyMMdd-HHmmss") & ".xlsx")
         File.Copy(fileNameFrom, fileNameTo, True)
 
         Dim excelApp As Object = Nothing
@@ -131,7 +131,7 @@ Partial Public Class Frm_Print_ChinginKaizenKeikaku
                 Dim stt_updated As Integer = 0
                 Dim stt_added As Integer = 0
                 Dim stt_str As String = ""
-                stt = (dsParam.Tables("M_SHISETSUJOHO").Rows(0).Item("RIYOTEIINN_1_SHOUKEI_HON").ToString.Trim & dsParam.Tables("M_SHISETSUJOHO").Rows(0).Item("RIYOTEIINN_23_GOUKEI_HON").ToString.Trim)
+                stt = CInt(Val(dsParam.Tables("M_SHISETSUJOHO").Rows(0).Item("RIYOTEIINN_1_SHOUKEI_HON").ToString.Trim) + Val(dsParam.Tables("M_SHISETSUJOHO").Rows(0).Item("RIYOTEIINN_23_GOUKEI_HON").ToString.Trim))
                 ' A negative result means no extra capacity, and the base count is used alone.
                 ' Otherwise stt_added keeps the extra and stt_updated becomes the sum. For
                 ' example, base 90 plus extra 15 gives stt_updated 105 and stt_added 15.
@@ -617,7 +617,7 @@ Partial Public Class Frm_Print_ChinginKaizenKeikaku
                 excelSheet.Cells(11, 11).Value = If(chk_shogu2 = False, strShinkisetteten, "既存園")
 
                 excelSheet.Cells(12, 11).Value = If(chk_shogu2 = False, "0", ((DSet("020407", dsNew2024.Tables("M_SHISETSUJOHO").Rows(0).Item("KASANRITSU").ToString.Trim, False, 3).Trim)))
-                excelSheet.Cells(13, 11).Value = If(chk_shogu2 = False, "なし", If(dsNew2024.Tables("M_SHISETSUJOHO").Rows(0).Item("SHOGU2_KSN_NINZU_A").ToString > 0, "あり", "なし"))
+                excelSheet.Cells(13, 11).Value = If(chk_shogu2 = False, "なし", If(Val(dsNew2024.Tables("M_SHISETSUJOHO").Rows(0).Item("SHOGU2_KSN_NINZU_A").ToString) > 0, "あり", "なし"))
                 excelSheet.Cells(14, 11).Value = If(chk_shogu2 = False, "なし", If(dsNew2024.Tables("M_SHISETSUJOHO").Rows(0).Item("SHOGU3_KSN").ToString > 0, "あり", "なし"))
             End If
 
@@ -745,6 +745,7 @@ Partial Public Class Frm_Print_ChinginKaizenKeikaku
                 excelBooks = Nothing
             End If
             If excelApp IsNot Nothing Then
+                excelApp.DisplayAlerts = False
                 excelApp.Quit()                                                     ' アプリケーションの終了
                 ReleaseComObject(excelApp)   ' オブジェクト解放
                 excelApp = Nothing
