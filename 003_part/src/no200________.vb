@@ -142,9 +142,12 @@ Module no200_処遇改善等加算
 
         '加算用単価×加算率の小数点第一位を切り捨て
         Dim lngKasankaisu As Long
-        ' Long.Parse throws on a blank or non-numeric price, so the chosen table item must be
-        ' numeric. With whole factors Math.Floor drops nothing: price 1234 at rate 3 gives 3702.
+        ' A blank or non-numeric price becomes "0" before parsing, and basis 01 then shows 0.
+        ' With whole factors Math.Floor drops nothing: price 1234 at rate 3 gives 3702.
         ' All three amount fields get this value with no rounding rule.
+        If IsNumeric(lngKasan加算用単価) <> True Then
+            lngKasan加算用単価 = "0"
+        End If
         lngKasankaisu = Convert.ToInt64(Math.Floor(Long.Parse(lngKasan加算用単価) * intKasanritsu))
 
         '加算額算出
@@ -303,8 +306,7 @@ Module no200_処遇改善等加算
                     '0:該当なし(エラー)
                     lngKasan加算用単価 = "0"
                 End If
-            ' In this group the item 14 branch reads no extra rate, so only the base rate applies
-            ' to it.
+            ' Same price and extra-rate pairing as the 02/04/06/07 group.
             Case "09", "10", "11", "08"
                 '必要量区分のチェック
                 If "02".Equals(p_eoFNB公定価格情報.get保育必要量区分()) = True AndAlso "0".Equals(p_eoFNB公定価格情報.get年齢調整区分()) = True Then
@@ -340,6 +342,13 @@ Module no200_処遇改善等加算
                 ElseIf "01".Equals(p_eoFNB公定価格情報.get保育必要量区分()) = True AndAlso "1".Equals(p_eoFNB公定価格情報.get年齢調整区分()) = True Then
                     '加算用単価７
                     lngKasan加算用単価 = p_eoFZ事業用途情報.get項目１４.ToString.Trim
+                    Dim strKasanKumiagekasanritsu As String
+                    strKasanKumiagekasanritsu = p_eoFZ事業用途情報.get項目２３.ToString.Trim
+                    If IsNumeric(strKasanKumiagekasanritsu) = True Then
+                        decKumiagekasanritsu = CDec(strKasanKumiagekasanritsu)
+                    Else
+                        decKumiagekasanritsu = 0
+                    End If
                 Else
                     '返金額
                     lngKasan加算用単価 = "0"
