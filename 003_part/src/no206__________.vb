@@ -66,6 +66,7 @@ Module no206_チーム保育加配加算
         p_eoFNB公定加算１情報.set根拠内容０１(Convert.ToString(l_lng公定価格１))
         p_eoFNB公定加算１情報.set根拠内容０２(Convert.ToString(l_lng公定価格２))
         p_eoFNB公定加算１情報.set根拠内容０３(Convert.ToString(l_lng加算率))
+        p_eoFNB公定加算１情報.set根拠内容０４(Convert.ToString(l_sng加算人数))
         p_eoFNB公定加算１情報.set予備０５(FNコード.Get_FNコード_加算名(iKijunDT, p_eoFNB公定加算１情報.get保育所変数種別()))
 
         LogClass.OutDebugLog("チーム保育加配加算001 終了/ 0", "")
@@ -186,6 +187,7 @@ Module no206_チーム保育加配加算
         ' This records the combined Decimal rate, for example "12.02", not the facility rate
         ' alone.
         p_eoFNB公定加算１情報.set根拠内容０３(Convert.ToString(l_lng加算率))
+        p_eoFNB公定加算１情報.set根拠内容０４(Convert.ToString(l_sng加算人数))
         p_eoFNB公定加算１情報.set予備０５(FNコード.Get_FNコード_加算名(iKijunDT, p_eoFNB公定加算１情報.get保育所変数種別()))
 
         LogClass.OutDebugLog("チーム保育加配加算002 終了/ 0", "")
