@@ -39,9 +39,12 @@ Module no209_外部監査費加算
             s管理区分 = p_eoFNB公定施設情報.get定員区分()
         End If
 
-        ' CInt runs for every calculation type, so this parameter must be numeric even when type
-        ' 04 is not in play. A blank value throws.
-        Dim n個所数 As Integer = CInt(p_eoFNB公定施設情報.get計算用パラメータ２().ToString.Trim)
+        ' CInt runs only for calculation type 04, so this parameter must be numeric when type
+        ' 04 is in play. A blank value throws.
+        Dim n個所数 As Integer = 0
+        If p_eoFNB公定加算１情報.get公定価格算定種別() = "04" Then
+            n個所数 = CInt(p_eoFNB公定施設情報.get計算用パラメータ２().ToString.Trim)
+        End If
 
         Dim p事業 As New 単価取得ロジック.eo.EOFZJigyoYokenJohou 'nullで検索項目数を確保、その際に確保した件数をセット
 
