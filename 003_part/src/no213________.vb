@@ -62,7 +62,8 @@ Module no213_減価償却費加算
         p_eoFNB公定加算１情報.set加算額計(Keisan_Gaku)                      ' 加算額計
         p_eoFNB公定加算１情報.set最終加算額(Keisan_Gaku)                            ' 最終加算額
 
-        p_eoFNB公定加算１情報.set根拠内容名称０１("減価償却費加算地域区分")       ' 根拠内容名称０１ 
+        p_eoFNB公定加算１情報.set根拠内容名称０１("基本単価")       ' 根拠内容名称０１ 
+        p_eoFNB公定加算１情報.set根拠内容名称０４("減価償却費加算地域区分")       ' 根拠内容名称０４
 
         p_eoFNB公定加算１情報.set根拠内容０１(Convert.ToString(Keisan_Gaku))    ' 根拠内容０１
 
