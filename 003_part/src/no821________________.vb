@@ -68,12 +68,12 @@ Module no821_児童_物価高騰対応加算＿給食費
         wTekiyouYM = メイン処理.get適用年月(iKijunDT)
 
         '園児数 (施設公定情報の「月初日２号園児数（満３～満５歳）」を取得
-        Dim wKeisanYokenParams As Long = Long.Parse(p_eoFNB公定施設情報.get計算用パラメータ１().ToString.Trim)
+        Dim wKeisanYokenParams As Long = CLng(Val(p_eoFNB公定施設情報.get計算用パラメータ１().ToString.Trim))
 
         '単価取得
         Dim eoSS064 As New 単価取得ロジック.eo.EOFZJigyoYokenJohou
-        ' Parameter 1 has already gone through Long.Parse at this point, so a blank or non-numeric
-        ' count throws before this lookup runs.
+        ' Parameter 1 has already been converted at this point, so a blank or non-numeric
+        ' count is taken as 0 before this lookup runs.
         rtn = 単価取得.単価取得2(p_eoFNB市助成_情報.get事業コード(), "250", p_eoFNB市助成_情報.get年度(), p_eoFNB市助成_情報.get改正区分(), p_eoFNB市助成_情報.get公定価格算定種別(), p_eoFNB市助成_情報.get保育所変数種別(), Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, wTekiyouYM, eoSS064)
 
 
