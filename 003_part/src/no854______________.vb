@@ -57,7 +57,7 @@ Module no854_施設_年休代替保育士雇用費
 
         ' With a unit of 10240 and a quantity of 3, the amount is 30720. Val turns an empty screen
         ' input into 0, which gives an amount of 0.
-        Dim kasangaku = Long.Parse(kingaku) * suryou
+        Dim kasangaku = Decimal.Parse(kingaku) * suryou
 
         p_eoFNB市助成_情報.set加算額(kasangaku)
         p_eoFNB市助成_情報.set加算名(Get_FNコード_加算名(iKijunDT, p_eoFNB市助成_情報.get保育所変数種別()))
