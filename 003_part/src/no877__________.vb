@@ -192,8 +192,8 @@ Module no877_施設_市賃借料加算
         Dim 数量 As Long = Long.Parse(Val(p_eoFNB市助成_情報.get画面入力値１().ToString.Trim))
         Dim 定員上限 As Long = Long.Parse(Val(p_eoFNB市助成_情報.get画面入力値２().ToString.Trim))
         Dim 標準月額賃借料 As Long = Long.Parse(Val(p_eoFNB公定施設情報.get計算用パラメータ１().ToString.Trim))
-        ' Area is parsed as a whole number. A blank area gives 0, making 市個別評価額 0.
-        Dim 施設面積 As Long = Long.Parse(Val(p_eoFNB公定施設情報.get計算用パラメータ２().ToString.Trim))
+        ' Area may be fractional. A blank area gives 0, making 市個別評価額 0.
+        Dim 施設面積 As Double = Val(p_eoFNB公定施設情報.get計算用パラメータ２().ToString.Trim)
         Dim 保育所入所定員数 As Long = p_eoFNB公定施設情報.get初日児童数計
         Dim 加算相当額 As Long = 標準月額賃借料
 
@@ -214,7 +214,7 @@ Module no877_施設_市賃借料加算
         End If
 
         ' The cap below applies to the product. For example, 2000 × 60 = 120000 before the cap.
-        Dim 市個別評価額 As Long = Long.Parse(Val(eoFZJigyoYokenJohou小規模対象年齢.get項目０１().ToString.Trim)) * 施設面積
+        Dim 市個別評価額 As Long = CLng(Math.Floor(Long.Parse(Val(eoFZJigyoYokenJohou小規模対象年齢.get項目０１().ToString.Trim)) * 施設面積))
         If 定員上限 > 0 Then
             If 定員上限 < 市個別評価額 Then
                 市個別評価額 = 定員上限
