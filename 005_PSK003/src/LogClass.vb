@@ -136,7 +136,7 @@ Public Class LogClass
         Array.Sort(LogFileArray) 'ログファイル末尾の数値で昇順にならべる
         ' Empty files fill the gaps so the numbers run from 1 without holes, e.g. files 2 and 5
         ' give new files 1, 3 and 4.
-        If LogFileArray.Length <> 1 Then
+        If LogFileArray.Length <> 1 OrElse LogFileArray(0) > 1 Then
             If LogFileArray(0) <> 1 Then
                 For j = 1 To LogFileArray(0) - 1
                     Dim sw1 As FileStream = File.Create(_DebugLogName & "seikyu_soft" & j & ".log") 'ログファイルの作成
@@ -150,6 +150,11 @@ Public Class LogClass
                         sw1.Close()
                     Next
                 End If
+            Next
+            Dim HighestNumber As Integer = LogFileArray(LogFileArray.Length - 1)
+            ReDim LogFileArray(HighestNumber - 1)
+            For LogNumber = 1 To HighestNumber
+                LogFileArray(LogNumber - 1) = LogNumber
             Next
         End If
 
@@ -221,10 +226,11 @@ Public Class LogClass
         Try
             Dim objEnc As System.Text.Encoding = _
             System.Text.Encoding.GetEncoding(LogEncoding)
-            Dim sw As StreamWriter = New StreamWriter _
+            Using sw As StreamWriter = New StreamWriter _
             (GetDebugLogName, True, objEnc)
-            sw.Write(StrOutText & vbCrLf)
-            sw.Close()
+                sw.Write(StrOutText & vbCrLf)
+                sw.Close()
+            End Using
         Catch ex As IOException
             MsgBox(ex.Message)
         End Try
