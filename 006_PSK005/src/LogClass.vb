@@ -132,7 +132,7 @@ Public Class LogClass 'ログ出力クラス
 
         ' Example: with files 3 and 5 present, the first loop creates 1 and 2 and the second
         ' creates 4.
-        If arn.Length <> 1 Then
+        If arn.Length <> 1 OrElse arn(0) > 1 Then
             If arn(0) <> 1 Then
                 For y As Integer = 1 To Integer.Parse(arn(0)) - 1
                     Dim fs As FileStream = File.Create(_DebugLogName & "seikyu_soft" & y & ".log")
@@ -172,9 +172,9 @@ Public Class LogClass 'ログ出力クラス
                         Else
                             ' Moves run from the highest number down so each target name is
                             ' already free, e.g. 3→4, 2→3, 1→2, then the current file →1.
-                            ' arn.Length serves as the highest number once the gaps are
-                            ' filled.
-                            For k As Integer = arn.Length To 1 Step -1
+                            ' The last entry of the sorted arn serves as the highest number
+                            ' once the gaps are filled.
+                            For k As Integer = arn(arn.Length - 1) To 1 Step -1
                                 File.Move(_DebugLogName & "seikyu_soft" & k & ".log", _DebugLogName & "seikyu_soft" & k + 1 & ".log")
                             Next k
                             File.Move(_DebugLogName & "seikyu_soft.log", _DebugLogName & "seikyu_soft1.log")
@@ -190,7 +190,7 @@ Public Class LogClass 'ログ出力クラス
                 If length > CDbl(LogFileSize) Then '設定したファイルのサイズ以上の書き込みが発生したらファイルのローテート
                     ' At the limit the oldest file is deleted first. With Rotate = 3: delete
                     ' 3, then 2→3, 1→2, current→1.
-                    If arn.Length >= Rotate Then
+                    If arn(arn.Length - 1) >= Rotate Then
                         Try
                             File.Delete(_DebugLogName & "seikyu_soft" & Rotate & ".log")
 
@@ -207,7 +207,7 @@ Public Class LogClass 'ログ出力クラス
                             If arn(0) = 0 Then
                                 File.Move(_DebugLogName & "seikyu_soft.log", _DebugLogName & "seikyu_soft1.log")
                             Else
-                                For k As Integer = arn.Length To 1 Step -1
+                                For k As Integer = arn(arn.Length - 1) To 1 Step -1
                                     File.Move(_DebugLogName & "seikyu_soft" & k & ".log", _DebugLogName & "seikyu_soft" & k + 1 & ".log")
                                 Next k
                                 File.Move(_DebugLogName & "seikyu_soft.log", _DebugLogName & "seikyu_soft1.log")
