@@ -29,12 +29,12 @@ Public Class SK005_4
             Dim da As NpgsqlDataAdapter = New NpgsqlDataAdapter(sb.ToString(), Mycon)
             da.Fill(ds, "work_table")
 
-            ' With fewer than two rows, the index below throws, the catch shows the message, and
+            ' With no rows, the first-row read below throws, the catch shows the message, and
             ' the report refreshes with no rows.
             Dim intRecCnt As Integer = ds.Tables(0).Rows.Count
             Dim intKojinGyoseiShori As Integer = 0
             '個人行政処理再更新日
-            If ds.Tables(0).Rows(intRecCnt - 2)(2).ToString = "1" Then
+            If intRecCnt >= 2 AndAlso ds.Tables(0).Rows(intRecCnt - 2)(2).ToString = "1" Then
                 intKojinGyoseiShori = 1
             End If
 
