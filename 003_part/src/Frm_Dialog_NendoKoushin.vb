@@ -4,6 +4,8 @@ Public Class Frm_Dialog_NendoKoushin
 
     Private FrmDialogProgress As New Frm_Dialog_Progress
 
+    Private koshinError As Boolean
+
     Private Sub DatetimePicker_ValueChanged(sender As Object, e As EventArgs) Handles dtpTaishouNendo.ValueChanged
 
         ' Snaps any picked date to 1 April of its year so the rest of the form can treat the value
@@ -132,7 +134,7 @@ Public Class Frm_Dialog_NendoKoushin
 
                 ' Only OK is passed on to the caller. Other results leave this dialog's result
                 ' unchanged.
-                If dr = Windows.Forms.DialogResult.OK Then
+                If dr = Windows.Forms.DialogResult.OK AndAlso Not koshinError Then
                     Me.DialogResult = dr
                 End If
 
@@ -181,7 +183,7 @@ Public Class Frm_Dialog_NendoKoushin
 
                 Dim dr As DialogResult = FrmDialogProgress.ShowDialog
 
-                If dr = Windows.Forms.DialogResult.OK Then
+                If dr = Windows.Forms.DialogResult.OK AndAlso Not koshinError Then
                     Me.DialogResult = dr
                 End If
 
@@ -236,6 +238,7 @@ Public Class Frm_Dialog_NendoKoushin
         FrmDialogProgress.prgProgressBar.Style = ProgressBarStyle.Continuous
 
         FrmDialogProgress.btnOK.Enabled = True
+        koshinError = e.Error IsNot Nothing
 
         If Not e.Error Is Nothing Then
 
@@ -298,6 +301,7 @@ Public Class Frm_Dialog_NendoKoushin
         FrmDialogProgress.prgProgressBar.Style = ProgressBarStyle.Continuous
 
         FrmDialogProgress.btnOK.Enabled = True
+        koshinError = e.Error IsNot Nothing
 
         If Not e.Error Is Nothing Then
 
