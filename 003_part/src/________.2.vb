@@ -746,7 +746,7 @@ Module マスタ事業所情報
               da.InsertCommand.Parameters.Add(New NpgsqlParameter("strMasterVer", DbType.String)).Value = strMasterVer
               da.InsertCommand.Parameters.Add(New NpgsqlParameter("strSeikyuVer", DbType.String)).Value = strSeikyuVer
               ' The INSERT and UPDATE both address the source row by its primary key.
-              da.InsertCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int16)).Value = dsNendokoushin.Tables(0).Rows(tourokuIndex)("sisetsukanri_master_pk")
+              da.InsertCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int32)).Value = dsNendokoushin.Tables(0).Rows(tourokuIndex)("sisetsukanri_master_pk")
 
               da.UpdateCommand.Parameters.Add(New NpgsqlParameter("kijunStr03", DbType.String)).Value = shisetsuNoBefore
               da.UpdateCommand.Parameters.Add(New NpgsqlParameter("updateTime", DbType.DateTime2)).Value = updateTime
@@ -754,7 +754,7 @@ Module マスタ事業所情報
               da.UpdateCommand.Parameters.Add(New NpgsqlParameter("strUser_Name", DbType.String)).Value = strUser_Name
               da.UpdateCommand.Parameters.Add(New NpgsqlParameter("strMasterVer", DbType.String)).Value = strMasterVer
               da.UpdateCommand.Parameters.Add(New NpgsqlParameter("strSeikyuVer", DbType.String)).Value = strSeikyuVer
-              da.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int16)).Value = dsNendokoushin.Tables(0).Rows(tourokuIndex)("sisetsukanri_master_pk")
+              da.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int32)).Value = dsNendokoushin.Tables(0).Rows(tourokuIndex)("sisetsukanri_master_pk")
 
               Try
                 Dim debugsql As String = da.UpdateCommand.CommandText
@@ -877,7 +877,7 @@ Module マスタ事業所情報
             da.UpdateCommand.Parameters.Add(New NpgsqlParameter("strUser_Name", DbType.String)).Value = strUser_Name
             da.UpdateCommand.Parameters.Add(New NpgsqlParameter("strMasterVer", DbType.String)).Value = strMasterVer
             da.UpdateCommand.Parameters.Add(New NpgsqlParameter("strSeikyuVer", DbType.String)).Value = strSeikyuVer
-            da.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int16)).Value = dsNendokoushin.Tables(0).Rows(tourokuIndex)("sisetsukanri_master_pk")
+            da.UpdateCommand.Parameters.Add(New NpgsqlParameter("PK", DbType.Int32)).Value = dsNendokoushin.Tables(0).Rows(tourokuIndex)("sisetsukanri_master_pk")
 
             Try
               Dim debugsql As String = da.UpdateCommand.CommandText
