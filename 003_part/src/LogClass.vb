@@ -151,7 +151,7 @@ Public Class LogClass
         '昇順に並び替え
         Array.Sort(FileNumber)
         '最小のファイル
-        If FileNumber.Length <> 1 Then
+        If FileNumber.Length <> 1 OrElse FileNumber(0) > 1 Then
             ' When the lowest number is above 1, empty files fill the numbers below it; with only
             ' 3 and 4 present, 1 and 2 are created.
             If FileNumber(0) <> 1 Then
