@@ -274,10 +274,11 @@ Public Class LogClass
             Try
                 ' Appends to the base file in LogEncoding. Only IOException is caught here, so
                 ' other failures reach the caller.
-                Dim csLog = New System.IO.StreamWriter(GetDebugLogName(), True, System.Text.Encoding.GetEncoding(LogEncoding))
+                Using csLog = New System.IO.StreamWriter(GetDebugLogName(), True, System.Text.Encoding.GetEncoding(LogEncoding))
 
-                csLog.Write(StrOutText & vbCrLf)
-                csLog.Close()
+                    csLog.Write(StrOutText & vbCrLf)
+                    csLog.Close()
+                End Using
             Catch ex As System.IO.IOException
                 MsgBox(ex.Message)
                 OutErrorLog(strUser_Id & " " & ex.Message)
