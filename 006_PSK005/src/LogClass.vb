@@ -224,9 +224,10 @@ Public Class LogClass 'ログ出力クラス
         Try '追加書き込み
             ' Opens in append mode with LogEncoding, which is shift_jis unless changed. Each
             ' line ends with CRLF.
-            Dim sw As New StreamWriter(GetDebugLogName(), True, System.Text.Encoding.GetEncoding(LogEncoding))
-            sw.Write(StrOutText + "" & ControlChars.CrLf)
-            sw.Close()
+            Using sw As New StreamWriter(GetDebugLogName(), True, System.Text.Encoding.GetEncoding(LogEncoding))
+                sw.Write(StrOutText + "" & ControlChars.CrLf)
+                sw.Close()
+            End Using
         Catch ex As IOException
             MsgBox(ex.Message)
         End Try
