@@ -64,13 +64,10 @@ Public Class LogClass
         Select Case _DebugLogType
             Case 0
             Case 1
-                ' When the folder is missing, this call only creates it, and writing starts with
-                ' the next call.
                 If Not Directory.Exists(_DebugLogName) Then
                     MkDir(_DebugLogName)
-                Else
-                    WriteDebugText(Format(Now, "yyyy/MM/dd HH:mm:ss ") & StrOutText)
                 End If
+                WriteDebugText(Format(Now, "yyyy/MM/dd HH:mm:ss ") & StrOutText)
             Case 2
                 Console.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss ") & StrOutText)
             Case 3
