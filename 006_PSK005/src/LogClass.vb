@@ -60,13 +60,10 @@ Public Class LogClass 'ログ出力クラス
         Select Case _DebugLogType
             Case 0 'なにもなし
             Case 1 'ログファイル出力
-                ' When the folder is missing, this call only creates it and the text is not
-                ' written. Writing starts with the next call.
                 If Directory.Exists(_DebugLogName) = False Then
                     MkDir(_DebugLogName)
-                Else
-                    WriteDebugText(Format(Now, "yyyy/MM/dd HH:mm:ss ") & StrOutText)
                 End If
+                WriteDebugText(Format(Now, "yyyy/MM/dd HH:mm:ss ") & StrOutText)
             Case 2 'コンソール出力
                 Console.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss ") & StrOutText)
             Case 3 'ウィンドウ出力
