@@ -147,6 +147,38 @@ Public Class CsvOutputTests
     End Sub
 
     <Fact>
+    Public Sub 今月送信済みの2か月を追加しても確認一覧に同じ行が重複しない()
+        '両施設に2024年4月と5月の請求明細を作り、施設2だけを今月送信済みにする（一覧では施設1の2行が先に並ぶ）
+        For Each strShisetsu As String In {SHISETSU1, SHISETSU2}
+            Seed(strShisetsu, 98761)
+            For Each strTable As String In {"T_SEIKYUM_J_M", "T_SEIKYUM_JS_CODE", "T_SEIKYUM_J_RIYOJ", "T_SEIKYUM_S_M", "T_SEIKYUM_SS_CODE", "T_SEIKYUM_KIHON"}
+                Sql("UPDATE " & strTable & " SET SHIKYUTAISYO_DATE = '202405' WHERE SHISETSU_NO = @S", strShisetsu)
+            Next
+            For Each strTable As String In {"M_JIDOUJOHO", "M_SHISETSUJOHO_DJ", "M_SHISETSUJOHO"}
+                Sql("DELETE FROM " & strTable & " WHERE SHISETSU_NO = @S", strShisetsu)
+            Next
+            Seed(strShisetsu, 98761)
+        Next
+        Sql("UPDATE T_SEIKYUM_S_M SET SEIKYU_DATE = CURRENT_DATE WHERE SHISETSU_NO = @S", SHISETSU2)
+        Sql("UPDATE T_SEIKYUM_J_M SET SEIKYU_DATE = CURRENT_DATE WHERE SHISETSU_NO = @S", SHISETSU2)
+        Dim frm As New Frm_CSV_Output
+        frm.Show()
+        frm.dtpKaishiYM.Value = New Date(2024, 4, 1)
+        frm.dtpSyuryoYM.Value = New Date(2024, 5, 1)
+        frm.btnKikanKensaku.PerformClick()
+        For Each row As DataGridViewRow In frm.dgvDataSentaku.Rows
+            row.Cells(0).Value = If(row.Cells(4).Value.ToString = SHISETSU2, 1, 0)
+        Next
+
+        frm.btnTsuika.PerformClick()
+
+        '施設2の4月・5月の施設と児童が1行ずつ
+        Dim lstRows As List(Of String) = frm.dgvDataKakunin.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(",", r.Cells(1).Value, r.Cells(3).Value, r.Cells(5).Value, r.Cells(8).Value)).ToList
+        Assert.True(4 = lstRows.Count, String.Join(" / ", lstRows.Concat(lstMessage)))
+        Assert.Equal(4, lstRows.Distinct.Count)
+    End Sub
+
+    <Fact>
     Public Sub 時間の利用実績と職員のある施設はレコード1から9とAとBを出す()
         Seed(SHISETSU1, 98761)
         Sql("UPDATE T_SEIKYUM_J_M SET SEIKYU_SBT = '02' WHERE SHISETSU_NO = @S", SHISETSU1)   'F（レコード6）は請求種別 01 以外
