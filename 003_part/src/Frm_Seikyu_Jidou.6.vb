@@ -356,7 +356,7 @@ Partial Public Class Frm_Seikyu_Jidou
                     End If
 
                 ElseIf ndrShisetsuData("EIYOUKANRI_KSN").ToString = "1" Then
-                    eiyoshihaichi_kbn = ndrShisetsuData("eiyoshihaichi_kbn")
+                    eiyoshihaichi_kbn = ndrShisetsuData("eiyoshihaichi_kbn").ToString
                 End If
                 ''************************************************************************************************
 
