@@ -398,7 +398,7 @@ Partial Public Class Frm_Print_ChinginKaizenKeikaku
                     End If
                 ElseIf ndrShisetsuData.Item("EIYOUKANRI_KSN").ToString = "1" Then
                     '栄養士配置基準適合　選択の場合は具体的に選択
-                    realValueStr = ndrShisetsuData.Item("eiyoshihaichi_kbn")
+                    realValueStr = ndrShisetsuData.Item("eiyoshihaichi_kbn").ToString
                 End If
                 ' Only codes 0 to 3 have labels, and anything else is written as none.
                 Select Case realValueStr
