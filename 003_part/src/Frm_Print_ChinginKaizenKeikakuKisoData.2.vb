@@ -341,7 +341,7 @@ Partial Public Class Frm_Print_ChinginKaizenKeikakuKisoData
                         End If
 
                     ElseIf ndrShisetsuData("EIYOUKANRI_KSN").ToString = "1" Then
-                        cijin = ndrShisetsuData("eiyoshihaichi_kbn")
+                        cijin = ndrShisetsuData("eiyoshihaichi_kbn").ToString
                     End If
 
 
