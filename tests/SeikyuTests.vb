@@ -171,6 +171,27 @@ Public Class SeikyuTests
         Assert.Equal(1, frm.dgvSeikyu.RowCount)
     End Sub
 
+    <Fact>
+    Public Sub 一括登録は栄養士配置区分の空いた栄養管理加算の施設でも請求明細を作成する()
+        Sql("UPDATE M_SHISETSUJOHO SET SHISETSU_TEKIYOU_START = '202404', RIYOTEIINN_1_3_HON = 20, EIYOUKANRI_KSN = '1', EIYOSHIHAICHI_KBN = NULL WHERE SHISETSU_NO = @S")
+        Sql("UPDATE M_SHISETSUJOHO_DJ SET SHISETSU_TEKIYOU_START = '202404' WHERE SHISETSU_NO = @S")
+        Sql("INSERT INTO M_CALENDAR (SHISETSU_NO, CALENDAR_YEAR, CALENDAR_MONTH, GOU_KBN, BUNEN_KBN) VALUES (@S, '2024', '4', '2', '1')")
+        Dim frm = OpenSeikyu()
+        dicDialog(GetType(Frm_Dialog_Progress)) = AddressOf CloseWhenDone
+        dicDialog(GetType(Frm_Dialog_Inyou)) = Sub(dlg)
+                                                   Dim inyou = DirectCast(dlg, Frm_Dialog_Inyou)
+                                                   inyou.dtpInyouSaki.Value = New Date(2024, 4, 1)
+                                                   Try
+                                                       inyou.btnExec.PerformClick()
+                                                   Catch ex As InvalidCastException
+                                                       '止まったダイアログは閉じ、作成されなかったことを下で確かめる
+                                                       inyou.Close()
+                                                   End Try
+                                               End Sub
+        frm.btnInyou.PerformClick()
+        Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND NINTEISHO_NO = '" & JIDOU & "' AND HAN_NO = 0 AND SEIKYU_SBT = '01'"))
+    End Sub
+
     ''' <summary>処理中ダイアログはＯＫが押せるようになったら閉じる</summary>
     Private Sub CloseWhenDone(ByVal dlg As Form)
         Dim progress = DirectCast(dlg, Frm_Dialog_Progress)
