@@ -365,12 +365,12 @@ Partial Public Class Frm_Jidou_Master_Main
                     End If
 
                     ' Kanji names are split at the first full-width space and kana names at a
-                    ' half-width space. If that space is missing, IndexOf returns -1, Substring
+                    ' half-width space. If the full-width space is missing, IndexOf returns -1, Substring
                     ' throws, and every field after this one stays unfilled after the error
                     ' message.
                     txtJidouShi.Text = CStr(dRead("JIDOU_NAME").Substring(0, dRead("JIDOU_NAME").IndexOf("　")))
                     txtJidouMei.Text = CStr(dRead("JIDOU_NAME").Substring(dRead("JIDOU_NAME").IndexOf("　") + 1))
-                    txtJidouShi_Kana.Text = CStr(dRead("JIDOU_KANA_NAME").Substring(0, dRead("JIDOU_KANA_NAME").IndexOf(" ")))
+                    txtJidouShi_Kana.Text = CStr(dRead("JIDOU_KANA_NAME").Substring(0, Math.Max(0, dRead("JIDOU_KANA_NAME").ToString.IndexOf(" "))))
                     txtJidouMei_Kana.Text = CStr(dRead("JIDOU_KANA_NAME").Substring(dRead("JIDOU_KANA_NAME").IndexOf(" ") + 1))
                     If dRead("JIDOU_HOGOSHANAME").ToString <> "" Then
                         txtHogoshaShi.Text = CStr(dRead("JIDOU_HOGOSHANAME").Substring(0, dRead("JIDOU_HOGOSHANAME").IndexOf("　")))
@@ -380,7 +380,7 @@ Partial Public Class Frm_Jidou_Master_Main
                         txtHogoshaMei.Text = ""
                     End If
                     If dRead("JIDOU_HOGOSHA_KANA_NAME").ToString <> "" Then
-                        txtHogoshaShi_Kana.Text = CStr(dRead("JIDOU_HOGOSHA_KANA_NAME").Substring(0, dRead("JIDOU_HOGOSHA_KANA_NAME").IndexOf(" ")))
+                        txtHogoshaShi_Kana.Text = CStr(dRead("JIDOU_HOGOSHA_KANA_NAME").Substring(0, Math.Max(0, dRead("JIDOU_HOGOSHA_KANA_NAME").ToString.IndexOf(" "))))
                         txtHogoshaMei_Kana.Text = CStr(dRead("JIDOU_HOGOSHA_KANA_NAME").Substring(dRead("JIDOU_HOGOSHA_KANA_NAME").IndexOf(" ") + 1))
                     Else
                         txtHogoshaShi_Kana.Text = ""
