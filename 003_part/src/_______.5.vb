@@ -370,7 +370,7 @@ Partial Module マスタ職員情報
             & vbCrLf & "                                      and '" & 対象年月 & "01' >= ""開始年月日"" and ""終了年月日"" >= '" & 対象年月 & "01' " _
             & vbCrLf & "                                      and trim(""システムコード"") = F1.yobi_22),'0') = '12') " _
             & vbCrLf & "        and  " & 施設が判断する日数条件_0 _
-            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット & ",F1.yobi_19" _
+            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "     )  "
         ' Bonus version of AN1. It uses the bonus staff filter and weight but the monthly
         ' classification 雇用区分_給与為_非常勤等.
@@ -387,7 +387,7 @@ Partial Module マスタ職員情報
             & vbCrLf & "                                      and '" & 対象年月 & "01' >= ""開始年月日"" and ""終了年月日"" >= '" & 対象年月 & "01' " _
             & vbCrLf & "                                      and trim(""システムコード"") = F1.yobi_22),'0') = '12') " _
             & vbCrLf & "        and  " & 施設が判断する日数条件_0 _
-            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット & ",F1.yobi_19" _
+            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "     )  "
         BN2_数 = vbCrLf & " ( " _
             & vbCrLf & "     select  " & 配置状況_キー項目 & "," & 配置状況_日数日割計算_常勤_条件満たす_M & " 賞人月数                                                                  " _
@@ -402,7 +402,7 @@ Partial Module マスタ職員情報
             & vbCrLf & "                                      and '" & 対象年月 & "01' >= ""開始年月日"" and ""終了年月日"" >= '" & 対象年月 & "01' " _
             & vbCrLf & "                                      and trim(""システムコード"") = F1.yobi_22),'0') = '12') " _
             & vbCrLf & "        and  " & 施設が判断する日数条件_0 _
-            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット & ",F1.yobi_19" _
+            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "     )  "
         ' Non-full-time counterpart of A1, summing yobi_19 for rejected staff. The yobi_22 code
         ' must not be '12', so rows counted in CN1 are not counted here. A missing code row
