@@ -341,6 +341,26 @@ Public Class JidouMasterTests
     End Sub
 
     <Fact>
+    Public Sub 年度更新は児童マスタPKが大きくても4月より後の履歴がある児童の履歴を分ける()
+        SeedJidou(JIDOU, "202404", "202505", #4/1/2024#)
+        SeedJidou(JIDOU, "202506", Nothing, #4/1/2024#)
+        '長く使われたデータベースの児童マスタPK（16ビットに入らない値）
+        Sql("UPDATE M_JIDOUJOHO SET SISETSUJIDOU_MASTER_PK = SISETSUJIDOU_MASTER_PK + 2000000000 WHERE SHISETSU_NO = @S")
+        Dim frm = OpenMaster()
+        dicDialog(NameOf(Frm_Dialog_NendoKoushin)) = Sub(dlg)
+                                                          Dim nendo = DirectCast(dlg, Frm_Dialog_NendoKoushin)
+                                                          nendo.dtpTaishouNendo.Value = #4/1/2025#
+                                                          nendo.btnKakunin.PerformClick()
+                                                      End Sub
+        dicDialog(NameOf(Frm_NendoKoushin_Confirm)) = Sub(dlg) DirectCast(dlg, Frm_NendoKoushin_Confirm).Button2.PerformClick()
+        dicDialog(NameOf(Frm_Dialog_Progress)) = AddressOf CloseWhenDone
+        frm.btnNendoKoushin.Enabled = True    '3月15日～5月31日に押せる
+        frm.btnNendoKoushin.PerformClick()
+
+        Assert.Equal({"202404,202503,", "202504,202505,", "202506,,"}, Rireki(JIDOU))
+    End Sub
+
+    <Fact>
     Public Sub 施設検索で選んだ施設の児童が一覧に出る()
         Sql("INSERT INTO M_SHISETSUJOHO (SHISETSU_NO, SHISETSU_NAME, SHISETSU_SBT, SHISETSU_TYPE, SHISETSU_TEKIYOU_START) VALUES (@S || '1', 'テスト第二保育園', '02', '01', '201504')")
         Sql("INSERT INTO M_JIDOUJOHO (SHISETSU_NO, JIDOU_TEKIYOU_START, JIDOU_NAME, JIDOU_KANA_NAME, JIDOU_SEINEN_DATE, NINTEISHO_NO, NYUSHO_DATE) VALUES (@S || '1', '202404', 'テスト　二郎', 'ﾃｽﾄ ｼﾞﾛｳ', '2021-06-01', @P0, '2024-04-01')", JIDOU2)
