@@ -224,7 +224,8 @@ Partial Public Class Frm_Seikyu_Jidou
 
                             '-----　その他額からの総和が999,999,999以下になることを検証 2011/2/28　START -----
                             'その他額からの総和が999,999,999以下にならない場合は支払の入力が行われない
-                            If CInt(txtKouteiKakakuSouGaku1.Text) - CInt(txtHutanGaku.Text) + CInt(txtJoseiSouGaku1.Text) + CInt(txtSonotaSouGaku1.Text) > 999999999 Then
+                            If CInt(txtKouteiKakakuSouGaku1.Text) - CInt(txtHutanGaku.Text) + CInt(txtJoseiSouGaku1.Text) + CInt(txtSonotaSouGaku1.Text) > 999999999 _
+                                OrElse CInt(txtKouteiKakakuSouGaku1.Text) - CInt(txtHutanGaku.Text) + CInt(txtJoseiSouGaku1.Text) + CInt(txtSonotaSouGaku1.Text) < -99999999 Then
 
                                 ' The sum of the 工程 total minus 負担額 plus the 助成 and その他 totals
                                 ' must not exceed 999,999,999. Example: 999,000,000 - 0 + 500,000
