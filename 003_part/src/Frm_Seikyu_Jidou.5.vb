@@ -181,7 +181,7 @@ Partial Public Class Frm_Seikyu_Jidou
         '※※※※※※※※※※※※※※※※※※※※※※※※※※※※※※※※※※※
 
         '合計(請求金額)
-        If CLng(txtSeikyuGaku.Text) > 999999999 Then
+        If CLng(txtSeikyuGaku.Text) > 999999999 OrElse CLng(txtSeikyuGaku.Text) < -99999999 Then
             MessageBox.Show("合計(請求金額)の入力可能金額は-99,999,999円～999,999,999円です。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
