@@ -407,7 +407,7 @@ Partial Public Class Frm_Seikyu_Jidou
 
                 objSqlBuilder.Append(YearOld & ",")                                                 ' 31.YEAR_OLD
                 If dtmTaishou < "2025/04/01" Then
-                    Select Case Me.txtNenrei_Inf.Text.Substring(Me.txtNenrei_Inf.Text.Length - 3).Trim
+                    Select Case CInt(Me.txtNenrei_Inf.Text.Substring(Me.txtNenrei_Inf.Text.Length - 3).Trim)
                         Case 0
                             objSqlBuilder.Append("'04',")
                         Case 1, 2
