@@ -195,6 +195,24 @@ Public Class SeikyuJidouTests
     End Sub
 
     <Fact>
+    Public Sub 短時間の時刻がない曜日に利用時刻を入れても落ちない()
+        SeedJidou()
+        Sql("UPDATE T_SEIKYUM_J_M SET SEIKYU_SBT = '02' WHERE SHISETSU_NO = @S")
+        '土曜の短時間（児童の保育必要量の時間帯）が未設定の施設
+        Sql("UPDATE M_SHISETSUJOHO SET SHORTTIME_23_SUT_START_HON = NULL, SHORTTIME_23_SUT_END_HON = NULL WHERE SHISETSU_NO = @S")
+        Dim frm = NewJidou("請求（児童明細）情報修正")
+        frm.lblSeikyuSbt.Text = "追加"
+        frm.lblSeikyuSbt.Tag = "02"
+        frm.Show()
+        frm.tabJidou.SelectedTab = frm.tapRiyouZisseki
+        '2024/4/6 は土曜
+        TypeCell(frm.dgvRiyouZisseki, 6, 5, "0800")
+        TypeCell(frm.dgvRiyouZisseki, 7, 5, "1700")
+        Assert.Equal("08:00", frm.dgvRiyouZisseki(6, 5).Value)
+        Assert.Equal("17:00", frm.dgvRiyouZisseki(7, 5).Value)
+    End Sub
+
+    <Fact>
     Public Sub 利用実績一括で時刻が不正なら閉じずに残る()
         Dim dlg As New Frm_Dialog_Encho_Input
         dicDialog(GetType(Frm_Dialog_Encho_Input)) = Sub(f)
@@ -251,6 +269,24 @@ Public Class SeikyuJidouTests
         Assert.Equal(84000, CInt(Sql("SELECT SEIKYUGOUKEIGAKU_JIDOU FROM T_SEIKYUM_J_M WHERE SHISETSU_NO = @S AND NINTEISHO_NO = @J")))
         Assert.Equal(1, Count("T_SEIKYUM_J_RIYOJ", " AND NINTEISHO_NO = '" & JIDOU & "'"))
         Assert.Equal(2, intFormCnt)
+    End Sub
+
+    <Fact>
+    Public Sub 令和7年4月からの登録で年齢区分が学年から決まる()
+        SeedJidou()
+        For Each strTable As String In {"T_SEIKYUM_J_M", "T_SEIKYUM_JS_CODE"}
+            Sql("UPDATE " & strTable & " SET SHIKYUTAISYO_DATE = '202504' WHERE SHISETSU_NO = @S")
+        Next
+        Dim frm = NewJidou("請求（児童明細）情報参照")
+        frm.txtTaishouYM1.Text = "2025年4月"
+        frm.txtTaishouYM2.Text = "2025年4月"
+        frm.txtTaishouYM3.Text = "2025年4月"
+        frm.txtTaishouYM4.Text = "2025年4月"
+        frm.Show()
+        frm.pAutoMode = 1
+        frm.btnBaseExec_Click(Nothing, Nothing)
+        '学年 03（3歳児）の年齢区分は 02
+        Assert.Equal("02", Sql("SELECT NENREI_KBN FROM T_SEIKYUM_J_M WHERE SHISETSU_NO = @S AND SHIKYUTAISYO_DATE = '202504' AND NINTEISHO_NO = @J"))
     End Sub
 
     <Fact>

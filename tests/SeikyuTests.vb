@@ -226,6 +226,21 @@ Public Class SeikyuTests
     End Sub
 
     <Fact>
+    Public Sub DB保存ができなければ請求日のある月を削除しない()
+        SeedJidou(0, New Date(2024, 5, 10))
+        SeedShisetsu(0)
+        Sql("UPDATE T_SEIKYUM_S_M SET SEIKYU_DATE = '20240510' WHERE SHISETSU_NO = @S")
+        '施設名の「/」で DB保存のZIPのパスが無いフォルダを指し、ZIPができない
+        Sql("UPDATE M_SHISETSUJOHO SET SHISETSU_NAME = 'テスト/保育園' WHERE SHISETSU_NO = @S")
+        ShisetsuInf("WHERE SHISETSU_NO = '" & SHISETSU & "'")
+        Dim frm = OpenSeikyu()
+        frm.btnSakujo.PerformClick()
+        Assert.Contains("エラー", lstCaption)
+        Assert.Equal(1, Count("T_SEIKYUM_J_M"))
+        Assert.Equal(1, Count("T_SEIKYUM_S_M"))
+    End Sub
+
+    <Fact>
     Public Sub 再申請中の月の0版を削除すると最大版の再申請が戻る()
         SeedJidou(1, Nothing, "1")
         SeedShisetsu(1, "1")
@@ -308,6 +323,14 @@ Public Class SeikyuTests
         Assert.Equal(0, Count("T_SEIKYUM_J_M", " AND NINTEISHO_NO = '" & JIDOU & "'") + Count("T_SEIKYUM_J_RIYOJ", " AND NINTEISHO_NO = '" & JIDOU & "'") + Count("T_SEIKYUM_JS_CODE", " AND NINTEISHO_NO = '" & JIDOU & "'"))
         Assert.Equal(1, Count("T_SEIKYUM_J_M"))
         Assert.Equal(1, main.dgvJidou.RowCount)
+    End Sub
+
+    <Fact>
+    Public Sub 児童の明細がない版では児童の修正_参照_削除を押せない()
+        SeedShisetsu(0)
+        Dim main = OpenMain(0)
+        Assert.Equal(0, main.dgvJidou.RowCount)
+        Assert.False(main.btnJidouSyusei.Enabled Or main.btnJidouSansho.Enabled Or main.btnSakujoJidou.Enabled)
     End Sub
 
     <Fact>
