@@ -80,16 +80,17 @@ Partial Public Class Frm_Seikyu_Jidou
                     .sTaishouYM = txtTaishouYM2.Text
                     .sShisetsu_No = CStr(ndrShisetsuData("SHISETSU_NO"))
                     .sJidouKey = lblJidouMasterPk.Text.Trim
+                    Dim dialogOk As Boolean = False
                     If frmDialog2.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
                         frmDialog2.setEnchoTimeInfo_1G(enchoTimeInfo_1G)
+                        dialogOk = True
                     End If
                     ' A form shown with ShowDialog is not disposed when it closes, so it is
                     ' disposed here once its result has been copied.
                     frmDialog2.Dispose()
 
-                    ' selectFlg is read from the stored info even after Cancel, so times kept from
-                    ' an earlier OK are written to the grid again.
-                    If enchoTimeInfo_1G.selectFlg = True Then
+                    ' On Cancel the grid is left as it is.
+                    If dialogOk AndAlso enchoTimeInfo_1G.selectFlg = True Then
                         setRiyouJissekiList_1G()
                     End If
                 End With
@@ -104,12 +105,14 @@ Partial Public Class Frm_Seikyu_Jidou
                     .sShisetsu_No = CStr(ndrShisetsuData("SHISETSU_NO"))
                     .sJidouKey = lblJidouMasterPk.Text.Trim
 
+                    Dim dialogOk As Boolean = False
                     If frmDialog1.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
                         frmDialog1.setEnchoTimeInfo(enchoTimeInfo)
+                        dialogOk = True
                     End If
                     frmDialog1.Dispose()
 
-                    If enchoTimeInfo.selectFlg = True Then
+                    If dialogOk AndAlso enchoTimeInfo.selectFlg = True Then
                         setRiyouJissekiList()
                     End If
                 End With
