@@ -375,6 +375,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
                     ' amount comes out and the old amount goes back in.
                     txtJoseiSouGaku1.Text = KinGakuChk(CInt(txtJoseiSouGaku1.Text) - CInt(strKingaku))
                     txtJoseiSouGaku1.Text = KinGakuChk(CInt(txtJoseiSouGaku1.Text) + CInt(strOldKingaku))
+                    dgvJosei(4, e.RowIndex).Value = KinGakuChk(CLng(strOldKingaku))
                     Exit Sub
                 ElseIf CInt(txtSeikyuGaku.Text) > 999999999 Then
                     '合計（請求金額）
@@ -383,6 +384,9 @@ Partial Public Class Frm_Seikyu_Shisetsu
                                     MessageBoxButtons.OK, MessageBoxIcon.Information)
                     e.Cancel = True
                     DirectCast(dgvJosei.EditingControl, TextBox).SelectAll()
+                    txtJoseiSouGaku1.Text = KinGakuChk(CLng(txtJoseiSouGaku1.Text) - CLng(strKingaku))
+                    txtJoseiSouGaku1.Text = KinGakuChk(CLng(txtJoseiSouGaku1.Text) + CLng(strOldKingaku))
+                    dgvJosei(4, e.RowIndex).Value = KinGakuChk(CLng(strOldKingaku))
                     Exit Sub
                 End If
 
