@@ -357,7 +357,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
                                     .Append("DISABLED_FLG = '1',")
                                     .Append("UPDATE_TIME = '" & Ndrtoday.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                                     .Append("UPDATE_USER_ID = '" & strUser_Id & "',")
-                                    .Append("UPDATE_USER_NAME = '" & strUser_Name & "',")
+                                    .Append("UPDATE_USER_NAME = " & ToSqlText(strUser_Name) & ",")
                                     .Append("VERSION = '" & strMasterVer & "',")
                                     .Append("S_VERSION = '" & strSeikyuVer & "' ")
                                     .Append("WHERE SHISETSU_NO = '" & ndrShisetsuData("SHISETSU_NO").ToString & "' AND ")
@@ -430,9 +430,9 @@ Partial Public Class Frm_Seikyu_Shisetsu
             .Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "',")
             .Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "',")
             .Append("'" & strUser_Id & "',")
-            .Append("'" & strUser_Name & "',")
+            .Append(ToSqlText(strUser_Name) & ",")
             .Append("'" & strUser_Id & "',")
-            .Append("'" & strUser_Name & "',")
+            .Append(ToSqlText(strUser_Name) & ",")
             .Append("'" & strMasterVer & "',")
             .Append("'" & strSeikyuVer & "',")
             .Append("NULL,")
@@ -489,9 +489,9 @@ Partial Public Class Frm_Seikyu_Shisetsu
             .Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "',")    '登録タイムスタンプ
             .Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "',")    '更新タイムスタンプ
             .Append("'" & strUser_Id & "',")
-            .Append("'" & strUser_Name & "',")
+            .Append(ToSqlText(strUser_Name) & ",")
             .Append("'" & strUser_Id & "',")
-            .Append("'" & strUser_Name & "',")
+            .Append(ToSqlText(strUser_Name) & ",")
             .Append("'" & strMasterVer & "',")                              'マスタ版数
             .Append("'" & strSeikyuVer & "',")                              '請求版数
             .Append(ToSqlText(dgvSonota.Item(6, intCnt).Value) & ",")       '加減区分
