@@ -188,9 +188,9 @@ Partial Module Module1
         strSQL.Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "',") '処理年月日
         strSQL.Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "',") '明細作成年月日
         strSQL.Append("'" & strUser_Id & "',") '明細作成者ID
-        strSQL.Append("'" & strUser_Name & "',") '明細作成者名
+        strSQL.Append("'" & strUser_Name.Replace("'", "''") & "',") '明細作成者名
         strSQL.Append("'" & strUser_Id & "',") '明細最終更新者ID 'MOD_S　2023/11/10
-        strSQL.Append("'" & strUser_Name & "',") '明細最終更新者名　'MOD_S　2023/11/10
+        strSQL.Append("'" & strUser_Name.Replace("'", "''") & "',") '明細最終更新者名　'MOD_S　2023/11/10
         strSQL.Append("'" & strMasterVer & "',") 'MASTER_VER
         strSQL.Append("'" & strSeikyuVer & "',") '請求コードVER
         strSQL.Append("NULL,") '本算定Ｎｏ７　R5.12.26
