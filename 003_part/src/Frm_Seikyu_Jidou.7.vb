@@ -59,9 +59,9 @@ Partial Public Class Frm_Seikyu_Jidou
         strInsert.Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "',")        '作成日時
         strInsert.Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "',")        '更新日時
         strInsert.Append("'" & strUser_Id & "',")                                       '作成ユーザーID
-        strInsert.Append("'" & strUser_Name & "',")                                     '作成ユーザー名
+        strInsert.Append("'" & SqlText(strUser_Name) & "',")                                     '作成ユーザー名
         strInsert.Append("'" & strUser_Id & "',")                                       '更新ユーザーID
-        strInsert.Append("'" & strUser_Name & "',")                                     '更新ユーザー名
+        strInsert.Append("'" & SqlText(strUser_Name) & "',")                                     '更新ユーザー名
         strInsert.Append("'" & strMasterVer & "',")                                   'マスタバージョン
         strInsert.Append("'" & strSeikyuVer & "',")                                   '請求ソフトバージョン
         strInsert.Append("NULL,")                                                       '総提供時間
@@ -117,9 +117,9 @@ Partial Public Class Frm_Seikyu_Jidou
         strInsert.Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "',")        '作成日時
         strInsert.Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "',")        '更新日時
         strInsert.Append("'" & strUser_Id & "',")                                       '作成ユーザーID
-        strInsert.Append("'" & strUser_Name & "',")                                     '作成ユーザー名
+        strInsert.Append("'" & SqlText(strUser_Name) & "',")                                     '作成ユーザー名
         strInsert.Append("'" & strUser_Id & "',")                                       '更新ユーザーID
-        strInsert.Append("'" & strUser_Name & "',")                                     '更新ユーザー名
+        strInsert.Append("'" & SqlText(strUser_Name) & "',")                                     '更新ユーザー名
         strInsert.Append("'" & strMasterVer & "',")                                   'マスタバージョン
         strInsert.Append("'" & strSeikyuVer & "',")                                   '請求ソフトバージョン
         strInsert.Append("NULL,")                                                       '総提供時間
@@ -175,9 +175,9 @@ Partial Public Class Frm_Seikyu_Jidou
         strInsert.Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "',")        '作成日時
         strInsert.Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "',")        '更新日時
         strInsert.Append("'" & strUser_Id & "',")                                       '作成ユーザーID
-        strInsert.Append("'" & strUser_Name & "',")                                     '作成ユーザー名
+        strInsert.Append("'" & SqlText(strUser_Name) & "',")                                     '作成ユーザー名
         strInsert.Append("'" & strUser_Id & "',")                                       '更新ユーザーID
-        strInsert.Append("'" & strUser_Name & "',")                                     '更新ユーザー名
+        strInsert.Append("'" & SqlText(strUser_Name) & "',")                                     '更新ユーザー名
         strInsert.Append("'" & strMasterVer & "',")                                   'マスタバージョン
         strInsert.Append("'" & strSeikyuVer & "',")                                   '請求ソフトバージョン
         strInsert.Append("'" & SqlText(dgvSonota(6, intCnt).Value) & "',")              '事由
@@ -284,9 +284,9 @@ Partial Public Class Frm_Seikyu_Jidou
         strInsert.Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "',")                                           '作成日時
         strInsert.Append("'" & dtDate.ToString("yyyy-MM-dd HH:mm:ss") & "',")                                           '更新日時
         strInsert.Append("'" & strUser_Id & "',")                                                                       '作成ユーザーID
-        strInsert.Append("'" & strUser_Name & "',")                                                                     '作成ユーザー名
+        strInsert.Append("'" & SqlText(strUser_Name) & "',")                                                                     '作成ユーザー名
         strInsert.Append("'" & strUser_Id & "',")                                                                       '更新ユーザーID
-        strInsert.Append("'" & strUser_Name & "',")                                                                     '更新ユーザー名
+        strInsert.Append("'" & SqlText(strUser_Name) & "',")                                                                     '更新ユーザー名
         strInsert.Append("'" & strMasterVer & "',")                                                                   'マスタバージョン
         strInsert.Append("'" & strSeikyuVer & "',")                                                                   '請求ソフトバージョン
         strInsert.Append("'" & pWkFlg_Hyoujun_Yu.ToString & "',")                                                       '保育所の場合　夕の加算パターン
