@@ -568,6 +568,7 @@ Partial Public Class Frm_Seikyu_Jidou
         End If
 
         '★★T_SEIKYUM_JS_CODE
+        blnMeisaiInsErr = False
         If Me.dgvKouteiKakaku.RowCount > 0 Then
             For i = 0 To Me.dgvKouteiKakaku.RowCount - 1
                 If Me.dgvKouteiKakaku.Item(2, i).Value = "0" And Me.dgvKouteiKakaku.Item(3, i).Value = "0" Then
@@ -596,6 +597,9 @@ Partial Public Class Frm_Seikyu_Jidou
 
         If Me.dgvRiyouZisseki.RowCount > 0 Then
             Call Riyou_Jidou_Insert(dtmNow)
+        End If
+        If blnMeisaiInsErr Then
+            Exit Sub
         End If
 
         LogClass.OutDebugLog(strUser_Id & " 【請求明細（児童）登録】　", "")

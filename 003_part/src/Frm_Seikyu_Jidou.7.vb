@@ -23,6 +23,8 @@ Partial Public Class Frm_Seikyu_Jidou
 #End Region
 
 #Region "内部処理"
+    Private blnMeisaiInsErr As Boolean
+
     '===============================
     '処理名:工程別価格情報インサート処理
     '機能　:
@@ -77,7 +79,7 @@ Partial Public Class Frm_Seikyu_Jidou
 
         strInsert.Append(")")
 
-        Call Data_Koushin(strInsert.ToString)
+        If Data_Koushin(strInsert.ToString) = False Then blnMeisaiInsErr = True
 
     End Sub
 
@@ -135,7 +137,7 @@ Partial Public Class Frm_Seikyu_Jidou
 
         strInsert.Append(")")
 
-        Call Data_Koushin(strInsert.ToString)
+        If Data_Koushin(strInsert.ToString) = False Then blnMeisaiInsErr = True
 
     End Sub
 
@@ -193,7 +195,7 @@ Partial Public Class Frm_Seikyu_Jidou
 
         strInsert.Append(")")
 
-        Call Data_Koushin(strInsert.ToString)
+        If Data_Koushin(strInsert.ToString) = False Then blnMeisaiInsErr = True
 
 
     End Sub
@@ -302,7 +304,7 @@ Partial Public Class Frm_Seikyu_Jidou
 
         strInsert.Append(")")
 
-        Call Data_Koushin(strInsert.ToString)
+        If Data_Koushin(strInsert.ToString) = False Then blnMeisaiInsErr = True
     End Sub
 
     '===============================
