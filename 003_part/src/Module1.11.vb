@@ -383,6 +383,7 @@ Partial Module Module1
         If bunenKbn = "1" AndAlso bunenUmu = "1" Then
             '本園の場合
             chkTaenTorokujokyo2_HON(shisetsuNo, taishouDate, ds)
+            If ds.Tables.Count = 0 Then returnSb.AppendLine("施設情報の取得に失敗したため、チェックできませんでした。")
             'データが存在する場合
             If ds.Tables.Count > 0 AndAlso ds.Tables(0) IsNot Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then
                 '分園がない場合はエラー
@@ -398,6 +399,7 @@ Partial Module Module1
         ElseIf bunenKbn = "2" AndAlso bunenUmu = "0" Then
             '分園の場合
             chkTaenTorokujokyo3_BUN(shisetsuNo, taishouDate, ds)
+            If ds.Tables.Count = 0 Then returnSb.AppendLine("施設情報の取得に失敗したため、チェックできませんでした。")
             'データが存在する場合
             If ds.Tables.Count > 0 AndAlso ds.Tables(0) IsNot Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then
                 '本園がない場合はエラー
