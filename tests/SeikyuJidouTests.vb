@@ -379,6 +379,20 @@ Public Class SeikyuJidouTests
         Assert.Equal(2000, CInt(Sql("SELECT KINGAKU FROM T_SEIKYUM_SS_CODE WHERE SHISETSU_NO = @S AND SEIKYUCD LIKE '899%'")))
     End Sub
 
+    <Fact>
+    Public Sub 施設の単価の入力で小数の数量が掛けられる()
+        SeedShisetsu()
+        Sql("INSERT INTO T_SEIKYUM_SS_CODE (SEIKYUMEISAI_SISETUCD_PK, SHISETSU_NO, SHIKYUTAISYO_DATE, HAN_NO, RIREKI_NO, KYUHUSYUBETU, SEIKYUCD, TANKA, SURYOU, KINGAKU, SHIKYUJISSEKI, SAGAKU) " &
+            "VALUES (NEXTVAL('t_seikyum_ss_code_seikyumeisai_sisetucd_pk_seq'), @S, @YM, 0, 1, '08', '8710100', 1000, 0.5, 500, 0, 500)")
+        Dim frm = NewShisetsu("請求（施設明細）情報参照", "2024年4月")
+        frm.Show()
+        Assert.Equal("8710100", frm.dgvJosei(0, 1).Value)
+        '修正中と同じく単価のセルを入力できるようにし、単価を変える
+        frm.dgvJosei(2, 1).ReadOnly = False
+        TypeCell(frm.dgvJosei, 2, 1, "2000")
+        Assert.Equal("1,000", frm.dgvJosei(4, 1).Value)
+    End Sub
+
     ''' <summary>物価高騰の調整額を入力する</summary>
     Private Sub AnswerChoseigaku(ByVal lngKyushoku1 As Long, ByVal lngKyushoku23 As Long, ByVal lngKonetsu As Long)
         dicDialog(GetType(Frm_Dialog_Choseigaku_Shi_Input)) = Sub(dlg)
@@ -419,6 +433,22 @@ Public Class SeikyuJidouTests
         Assert.Equal(2, frm.dgvSonota.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
         Assert.Equal("800", frm.dgvSonota(3, 0).Value)
         Assert.Equal("0", frm.dgvSonota(3, 1).Value)
+    End Sub
+
+    <Fact>
+    Public Sub 物価高騰の入力をキャンセルすると行は変わらない()
+        Dim frm = NewShisetsu("請求（施設明細）情報修正", "2022年10月")
+        frm.Show()
+        frm.tabShisetsu.SelectedTab = frm.tapSonota
+        frm.dgvSonota.Rows.Clear()
+        AnswerChoseigaku(1000, 2000, 500)
+        frm.btnHosei_Josei_Keisan.PerformClick()
+        TypeCell(frm.dgvSonota, 3, 1, "800")
+        strAnswer = "OK"
+        dicDialog(GetType(Frm_Dialog_Choseigaku_Shi_Input)) = Sub(dlg) DirectCast(dlg, Frm_Dialog_Choseigaku_Shi_Input).btnBaseCancel.PerformClick()
+        frm.btnHosei_Josei_Keisan.PerformClick()
+        Assert.Equal("800", frm.dgvSonota(3, 1).Value)
+        Assert.Equal("3,800", frm.txtSonotaSouGaku1.Text)
     End Sub
 
 End Class

@@ -203,6 +203,19 @@ Public Class SeikyuTests
     End Sub
 
     <Fact>
+    Public Sub 一括登録の市主任保育士専任加算チェックは分園１か所だけの設定を通す()
+        '本園（市主任なし）と分園１つ（このテスト用施設、市主任あり）。他の分園はない
+        Sql("INSERT INTO M_SHISETSUJOHO (SHISETSU_NO, SHISETSU_NAME, SHISETSU_SBT, SHISETSU_TYPE, SHISETSU_TEKIYOU_START, BUNEN_KBN, BUNEN_UMU) VALUES (@S || '1', 'テスト本園', '01', '01', '202204', '1', '1')")
+        Sql("INSERT INTO M_SHISETSUJOHO_DJ (SHISETSU_NO, SHISETSU_TEKIYOU_START, UKEIRE_SHUNIN_HOIKUSHI_KSN) VALUES (@S || '1', '202204', '0')")
+        Sql("UPDATE M_SHISETSUJOHO SET BUNEN_KBN = '2', BUNEN_UMU = '0', SHISETSU_NO_HON = @S || '1' WHERE SHISETSU_NO = @S")
+        Sql("UPDATE M_SHISETSUJOHO_DJ SET UKEIRE_SHUNIN_HOIKUSHI_KSN = '1' WHERE SHISETSU_NO = @S")
+        Assert.Equal("", chkTaenShiShuninHoikushiSenninKasan1("2", "0", SHISETSU, New Date(2024, 4, 1)))
+        '自園の市主任が未設定（NULL）でも止まらない
+        Sql("UPDATE M_SHISETSUJOHO_DJ SET UKEIRE_SHUNIN_HOIKUSHI_KSN = NULL WHERE SHISETSU_NO = @S")
+        Assert.Equal("", chkTaenShiShuninHoikushiSenninKasan1("2", "0", SHISETSU, New Date(2024, 4, 1)))
+    End Sub
+
+    <Fact>
     Public Sub 詳細で選択した月の請求情報が修正で開く()
         SeedJidou(0)
         Dim frm = OpenSeikyu()
