@@ -104,14 +104,14 @@ Module 端数計算
 
             Select Case p_str端数処理方法
                 Case "1" '４捨５入
-                    l_端数短縮化元 = Decimal.ToInt64(dec計算短縮化元 + Decimal.Parse(0.5))
+                    l_端数短縮化元 = Decimal.ToInt64(Math.Round(dec計算短縮化元, MidpointRounding.AwayFromZero))
                 Case "2" '切り捨て
                     l_端数短縮化元 = Decimal.ToInt64(dec計算短縮化元)
                 Case "3" '切り上げ
                     If Decimal.ToInt64(dec計算短縮化元) = dec計算短縮化元 Then
                         l_端数短縮化元 = Decimal.ToInt64(dec計算短縮化元)
                     Else
-                        l_端数短縮化元 = Decimal.ToInt64(dec計算短縮化元) + 1
+                        l_端数短縮化元 = Decimal.ToInt64(dec計算短縮化元) + Math.Sign(dec計算短縮化元)
                     End If
                 Case Else
             End Select
