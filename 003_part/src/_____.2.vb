@@ -179,9 +179,9 @@ Partial Module メイン処理
         If drJidouH.Item("TAISHO_DATE").ToString.Trim = "" Then
             '退所日がない場合フラグ変化なし
         Else
-            ' Only the month number is compared, not the year. Exit on the last day of the month
+            ' Year and month are compared. Exit on the last day of the month
             ' counts as a full month and sets nothing.
-            If iKijunDT.Month = CDate(drJidouH.Item("TAISHO_DATE").ToString.Trim).Month Then
+            If Format(iKijunDT, "yyyyMM") = Format(CDate(drJidouH.Item("TAISHO_DATE").ToString.Trim), "yyyyMM") Then
                 '請求対象月の場合のみ判定する
                 Dim iMonthlastDay As Date = DateAdd(DateInterval.Day, -1, DateAdd(DateInterval.Month, 1, iKijunDT))  '請求対象月の月末日を求める
                 If CDate(drJidouH.Item("TAISHO_DATE").ToString.Trim).Day <> iMonthlastDay.Day Then  '退所日は月末じゃない場合日割りフラグを1にする
