@@ -256,7 +256,7 @@ Public Class SK001
                     strSQL.Append("     LEFT JOIN ")
                     strSQL.Append("             (SELECT" & vbTab & "* ")
                     strSQL.Append("             FROM" & vbTab & """FNコード"" MS ")
-                    strSQL.Append("             WHERE" & vbTab & "@TAISYO_DATE BETWEEN MS.""開始年月日"" AND MS.""終了年月日"" ")
+                    strSQL.Append("             WHERE" & vbTab & "@TAISYO_DATE BETWEEN COALESCE(MS.""開始年月日"",'10000101') AND COALESCE(MS.""終了年月日"",'99981231') ")
                     strSQL.Append("             AND MS.""コード種別ID"" = '020417' ")
                     strSQL.Append("             )C ")
                     strSQL.Append("     ON" & vbTab & "C.""システムコード"" = SUBSTR(B.SEIKYUCD,1,3) ")
