@@ -34,7 +34,7 @@ Public Class SK005_1
             strRowCount = DS.Tables(0).Rows.Count         'データ保持行数を取得する
 
             strDATATYPE = 0
-            If DS.Tables(0).Rows(strRowCount - 2).Item(2).ToString = "1" Then
+            If strRowCount >= 2 AndAlso DS.Tables(0).Rows(strRowCount - 2).Item(2).ToString = "1" Then
                 strDATATYPE = 1
             End If
 
