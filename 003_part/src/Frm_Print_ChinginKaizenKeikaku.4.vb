@@ -298,11 +298,11 @@ Partial Public Class Frm_Print_ChinginKaizenKeikaku
 
             For i As Integer = 0 To 11
 
-                Call getNenreibetsuShojitsuJidosu(targetDate.Year.ToString() & targetDate.Month.ToString("00"), dsParam)
-
                 If マスタ事業所情報.IsExistRireki(ndrShisetsuData("SHISETSU_NO"), targetDate.Year.ToString() & targetDate.Month.ToString("00")) < 1 Then
                     Exit For
                 End If
+
+                Call getNenreibetsuShojitsuJidosu(targetDate.Year.ToString() & targetDate.Month.ToString("00"), dsParam)
 
                 jissiTsukisu += 1
 
