@@ -618,7 +618,7 @@ Partial Public Class Frm_Print_ChinginKaizenKeikaku
 
                 excelSheet.Cells(12, 11).Value = If(chk_shogu2 = False, "0", ((DSet("020407", dsNew2024.Tables("M_SHISETSUJOHO").Rows(0).Item("KASANRITSU").ToString.Trim, False, 3).Trim)))
                 excelSheet.Cells(13, 11).Value = If(chk_shogu2 = False, "なし", If(Val(dsNew2024.Tables("M_SHISETSUJOHO").Rows(0).Item("SHOGU2_KSN_NINZU_A").ToString) > 0, "あり", "なし"))
-                excelSheet.Cells(14, 11).Value = If(chk_shogu2 = False, "なし", If(dsNew2024.Tables("M_SHISETSUJOHO").Rows(0).Item("SHOGU3_KSN").ToString > 0, "あり", "なし"))
+                excelSheet.Cells(14, 11).Value = If(chk_shogu2 = False, "なし", If(Val(dsNew2024.Tables("M_SHISETSUJOHO").Rows(0).Item("SHOGU3_KSN").ToString) > 0, "あり", "なし"))
             End If
 
             excelSheet_roster = excelSheets(SheetName_roster)
