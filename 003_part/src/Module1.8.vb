@@ -150,6 +150,7 @@ Partial Module Module1
     Friend Sub CallReleaseComObject(ByRef obj As Object, Optional ByVal flgQuit As Boolean = False)
         If Not obj Is Nothing Then
             If flgQuit Then
+                obj.DisplayAlerts = False
                 obj.Quit()
             End If
             ReleaseComObject(obj)
