@@ -565,7 +565,7 @@ Public Class Frm_Print_ChinginKaizenRinjiTokurei
             If Not xlsSheets Is Nothing Then ReleaseComObject(xlsSheets) : xlsSheets = Nothing
             If Not xlsBook Is Nothing Then ReleaseComObject(xlsBook) : xlsBook = Nothing
             If Not xlsBooks Is Nothing Then ReleaseComObject(xlsBooks) : xlsBooks = Nothing
-            If Not xlsApp Is Nothing Then xlsApp.Quit() : ReleaseComObject(xlsApp) : xlsApp = Nothing
+            If Not xlsApp Is Nothing Then xlsApp.DisplayAlerts = False : xlsApp.Quit() : ReleaseComObject(xlsApp) : xlsApp = Nothing
 
             ' テンポラリファイルの削除
             Try
