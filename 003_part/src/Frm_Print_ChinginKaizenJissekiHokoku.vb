@@ -645,6 +645,7 @@ Public Class Frm_Print_ChinginKaizenJissekiHokoku
                             txtShisetsuNm.Text & "_" & DateTime.Now.ToString("yyyyMMdd_HHmmss") & ".xlsx"
             'ファイル選択フィルター
             sfd.Filter = "Excelファイル|*.xlsx|すべてのファイル|*.*"
+            sfd.RestoreDirectory = True
             'ファイル上書きありメッセージ表示
             sfd.CreatePrompt = False
             sfd.OverwritePrompt = True
@@ -1085,6 +1086,7 @@ Public Class Frm_Print_ChinginKaizenJissekiHokoku
         dlg.Title = taishoFile & "Excelを選択してください。"
         'フィルタを設定する
         dlg.Filter = "Excel ファイル|*.xlsx;*.xls;*.xlsm|すべてのファイル|*.*"
+        dlg.RestoreDirectory = True
         'ダイアログを表示する
         If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
             'OKボタンがクリックされたとき、選択されたファイル名を返す
