@@ -355,6 +355,7 @@ Partial Public Class Frm_Print_ChinginKaizenKeikaku
         ddlg.InitialDirectory = CHINGIN_KEIKAKU_FOLDER
         ddlg.Title = "賃金改善計画書Excelを選択してください。選択されたファイルの「基礎データ貼付シート」に、請求ソフトのデータが設定されたファイルが新しく作成されます。"
         ddlg.Filter = "Excel ファイル|*.xlsx;*.xls;*.xlsm"
+        ddlg.RestoreDirectory = True
 
         If ddlg.ShowDialog() = DialogResult.OK Then
             intResult = ddlg.FileName
