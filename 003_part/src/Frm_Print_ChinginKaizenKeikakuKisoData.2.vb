@@ -843,6 +843,7 @@ Partial Public Class Frm_Print_ChinginKaizenKeikakuKisoData
                            Me.dtpTaisyouYMD.Value.Year & Me.dtpTaisyouYMD.Value.Month.ToString("00") & Me.dtpTaisyouYMD.Value.Day.ToString("00") & "_" & _
                            strNamae & ".xlsx"
             sfd.Filter = "Excelファイル|*.xlsx"
+            sfd.RestoreDirectory = True
             sfd.CreatePrompt = False
             sfd.OverwritePrompt = True
             ' On cancel the workbook is closed without SaveAs. The temporary copy is then deleted
