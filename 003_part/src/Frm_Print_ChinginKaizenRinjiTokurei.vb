@@ -522,6 +522,7 @@ Public Class Frm_Print_ChinginKaizenRinjiTokurei
             sfd.FileName = "職員臨時特例実績報告書_" & txtShisetsuNm.Text & "_" & Now.ToString("yyyyMMdd_HHmmss") & ".xlsx"
             'ファイルの種類を選択する
             sfd.Filter = "Excelファイル|*.xlsx"
+            sfd.RestoreDirectory = True
             '存在しないファイル名が指定された時、確認メッセージを表示しない
             sfd.CreatePrompt = False
             '既に存在するファイル名が指定された時、警告メッセージを表示する
@@ -886,6 +887,7 @@ Public Class Frm_Print_ChinginKaizenRinjiTokurei
 
         'ダイアログを表示する
         ofd.Filter = "Excel ファイル|*.xlsx;*.xls;*.xlsm"
+        ofd.RestoreDirectory = True
         If ofd.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ファイル名 = ofd.FileName
 
