@@ -170,6 +170,7 @@ Public Class Frm_Print_HeikinKinzokunensuu
             sfd.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
             sfd.FileName = txtShisetsuCd.Text & "_" & dtKijun.ToString("yyyyMMdd") & "_平均勤続年数計算書.xlsx"
             sfd.Filter = "Excelファイル|*.xlsx"
+            sfd.RestoreDirectory = True
             sfd.CreatePrompt = False
             sfd.OverwritePrompt = True
             If sfd.ShowDialog() = DialogResult.OK Then
