@@ -229,6 +229,7 @@ Partial Public Class Frm_Print_KoyouJyoukyou
             sfd.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
             sfd.FileName = strShisetsuNo & "_" & Now.ToString("yyyyMMdd") & "_雇用状況報告書.xlsx"
             sfd.Filter = "Excelファイル|*.xlsx"
+            sfd.RestoreDirectory = True
             sfd.CreatePrompt = False
             sfd.OverwritePrompt = True
             flgCanceled = True
