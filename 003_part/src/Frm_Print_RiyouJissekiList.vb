@@ -163,6 +163,7 @@ Public Class Frm_Print_RiyouJissekiList
             fdlg.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
             fdlg.FileName = Me.txtShisetsuCd.Text & "_" & Me.dtpTaishouYM.Value.ToString("yyyyMM") & "_児童利用実績一覧.xlsx"
             fdlg.Filter = "Excelファイル|*.xlsx"
+            fdlg.RestoreDirectory = True
             fdlg.CreatePrompt = False
             fdlg.OverwritePrompt = True
             If fdlg.ShowDialog() = DialogResult.OK Then
