@@ -735,6 +735,7 @@ Public Class Frm_Print_SeikyuUchiwake
                 ' _請求金額内訳.xlsx, for example <番号>_yyyyMM_請求金額内訳.xlsx.
                 fdlg.FileName = Me.txtShisetsuCd.Text & "_" & Me.dtpTaishouYM.Value.Year.ToString & Me.dtpTaishouYM.Value.Month.ToString("00") & "_請求金額内訳.xlsx"            'ファイル名
                 fdlg.Filter = "Excelファイル|*.xlsx"
+                fdlg.RestoreDirectory = True
                 fdlg.CreatePrompt = False
                 ' The overwrite question is asked here once; Excel's own prompt is suppressed
                 ' around SaveAs.
