@@ -1158,6 +1158,7 @@ Public Class Frm_Print_Seikyu_Jidou
                 saveDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
                 saveDialog1.FileName = strShisetsuCd & "_" & strTaishouYM & "_" & "給付額通知書.xlsx"
                 saveDialog1.Filter = "Excelファイル|*.xlsx"
+                saveDialog1.RestoreDirectory = True
                 saveDialog1.CreatePrompt = False
                 saveDialog1.OverwritePrompt = True
 
