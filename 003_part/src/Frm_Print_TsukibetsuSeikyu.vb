@@ -255,6 +255,7 @@ Public Class Frm_Print_TsukibetsuSeikyu
 
             ' [ファイルの種類]に表示されるフィルタ（選択項目）を設定する
             g.Filter = "CSVファイル|*.csv"
+            g.RestoreDirectory = True
 
             ' ファイルが存在しない場合のメッセージを設定する
             g.CreatePrompt = False
