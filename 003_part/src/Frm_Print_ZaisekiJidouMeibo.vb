@@ -875,6 +875,7 @@ Public Class Frm_Print_ZaisekiJidouMeibo
                 ' The suggested file name is 在籍児, then the facility name, then yyyyMM.
                 .FileName = "在籍児" & ndrShisetsuData("SHISETSU_NAME").ToString & Mid(strTaishoYM, 1, 4) & Mid(strTaishoYM, 6, 2) & ".csv"
                 .Filter = "CSVファイル|*.csv"
+                .RestoreDirectory = True
                 .CreatePrompt = False
                 .OverwritePrompt = True
                 If .ShowDialog = DialogResult.OK Then
