@@ -676,6 +676,7 @@ Partial Public Class Frm_Print_ChinginKaizenKeikaku
             render.InitialDirectory = CHINGIN_KEIKAKU_FOLDER
             render.FileName = dtpTaisyouYMD.Value.Year & "年度_賃金改善計画書_" & txtShisetsuNm.Text & "_" & Now.ToString("yyyyMMdd_HHmmss") & ".xlsx"
             render.Filter = "Excelファイル|*.xlsx"
+            render.RestoreDirectory = True
             render.CreatePrompt = False
             ' The dialog asks before overwriting, so Excel's own prompt is suppressed during
             ' SaveAs.
