@@ -738,6 +738,7 @@ Public Class Frm_Print_ChinginKaizenJissekiHokoku
         intFormCnt = intFormCnt + 1
         aryFormNm(intFormCnt) = "施設・事業所検索"
         frmSubForm.ShowDialog(Me)
+        frmSubForm.Dispose()
 
         txtShisetsuCd.Text = ndrShisetsuData.Item("SHISETSU_NO")
         txtShisetsuNm.Text = ndrShisetsuData.Item("SHISETSU_NAME")
