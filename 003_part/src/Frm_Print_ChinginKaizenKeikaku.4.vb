@@ -26,6 +26,7 @@ Partial Public Class Frm_Print_ChinginKaizenKeikaku
         aryFormNm(intFormCnt) = "施設・事業所検索"
 
         objForm.ShowDialog(Me)
+        objForm.Dispose()
         '. 施設情報を抽出する
         txtShisetsuCd.Text = ndrShisetsuData("SHISETSU_NO")
         txtShisetsuNm.Text = ndrShisetsuData("SHISETSU_NAME")
