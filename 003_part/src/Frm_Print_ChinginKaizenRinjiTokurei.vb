@@ -603,6 +603,7 @@ Public Class Frm_Print_ChinginKaizenRinjiTokurei
         aryFormNm(intFormCnt) = "施設・事業所検索"
 
         frm.ShowDialog(Me)
+        frm.Dispose()
 
         '施設・事業所情報
         txtShisetsuCd.Text = ndrShisetsuData("SHISETSU_NO")
