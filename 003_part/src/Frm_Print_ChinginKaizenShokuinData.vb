@@ -424,6 +424,7 @@ J1:
         intFormCnt = intFormCnt + 1
         aryFormNm(intFormCnt) = "施設・事業所検索"
         frmSerch.ShowDialog(Me)
+        frmSerch.Dispose()
 
         '施設・事業所情報再セット
         '施設
