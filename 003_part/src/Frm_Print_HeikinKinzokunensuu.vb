@@ -41,6 +41,7 @@ Public Class Frm_Print_HeikinKinzokunensuu
         intFormCnt = intFormCnt + 1
         aryFormNm(intFormCnt) = "施設・事業所検索"
         frmSerch.ShowDialog(Me)
+        frmSerch.Dispose()
 
         '施設・事業所情報再セット
         Me.txtShisetsuCd.Text = ndrShisetsuData("SHISETSU_NO")
