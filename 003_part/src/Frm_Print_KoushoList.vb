@@ -51,6 +51,7 @@ Public Class Frm_Print_KoushoList
         ' The fields are re-read from ndrShisetsuData after the dialog closes, whichever way it
         ' was closed.
         Frm.ShowDialog(Me)
+        Frm.Dispose()
 
         '施設・事業所情報
         Me.txtShisetsuCd.Text = ndrShisetsuData.Item("SHISETSU_NO")
