@@ -151,6 +151,7 @@ Public Class Frm_Print_KoyouJyoukyou
         aryFormNm(intFormCnt) = "施設・事業所検索"
 
         Call FrmSerchShisetsu.ShowDialog(Me)
+        FrmSerchShisetsu.Dispose()
 
         '施設・事業所情報 
         txtShisetsuCd.Text = ndrShisetsuData.Item("SHISETSU_NO")
