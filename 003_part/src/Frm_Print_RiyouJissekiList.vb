@@ -51,6 +51,7 @@ Public Class Frm_Print_RiyouJissekiList
         intFormCnt = intFormCnt + 1
         aryFormNm(intFormCnt) = "施設・事業所検索"
         frmShisetuSearch.ShowDialog(CType(Me, IWin32Window))
+        frmShisetuSearch.Dispose()
 
         Me.txtShisetsuCd.Text = ndrShisetsuData.Item("SHISETSU_NO")
         Me.txtShisetsuNm.Text = ndrShisetsuData.Item("SHISETSU_NAME")
