@@ -69,6 +69,7 @@ Public Class Frm_Print_SeikyuUchiwake
         ' The dialog result is not checked; the fields below are always reread from
         ' ndrShisetsuData after the dialog closes.
         frmShisetuSearch.ShowDialog(CType(Me, IWin32Window))                    '施設・事業所情報検索フォーム(子)表示
+        frmShisetuSearch.Dispose()
 
         '施設番号
         Me.txtShisetsuCd.Text = ndrShisetsuData.Item("SHISETSU_NO")
