@@ -309,6 +309,7 @@ Public Class Frm_Print_Seikyu_Jidou
             Me.btnZenSentaku.Text = "全選択"
 
         End If
+        frm_Shisetsu.Dispose()
 
     End Sub
 
