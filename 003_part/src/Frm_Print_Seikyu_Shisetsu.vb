@@ -158,6 +158,7 @@ Public Class Frm_Print_Seikyu_Shisetsu
             Me.btnZenSentaku.Text = "全選択"
 
         End If
+        frm_Shisetsu.Dispose()
 
     End Sub
 
