@@ -95,6 +95,7 @@ Public Class Frm_Print_TsukibetsuSeikyu
 
         'フォームを表示する
         f.ShowDialog(Me)
+        f.Dispose()
 
         '選択された施設を反映する
         Me.txtShisetsuCd.Text = ndrShisetsuData.Item("SHISETSU_NO")
