@@ -193,6 +193,7 @@ Public Class Frm_Print_ZaisekiJidouMeibo
         intFormCnt += 1
         aryFormNm(intFormCnt) = strFormName
         nextform.ShowDialog(Me)
+        nextform.Dispose()
 
         'ヘッダーに表示されるデータ
         txtShisetsuCd.Text = ndrShisetsuData("SHISETSU_NO")
