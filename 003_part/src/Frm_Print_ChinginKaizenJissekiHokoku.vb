@@ -501,10 +501,10 @@ Public Class Frm_Print_ChinginKaizenJissekiHokoku
 
             '○処遇改善加算対象(制度開始前)
             '　対象分(新たに開設した園のみ)
-            selectWorksheetExcel_Cells.Cells(13, 11).Value = If(kisoNyo_Purv = False, "なし", If(CDbl(nyoBiMaster.Tables("M_SHISETSUJOHO").Rows(0)("SHOGU2_KSN_NINZU_A").ToString) > 0, "あり", "なし"))
+            selectWorksheetExcel_Cells.Cells(13, 11).Value = If(kisoNyo_Purv = False, "なし", If(Val(nyoBiMaster.Tables("M_SHISETSUJOHO").Rows(0)("SHOGU2_KSN_NINZU_A").ToString) > 0, "あり", "なし"))
 
             '　対象分(上以外)
-            selectWorksheetExcel_Cells.Cells(14, 11).Value = If(kisoNyo_Purv = False, "なし", If(CDbl(nyoBiMaster.Tables("M_SHISETSUJOHO").Rows(0)("SHOGU3_KSN").ToString) > 0, "あり", "なし"))
+            selectWorksheetExcel_Cells.Cells(14, 11).Value = If(kisoNyo_Purv = False, "なし", If(Val(nyoBiMaster.Tables("M_SHISETSUJOHO").Rows(0)("SHOGU3_KSN").ToString) > 0, "あり", "なし"))
 
             '賃金改善用基礎データファイルを開く
             kisoWorkbookExcel = doewsExcel.Open(kisoDataFile)
