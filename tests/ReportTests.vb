@@ -164,6 +164,22 @@ Public Class ReportTests
         Assert.Equal("", y("SHORTKAISHOTIME_SUT_END"))
     End Sub
 
+    ''' <summary>終了年月日の無い（空の）コードの請求行も明細に載る</summary>
+    <Fact>
+    Public Sub SK002_CodeWithoutEndDateKeepsItsLine()
+        PutRows()
+        Exec("INSERT INTO ""FNコード"" (""コード種別ID"",""システムコード"",""コード名称"",""コード略語1"",""コード略語2"",""開始年月日"",""終了年月日"",""順序"") VALUES " &
+             "('020417','T96','テスト加算','テ加算','テスト加算','20000101',NULL,1)",
+             "INSERT INTO T_SEIKYUM_SS_CODE (SHISETSU_NO,SHIKYUTAISYO_DATE,HAN_NO,SEIKYUCD,KINGAKU) VALUES ('" & SHISETSU_HOIKU & "','202405',1,'T96001',3000)")
+        Dim f As New P_SK002.SK002
+        WithArgs({"P_SK002.exe", SHISETSU_HOIKU, "202405", "01", "1", CONN, "141305"}, Sub() f.Show())
+        Dim r As DataRow = f.SK002_DS.Tables(0).Rows(0)
+        f.Close()
+        Assert.Equal("T96001", r("J_SEIKYUCD_3"))
+        Assert.Equal("テスト加算", r("J_CODE_V_NAME_3"))
+        Assert.Equal("3000", r("J_KINGAKU_3"))
+    End Sub
+
     '------------------------------------------------------------------------------------------
     ' P_SK001 請求明細書(児童)
     '------------------------------------------------------------------------------------------
