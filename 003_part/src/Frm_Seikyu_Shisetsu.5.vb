@@ -314,7 +314,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
                 ' The limit covers the subsidy total plus the other total. When it is exceeded,
                 ' the new amount is taken back out and strOldKingaku is added back. This restores
                 ' the total that was shown before the edit.
-                If CLng(txtJoseiSouGaku1.Text) + CLng(txtSonotaSouGaku1.Text) > 999999999 Then
+                If CLng(txtJoseiSouGaku1.Text) + CLng(txtSonotaSouGaku1.Text) > 999999999 OrElse CLng(txtJoseiSouGaku1.Text) + CLng(txtSonotaSouGaku1.Text) < -99999999 Then
                     '合計(算定金額)
 
                     MessageBox.Show("助成総額の入力可能金額は-99,999,999円～999,999,999円です。", "エラー",
@@ -325,7 +325,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
                     txtJoseiSouGaku1.Text = KinGakuChk(CLng(txtJoseiSouGaku1.Text) + CLng(strOldKingaku))
                     dgvJosei(4, e.RowIndex).Value = KinGakuChk(CLng(strOldKingaku))
                     Exit Sub
-                ElseIf CInt(txtSeikyuGaku.Text) > 999999999 Then
+                ElseIf CInt(txtSeikyuGaku.Text) > 999999999 OrElse CInt(txtSeikyuGaku.Text) < -99999999 Then
                     '合計（請求金額）
 
                     MessageBox.Show("合計(請求金額)の入力可能金額は-99,999,999円～999,999,999円です。", "エラー",
@@ -364,7 +364,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
                 Kasan_set1(1, strTanka, dgvJosei(3, e.RowIndex).Value, strKingaku, "", "", "")
                 txtJoseiSouGaku1.Text = KinGakuChk(CInt(txtJoseiSouGaku1.Text) + CInt(dgvJosei(4, e.RowIndex).Value))
 
-                If CLng(txtJoseiSouGaku1.Text) + CLng(txtSonotaSouGaku1.Text) > 999999999 Then
+                If CLng(txtJoseiSouGaku1.Text) + CLng(txtSonotaSouGaku1.Text) > 999999999 OrElse CLng(txtJoseiSouGaku1.Text) + CLng(txtSonotaSouGaku1.Text) < -99999999 Then
                     '合計(算定金額)
 
                     MessageBox.Show("助成総額の入力可能金額は-99,999,999円～999,999,999円です。", "エラー",
@@ -377,7 +377,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
                     txtJoseiSouGaku1.Text = KinGakuChk(CInt(txtJoseiSouGaku1.Text) + CInt(strOldKingaku))
                     dgvJosei(4, e.RowIndex).Value = KinGakuChk(CLng(strOldKingaku))
                     Exit Sub
-                ElseIf CInt(txtSeikyuGaku.Text) > 999999999 Then
+                ElseIf CInt(txtSeikyuGaku.Text) > 999999999 OrElse CInt(txtSeikyuGaku.Text) < -99999999 Then
                     '合計（請求金額）
 
                     MessageBox.Show("合計(請求金額)の入力可能金額は-99,999,999円～999,999,999円です。", "エラー",
@@ -450,7 +450,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
                 ' is added here.
                 txtJoseiSouGaku1.Text = KinGakuChk(CInt(txtJoseiSouGaku1.Text) + CInt(strKingaku))
 
-                If CLng(txtJoseiSouGaku1.Text) + CLng(txtSonotaSouGaku1.Text) > 999999999 Then
+                If CLng(txtJoseiSouGaku1.Text) + CLng(txtSonotaSouGaku1.Text) > 999999999 OrElse CLng(txtJoseiSouGaku1.Text) + CLng(txtSonotaSouGaku1.Text) < -99999999 Then
                     '合計(算定金額)
 
                     MessageBox.Show("助成総額の入力可能金額は-99,999,999円～999,999,999円です。", "エラー",
@@ -468,7 +468,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
             ' Column 8 is the amount minus column 7. For example, 50,000 − 30,000 = 20,000.
             dgvJosei(8, e.RowIndex).Value = KinGakuChk(CInt(strKingaku) - CInt(dgvJosei(7, e.RowIndex).Value))
             ' This limit adds txtSonotaSouGaku2, where the earlier checks used txtSonotaSouGaku1.
-            If CInt(txtJoseiSouGaku1.Text) + CInt(txtSonotaSouGaku2.Text) > 999999999 Then
+            If CInt(txtJoseiSouGaku1.Text) + CInt(txtSonotaSouGaku2.Text) > 999999999 OrElse CInt(txtJoseiSouGaku1.Text) + CInt(txtSonotaSouGaku2.Text) < -99999999 Then
                 '合計(算定金額)
 
                 MessageBox.Show("合計(算定金額)の入力可能金額は-99,999,999円～999,999,999円です。", "エラー",

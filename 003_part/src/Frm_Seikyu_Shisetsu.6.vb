@@ -151,7 +151,7 @@ Partial Public Class Frm_Seikyu_Shisetsu
         '【金額エラー】請求額が999,999,999を超えていれば処理を中断する
         ' DBのtypeがintegerなのでオーバーフロー防止に最大桁数を超過してないかチェックする。
         '合計金額が999,999,999以下
-        If CLng(txtSeikyuGaku.Text) > 999999999 Then
+        If CLng(txtSeikyuGaku.Text) > 999999999 OrElse CLng(txtSeikyuGaku.Text) < -99999999 Then
             MessageBox.Show("合計(請求金額)の入力可能金額は-99,999,999円～999,999,999円です。", _
                                 "エラー", _
                                 MessageBoxButtons.OK, MessageBoxIcon.Information)
