@@ -18,6 +18,9 @@ if [ -z "$DISPLAY" ]; then
   for i in $(seq 50); do [ -e /tmp/.X11-unix/X$n ] && break; sleep 0.1; done
 fi
 # Mono 6.8 のネイティブ部分がまれにヒープを壊してテストホストが落ちる（malloc(): ... detected）ため、失敗した時は
-# DB を作り直して一度だけ実行し直す（テストの本当の失敗は二度目も失敗する）
+# DB を作り直して二度まで実行し直す（テストの本当の失敗は毎回失敗する）
 run_tests() { timeout ${SEIKYU_TEST_TIMEOUT:-10m} dotnet test tests/Tests.vbproj --no-build -nologo "$@"; }
-run_tests "$@" || { echo "test.sh: テストが失敗したので DB を作り直して実行し直す"; scripts/db.sh reset; run_tests "$@"; }
+run_tests "$@" || for attempt in 2 3; do
+  echo "test.sh: テストが失敗したので DB を作り直して実行し直す"; scripts/db.sh reset
+  run_tests "$@" && break; [ $attempt = 3 ] && exit 1
+done
