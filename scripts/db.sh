@@ -1,7 +1,7 @@
 #!/bin/bash
 # 開発・実行用データベース（PostgreSQL, localhost:5434, SEIKYU_SOLNERA）の作成・起動・読込
 #   初回はクラスタを作成（ロール postgres / solnera_kosodate、ループバックは trust 認証）し、
-#   データベースが空なら 003_part/db/schema.sql と seed.sql を読み込む（ファイルがあれば）。
+#   データベースが空なら 請求ソフト/db/schema.sql と seed.sql を読み込む（ファイルがあれば）。
 # 使い方: scripts/db.sh [start|reset|stop]   reset = データベースを作り直して読み込み直す
 set -e
 ROOT=$(cd "$(dirname "$0")/.." && pwd)
@@ -15,7 +15,7 @@ else
   PGDATA=${SEIKYU_PGDATA:-$HOME/.seikyu-pgdata}
   as_pg() { "$@"; }
 fi
-SQLDIR=$ROOT/003_part/db
+SQLDIR=$ROOT/請求ソフト/db
 psql_as() { local user=$1; shift; psql -X -q -v ON_ERROR_STOP=1 -h localhost -p $PORT -U "$user" "$@"; }
 
 if [ "$1" = stop ]; then

@@ -24,10 +24,10 @@ Public Class ExcelTests
         Directory.CreateDirectory(Path.Combine(root, "請求ソフト"))
         Directory.CreateDirectory(Path.Combine(root, "EXCEL"))
         Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until Directory.Exists(Path.Combine(dir.FullName, "003_part", "EXCEL"))
+        Do Until Directory.Exists(Path.Combine(dir.FullName, "請求ソフト", "EXCEL"))
             dir = dir.Parent
         Loop
-        For Each f As String In Directory.GetFiles(Path.Combine(dir.FullName, "003_part", "EXCEL"))
+        For Each f As String In Directory.GetFiles(Path.Combine(dir.FullName, "請求ソフト", "EXCEL"))
             File.Copy(f, Path.Combine(root, "EXCEL", Path.GetFileName(f)), True)
         Next
         '保存先のフォルダを開く EXPLORER.EXE（スタンドイン）は作業フォルダから起動される

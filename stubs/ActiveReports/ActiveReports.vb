@@ -1,5 +1,5 @@
 ' GrapeCity.ActiveReports の代替（スタブ）。
-' 本物は帳票を描画する外部製品のため、ここでは 001_PSK006 のデザイナーコード（SectionReport1.Designer.vb）が
+' 本物は帳票を描画する外部製品のため、ここでは P_SK006 のデザイナーコード（SectionReport1.Designer.vb）が
 ' 呼ぶメンバーだけを、値を保持するだけの簡易な型として持つ。描画・印刷は行わない。
 Imports System.Collections.ObjectModel
 

@@ -24,7 +24,7 @@ INSERT INTO fn_seed (kind, code, name, abbr1, abbr2, bunrui1) VALUES
 -- 020401 公立区分 (M_SHISETSUJOHO.KOURITSU_KBN)
 ('020401', '1', '公立', '公立', '公', NULL),
 ('020401', '2', '私立', '私立', '私', NULL),
--- 020405 施設・事業所種別 (001_PSK006 Module1.vb cSHISETSU_SBT_*)
+-- 020405 施設・事業所種別 (P_SK006 Module1.vb cSHISETSU_SBT_*)
 ('020405', '01', '保育所', '保育所', '保育所', NULL),
 ('020405', '02', '幼稚園', '幼稚園', '幼稚園', NULL),
 ('020405', '03', '認定こども園（幼保連携型）', '幼保連携型', '幼保連携', NULL),
