@@ -243,7 +243,7 @@ Partial Module Module1
     End Function
 
 
-    'ISSUE8で追加　加算用関数
+    '加算用関数
     ' <summary>
     ' 処遇加算Ⅲイ～ニの算定に必要な実施日数を取得する
     ' </summary>
@@ -300,7 +300,6 @@ Partial Module Module1
         Catch ex As Exception
             MessageBox.Show("エラーが発生しました。" & vbCrLf & ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "")
-            '11/22②Issue21(コードレビュ)
             Return 0
         Finally
             cmd.Dispose()
@@ -482,7 +481,7 @@ Partial Module Module1
                     iNinzu(0) = dr("休憩（給与）").ToString()
                     iNinzu(1) = dr("年休（給与）").ToString()
                     iNinzu(2) = dr("調理（給与）").ToString()
-                    i = i + 1 '11/20追加Issue25
+                    i = i + 1
                 End While
 
             End If
@@ -689,7 +688,6 @@ Partial Module Module1
         End If
 
     End Function
-    'ISSUE#44 計算サンプル取得追加
     '**********************************************************************
     '*　処理名：　実費用取得
     '*
