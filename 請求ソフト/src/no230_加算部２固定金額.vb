@@ -371,13 +371,7 @@ Module no230_加算部２固定金額
         If "2".Equals(hasuu) Then
             sanjyougaki = p_eoFNB公定施設情報.get初日児童数計
         ElseIf "3".Equals(hasuu) Then
-            ' As in the other functions, a 予備０７ of "3" counts 2号 plus 3号 even for pricing type
-            ' "03" here.
-            If p_eoFNB公定施設情報.get公定価格算定種別 = "03" Then
-                sanjyougaki = p_eoFNB公定施設情報.get初日２号認定児童数 + p_eoFNB公定施設情報.get初日３号認定児童数
-            Else
-                sanjyougaki = p_eoFNB公定施設情報.get初日２号認定児童数 + p_eoFNB公定施設情報.get初日３号認定児童数
-            End If
+            sanjyougaki = p_eoFNB公定施設情報.get初日２号認定児童数 + p_eoFNB公定施設情報.get初日３号認定児童数
         Else
             If p_eoFNB公定施設情報.get公定価格算定種別 = "03" Then
                 sanjyougaki = p_eoFNB公定施設情報.get初日１号認定児童数
