@@ -353,14 +353,13 @@ Partial Public Class Frm_Seikyu_Jidou
                 sTime_Hourei = sCoreETime
 
                 If sTime_FutureStr.Trim <> "" Then
-                    ' Whenever an actual time is present, the standard time must also be non-empty
-                    ' digits. CInt is not guarded here.
-                    If CInt(sTime_FutureStr) < CInt(sStdTime_S) Then
+                    ' Val reads a blank standard time as 0.
+                    If CInt(sTime_FutureStr) < CInt(Val(sStdTime_S)) Then
                         iCntAsa_Y = 1
                     End If
                 End If
                 If sTime_HoureiEndStr.Trim <> "" Then
-                    If CInt(sTime_HoureiEndStr) > CInt(sStdTime_E) Then
+                    If CInt(sTime_HoureiEndStr) > CInt(Val(sStdTime_E)) Then
                         iCntAsa_K = 1
                     End If
                 End If
