@@ -109,7 +109,7 @@ Partial Public Class Frm_CSV_Output
                             End If
                             updSQL.Append("UPDATE_TIME = '" & DateNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                             updSQL.Append("UPDATE_USER_ID = '" & strUser_Id & "',")
-                            updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name & "'")
+                            updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name.Replace("'", "''") & "'")
                             updSQL.Append("WHERE SHISETSU_NO = '" & MyLists(int_list_Contn)(0).Substring(0, 13) & "' AND ")
                             updSQL.Append("SHIKYUTAISYO_DATE = '" & MyLists(int_list_Contn)(0).Substring(13, 6) & "' AND ")
                             updSQL.Append("HAN_NO = " & strBui1(2, int_list_Cnti) & " AND ")
@@ -131,7 +131,7 @@ Partial Public Class Frm_CSV_Output
                             End If
                             updSQL.Append("UPDATE_TIME = '" & DateNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                             updSQL.Append("UPDATE_USER_ID = '" & strUser_Id & "',")
-                            updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name & "'")
+                            updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name.Replace("'", "''") & "'")
                             updSQL.Append("WHERE SHISETSU_NO = '" & MyLists(int_list_Contn)(0).Substring(0, 13) & "' AND ")
                             updSQL.Append("SHIKYUTAISYO_DATE = '" & MyLists(int_list_Contn)(0).Substring(13, 6) & "' AND ")
                             updSQL.Append("HAN_NO = " & strBui1(2, int_list_Cnti) & " AND ")
@@ -153,7 +153,7 @@ Partial Public Class Frm_CSV_Output
                             End If
                             updSQL.Append("UPDATE_TIME = '" & DateNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                             updSQL.Append("UPDATE_USER_ID = '" & strUser_Id & "',")
-                            updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name & "'")
+                            updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name.Replace("'", "''") & "'")
                             updSQL.Append("WHERE SHISETSU_NO = '" & MyLists(int_list_Contn)(0).Substring(0, 13) & "' AND ")
                             updSQL.Append("SHIKYUTAISYO_DATE = '" & MyLists(int_list_Contn)(0).Substring(13, 6) & "' AND ")
                             updSQL.Append("HAN_NO = " & strBui1(2, int_list_Cnti) & " AND ")
@@ -174,7 +174,7 @@ Partial Public Class Frm_CSV_Output
                             End If
                             updSQL.Append("UPDATE_TIME = '" & DateNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                             updSQL.Append("UPDATE_USER_ID = '" & strUser_Id & "',")
-                            updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name & "'")
+                            updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name.Replace("'", "''") & "'")
                             updSQL.Append("WHERE SHISETSU_NO = '" & MyLists(int_list_Contn)(0).Substring(0, 13) & "' AND ")
                             updSQL.Append("SHIKYUTAISYO_DATE = '" & MyLists(int_list_Contn)(0).Substring(13, 6) & "' AND ")
                             updSQL.Append("HAN_NO = " & strBui1(2, int_list_Cnti) & " AND ")
@@ -195,7 +195,7 @@ Partial Public Class Frm_CSV_Output
                             End If
                             updSQL.Append("UPDATE_TIME = '" & DateNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                             updSQL.Append("UPDATE_USER_ID = '" & strUser_Id & "',")
-                            updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name & "'")
+                            updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name.Replace("'", "''") & "'")
                             updSQL.Append("WHERE SHISETSU_NO = '" & MyLists(int_list_Contn)(0).Substring(0, 13) & "' AND ")
                             updSQL.Append("SHIKYUTAISYO_DATE = '" & MyLists(int_list_Contn)(0).Substring(13, 6) & "' AND ")
                             updSQL.Append("HAN_NO = " & strBui1(2, int_list_Cnti) & " AND ")
@@ -218,7 +218,7 @@ Partial Public Class Frm_CSV_Output
                         End If
                         updSQL.Append("UPDATE_TIME = '" & DateNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                         updSQL.Append("UPDATE_USER_ID = '" & strUser_Id & "',")
-                        updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name & "'")
+                        updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name.Replace("'", "''") & "'")
                         updSQL.Append("WHERE SHISETSU_NO = '" & MyLists(int_list_Contn)(0).Substring(0, 13) & "' AND ")
                         updSQL.Append("SHIKYUTAISYO_DATE = '" & MyLists(int_list_Contn)(0).Substring(13, 6) & "' AND ")
                         updSQL.Append("HAN_NO = " & strBui1(2, int_list_Cnti) & " AND ")
@@ -383,7 +383,7 @@ Partial Public Class Frm_CSV_Output
                     End If
                     updSQL.Append("UPDATE_TIME = '" & DateNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                     updSQL.Append("UPDATE_USER_ID = '" & strUser_Id & "',")
-                    updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name & "'")
+                    updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name.Replace("'", "''") & "'")
                     updSQL.Append("WHERE SHISETSU_NO = '" & strBui(0, int_list_Cnti) & "' AND ")
                     updSQL.Append("SHIKYUTAISYO_DATE = '" & strBui(1, int_list_Cnti) & "' AND ")
                     updSQL.Append("HAN_NO = " & strBui(2, int_list_Cnti) & " AND ")
@@ -406,7 +406,7 @@ Partial Public Class Frm_CSV_Output
                     End If
                     updSQL.Append("UPDATE_TIME = '" & DateNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                     updSQL.Append("UPDATE_USER_ID = '" & strUser_Id & "',")
-                    updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name & "'")
+                    updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name.Replace("'", "''") & "'")
                     updSQL.Append("WHERE SHISETSU_NO = '" & strBui(0, int_list_Cnti) & "' AND ")
                     updSQL.Append("SHIKYUTAISYO_DATE = '" & strBui(1, int_list_Cnti) & "' AND ")
                     updSQL.Append("HAN_NO = " & strBui(2, int_list_Cnti) & " AND ")
@@ -428,7 +428,7 @@ Partial Public Class Frm_CSV_Output
                     End If
                     updSQL.Append("UPDATE_TIME = '" & DateNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                     updSQL.Append("UPDATE_USER_ID = '" & strUser_Id & "',")
-                    updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name & "'")
+                    updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name.Replace("'", "''") & "'")
                     updSQL.Append("WHERE SHISETSU_NO = '" & strBui(0, int_list_Cnti) & "' AND ")
                     updSQL.Append("SHIKYUTAISYO_DATE = '" & strBui(1, int_list_Cnti) & "' AND ")
                     updSQL.Append("HAN_NO = " & strBui(2, int_list_Cnti) & " AND ")
@@ -450,7 +450,7 @@ Partial Public Class Frm_CSV_Output
                     End If
                     updSQL.Append("UPDATE_TIME = '" & DateNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                     updSQL.Append("UPDATE_USER_ID = '" & strUser_Id & "',")
-                    updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name & "'")
+                    updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name.Replace("'", "''") & "'")
                     updSQL.Append("WHERE SHISETSU_NO = '" & strBui(0, int_list_Cnti) & "' AND ")
                     updSQL.Append("SHIKYUTAISYO_DATE = '" & strBui(1, int_list_Cnti) & "' AND ")
                     updSQL.Append("HAN_NO = " & strBui(2, int_list_Cnti) & " AND ")
@@ -471,7 +471,7 @@ Partial Public Class Frm_CSV_Output
                     End If
                     updSQL.Append("UPDATE_TIME = '" & DateNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                     updSQL.Append("UPDATE_USER_ID = '" & strUser_Id & "',")
-                    updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name & "'")
+                    updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name.Replace("'", "''") & "'")
                     updSQL.Append("WHERE SHISETSU_NO = '" & strBui(0, int_list_Cnti) & "' AND ")
                     updSQL.Append("SHIKYUTAISYO_DATE = '" & strBui(1, int_list_Cnti) & "' AND ")
                     updSQL.Append("HAN_NO = " & strBui(2, int_list_Cnti) & " AND ")
@@ -492,7 +492,7 @@ Partial Public Class Frm_CSV_Output
                 End If
                 updSQL.Append("UPDATE_TIME = '" & DateNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                 updSQL.Append("UPDATE_USER_ID = '" & strUser_Id & "',")
-                updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name & "'")
+                updSQL.Append("UPDATE_USER_NAME = '" & strUser_Name.Replace("'", "''") & "'")
                 updSQL.Append("WHERE SHISETSU_NO = '" & strBui(0, int_list_Cnti) & "' AND ")
                 updSQL.Append("SHIKYUTAISYO_DATE = '" & strBui(1, int_list_Cnti) & "' AND ")
                 updSQL.Append("HAN_NO = " & strBui(2, int_list_Cnti) & " AND ")
