@@ -154,9 +154,9 @@ Partial Public Class Frm_Jidou_Master_Main
                         sb.Append("'" & dtmNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                         sb.Append("'" & dtmNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                         sb.Append("'" & strUser_Id & "',")
-                        sb.Append("'" & strUser_Name & "',")
+                        sb.Append("'" & strUser_Name.Replace("'", "''") & "',")
                         sb.Append("'" & strUser_Id & "',")
-                        sb.Append("'" & strUser_Name & "',")
+                        sb.Append("'" & strUser_Name.Replace("'", "''") & "',")
                         sb.Append("'" & strMasterVer & "',")
                         sb.Append("'" & strSeikyuVer & "',")
                         sb.Append("NULL, ")
@@ -325,7 +325,7 @@ Partial Public Class Frm_Jidou_Master_Main
                         Dim dtmNow As DateTime = Now
                         sb.Append("UPDATE_TIME = '" & dtmNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
                         sb.Append("UPDATE_USER_ID = '" & strUser_Id & "',")
-                        sb.Append("UPDATE_USER_NAME = '" & strUser_Name & "',")
+                        sb.Append("UPDATE_USER_NAME = '" & strUser_Name.Replace("'", "''") & "',")
                         sb.Append("VERSION = '" & strMasterVer & "',")
                         sb.Append("S_VERSION = '" & strSeikyuVer & "', ")
                         If chkGyoutyuu.Checked Then
