@@ -364,9 +364,9 @@ Public Class Frm_Monthly_Input_Master_Main_Combo
             strSQL.Append("'" & dtmNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
             '登録者ID・登録者名・更新者ID・更新者名
             strSQL.Append("'" & strUser_Id & "',")
-            strSQL.Append("'" & strUser_Name & "',")
+            strSQL.Append("'" & strUser_Name.Replace("'", "''") & "',")
             strSQL.Append("'" & strUser_Id & "',")
-            strSQL.Append("'" & strUser_Name & "',")
+            strSQL.Append("'" & strUser_Name.Replace("'", "''") & "',")
             'バージョン
             strSQL.Append("'" & strMasterVer & "',")
             strSQL.Append("'" & strSeikyuVer & "',")
@@ -418,7 +418,7 @@ Public Class Frm_Monthly_Input_Master_Main_Combo
             '更新時間・更新者ID・更新者名
             strSQL.Append("UPDATE_TIME = '" & dtmNow.ToString("yyyy-MM-dd HH:mm:ss") & "',")
             strSQL.Append("UPDATE_USER_ID = '" & strUser_Id & "',")
-            strSQL.Append("UPDATE_USER_NAME = '" & strUser_Name & "',")
+            strSQL.Append("UPDATE_USER_NAME = '" & strUser_Name.Replace("'", "''") & "',")
             '請求ソフトバージョン・マスタバージョン
             strSQL.Append("VERSION = '" & strMasterVer & "',")
             strSQL.Append("S_VERSION = '" & strSeikyuVer & "' ")
