@@ -45,8 +45,6 @@ Partial Public Class Frm_Seikyu_Shisetsu
                             dgvJosei.Item(8, dgvJosei.CurrentCellAddress.Y).Value = KinGakuChk(CLng(dgvJosei.Item(4, dgvJosei.CurrentCellAddress.Y).Value) - CInt(dgvJosei.Item(7, dgvJosei.CurrentCellAddress.Y).Value))
                             JoseiKingakuSet()
                         End If
-                    Case "n"c
-                        e.Handled = True                        'それ以外、入力を許可しない
                     Case Else
                         e.Handled = True                        'それ以外、入力を許可しない
                 End Select

@@ -325,10 +325,8 @@ Partial Module Module1
                 ' 999. A preselect code of 0 selects it.
                 If strSetdata.Trim = "0" Then
                     ctlControl.SelectedIndex = i
-                    i += 1
-                Else
-                    i += 1
                 End If
+                i += 1
             End If
 
             '取得データを、コントロールへセット
