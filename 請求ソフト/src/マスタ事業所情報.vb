@@ -2191,7 +2191,8 @@ Module マスタ事業所情報
           index = index + 1
         Loop
       Else
-        ' An empty result is stored as one "" element, so the check below skips the updates.
+        ' An empty result, like an error below, leaves one empty element, so the check below skips
+        ' the updates.
         ReDim GetColumn(0)
         GetColumn(0) = ""
       End If
@@ -2199,6 +2200,7 @@ Module マスタ事業所情報
     Catch ex As Exception
       MessageBox.Show("エラーが発生しました。" & vbNewLine & ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Stop)
       LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "")
+      ReDim GetColumn(0)
     Finally
       npgCommand.Dispose()
       If npgDataReader Is Nothing = False Then
