@@ -354,11 +354,11 @@ Module マスタ事業所情報
     strSelTEST.Append("  AND SHISETSU_NO = '" & EscapeSqlLiteral(iSHISETSU_NO) & "'")
     strSelTEST.Append("  AND CALENDAR_YEAR = '" & strCalendarYear & "'")
 
-    Try
+    Dim objConnect As New NpgsqlConnection(DBCONNECTION)
+    Dim objCommand As New NpgsqlCommand()
+    Dim objDataReader As NpgsqlDataReader = Nothing
 
-      Dim objConnect As New NpgsqlConnection(DBCONNECTION)
-      Dim objCommand As New NpgsqlCommand()
-      Dim objDataReader As NpgsqlDataReader = Nothing
+    Try
 
       'DBオープン
       objConnect.Open()
@@ -382,14 +382,15 @@ Module マスタ事業所情報
         retrun(1) = 0
       End If
 
-      If objDataReader Is Nothing = False Then
-        objDataReader.Close()
-      End If
-
     Catch ex As Exception
       retrun(0) = 0
       retrun(1) = 0
       LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "")
+    Finally
+      If objDataReader Is Nothing = False Then
+        objDataReader.Close()
+      End If
+      objConnect.Close()
     End Try
 
 
