@@ -630,6 +630,18 @@ Public Class MasterTests
         Assert.Equal("20220401-", ShokuinPeriods("002"))
         frm.Close()
     End Sub
+
+    <Fact>
+    Public Sub 非常勤調理員_月の途中で所定時間が変わっても月末の履歴の時間で数える()
+        Exec("INSERT INTO ""FNコード"" (""コード種別ID"", ""システムコード"", ""コード名称"", ""分類コード2"") VALUES ('028429', 'T1', '調理員', '3')")
+        AddShokuin("001", #4/1/2024#, #4/15/2024#, "01", "T1")
+        AddShokuin("001", #4/16/2024#, Nothing, "01", "T1")
+        Exec("UPDATE M_SHOKUINJOHO SET YOBI_19 = '120' WHERE SHISETSU_NO = @P0 AND YOBI_06 = '2024/04/16'", cShisetsuNo)
+
+        Dim ds As New DataSet
+        Assert.Equal(1, Get_eoKoyoJokyo_EiyoKanri(cShisetsuNo, "202404", ds, "非常勤調理員"))
+        Assert.Equal("120", ds.Tables(0).Rows.Cast(Of DataRow).Single()("時間数").ToString)
+    End Sub
 #End Region
 
 End Class

@@ -135,8 +135,8 @@ Partial Module マスタ職員情報
         ' Outer query. F2 takes distinct facility and staff keys from the whole table and is
         ' filtered to 施設番号 only at the end. Each LEFT JOIN contributes 0 through coalesce when
         ' that staff member is not in the subquery. Every joined subquery must return at most one
-        ' row per key, or that staff member's other columns are summed more than once. Subqueries
-        ' that also group by yobi_19 return one row per distinct yobi_19 of the staff member. FK06
+        ' row per key, or that staff member's other columns are summed more than once. The hours
+        ' subqueries take the yobi_19 of the staff member's latest record in the month. FK06
         ' joins on facility alone and repeats the same value on every staff row, hence max rather
         ' than sum. A facility with any row in m_shokuinjoho gets exactly one result row, even if
         ' every column is 0.
@@ -258,12 +258,12 @@ Partial Module マスタ職員情報
             & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "     )  "
         補15_数 = vbCrLf & " ( " _
-            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then cast(F1.yobi_19 as numeric) else 0 end) 所労時間                                                                     " _
+            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then (array_agg(cast(F1.yobi_19 as numeric) order by F1.yobi_06 desc))[1] else 0 end) 所労時間                                                                     " _
             & vbCrLf & "       from  " & 配置状況_m_shokuinjoho & "                                                      " _
             & vbCrLf & "      where                                                                           " _
             & vbCrLf & "             " & 配置状況_条件_施設人員 & " and " & 配置状況_リジェクト & "                                                            " _
             & vbCrLf & "        and  " & 雇用区分_給与為_非常勤等 & " in ('0211','0311','0410','0510','0610')                                            " _
-            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット & ",F1.yobi_19" _
+            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "     )  "
         ' Tests whether 分類コード2 of the code row for the derived classification contains '1' or '5'.
         ' Because this is a character test, a 分類コード2 holding several characters counts the staff
@@ -408,7 +408,7 @@ Partial Module マスタ職員情報
         ' must not be '12', so rows counted in CN1 are not counted here. A missing code row
         ' coalesces to '0' and passes.
         C1_数 = vbCrLf & " (" _
-            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then cast(F1.yobi_19 as numeric) else 0 end) 所労時間                             " _
+            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then (array_agg(cast(F1.yobi_19 as numeric) order by F1.yobi_06 desc))[1] else 0 end) 所労時間                             " _
             & vbCrLf & "       from  " & 配置状況_m_shokuinjoho & "                                                      " _
             & vbCrLf & "      where                                                                           " _
             & vbCrLf & "             " & 配置状況_条件_施設人員 & " and " & 配置状況_リジェクト & "                                                            " _
@@ -422,19 +422,19 @@ Partial Module マスタ職員情報
             & vbCrLf & "                                    where ""コード種別ID"" = '028432'                     " _
             & vbCrLf & "                                      and '" & 対象年月 & "01' >= ""開始年月日"" and ""終了年月日"" >= '" & 対象年月 & "01' " _
             & vbCrLf & "                                      and trim(""システムコード"") = F1.yobi_22),'0') <> '12') " _
-            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット & ",F1.yobi_19" _
+            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "     ) "
         ' Rejected-staff counterpart of A14, summing yobi_19.
         C14_数 = vbCrLf & " ( " _
-            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then cast(F1.yobi_19 as numeric) else 0 end) 所労時間                                  " _
+            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then (array_agg(cast(F1.yobi_19 as numeric) order by F1.yobi_06 desc))[1] else 0 end) 所労時間                                  " _
             & vbCrLf & "       from  " & 配置状況_m_shokuinjoho & "                                                      " _
             & vbCrLf & "     where                                                                           " _
             & vbCrLf & "             " & 配置状況_条件_施設人員 & " and " & 配置状況_リジェクト & "                                                            " _
             & vbCrLf & "        and  (" & 雇用区分_給与為_非常勤等 & " in ( '9001','9002','9003','9004'))                        " _
-            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット & ",F1.yobi_19" _
+            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "    ) "
         C9_数 = vbCrLf & " ( " _
-            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then cast(F1.yobi_19 as numeric) else 0 end) 所労時間                               " _
+            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then (array_agg(cast(F1.yobi_19 as numeric) order by F1.yobi_06 desc))[1] else 0 end) 所労時間                               " _
             & vbCrLf & "       from  " & 配置状況_m_shokuinjoho & "                                                      " _
             & vbCrLf & "      where                                                                           " _
             & vbCrLf & "             " & 配置状況_条件_施設人員 & " and " & 配置状況_リジェクト & "                                                            " _
@@ -442,11 +442,11 @@ Partial Module マスタ職員情報
             & vbCrLf & "                                    where ""コード種別ID"" = '028429'                            " _
             & vbCrLf & "                                      and trim(""システムコード"") = " & 雇用区分_給与為_非常勤等 & " ) like '%9%'  )" _
             & vbCrLf & "        and  " & 配置状況_日数_条件 _
-            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット & ",F1.yobi_19" _
+            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "     ) "
         ' Applies both the yobi_22 code test (not '12') and the '201607' gate.
         CA0_数 = vbCrLf & " ( " _
-            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then cast(F1.yobi_19 as numeric) else 0 end) 所労時間                               " _
+            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then (array_agg(cast(F1.yobi_19 as numeric) order by F1.yobi_06 desc))[1] else 0 end) 所労時間                               " _
             & vbCrLf & "       from  " & 配置状況_m_shokuinjoho & "                                                      " _
             & vbCrLf & "      where                                                                           " _
             & vbCrLf & "             " & 配置状況_条件_施設人員 & " and " & 配置状況_リジェクト & "                                                            " _
@@ -458,20 +458,20 @@ Partial Module マスタ職員情報
             & vbCrLf & "                                      and '" & 対象年月 & "01' >= ""開始年月日"" and ""終了年月日"" >= '" & 対象年月 & "01' " _
             & vbCrLf & "                                      and trim(""システムコード"") = F1.yobi_22),'0') <> '12') " _
             & vbCrLf & "        and  " & 配置状況_日数_条件 _
-            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット & ",F1.yobi_19" _
+            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "     ) "
         C8_数 = vbCrLf & " ( " _
-            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then cast(F1.yobi_19 as numeric) else 0 end) 所労時間                               " _
+            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then (array_agg(cast(F1.yobi_19 as numeric) order by F1.yobi_06 desc))[1] else 0 end) 所労時間                               " _
             & vbCrLf & "       from  " & 配置状況_m_shokuinjoho & "                                                      " _
             & vbCrLf & "      where                                                                           " _
             & vbCrLf & "             " & 配置状況_条件_施設人員 & " and " & 配置状況_リジェクト & "                                                            " _
             & vbCrLf & "        and  (   (select ""分類コード2"" from ""FNコード""                                           " _
             & vbCrLf & "                                    where ""コード種別ID"" = '028429'                            " _
             & vbCrLf & "                                      and trim(""システムコード"") = " & 雇用区分_給与為_非常勤等 & " ) like '%8%'  )" _
-            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット & ",F1.yobi_19" _
+            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "     ) "
         C6_数 = vbCrLf & " ( " _
-            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then cast(F1.yobi_19 as numeric) else 0 end) 所労時間                                  " _
+            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then (array_agg(cast(F1.yobi_19 as numeric) order by F1.yobi_06 desc))[1] else 0 end) 所労時間                                  " _
             & vbCrLf & "       from  " & 配置状況_m_shokuinjoho & "                                                      " _
             & vbCrLf & "      where                                                                           " _
             & vbCrLf & "             " & 配置状況_条件_施設人員 & " and " & 配置状況_リジェクト & "                                                            " _
@@ -481,10 +481,10 @@ Partial Module マスタ職員情報
             & vbCrLf & "              or (select ""分類コード2"" from ""FNコード""                                           " _
             & vbCrLf & "                                    where ""コード種別ID"" = '028429'                            " _
             & vbCrLf & "                                      and trim(""システムコード"") = " & 雇用区分_給与為_非常勤等 & " ) like '%7%'  )" _
-            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット & ",F1.yobi_19" _
+            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "     ) "
         CN1_数 = vbCrLf & " ( " _
-            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then cast(F1.yobi_19 as numeric) else 0 end) 所労時間                               " _
+            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then (array_agg(cast(F1.yobi_19 as numeric) order by F1.yobi_06 desc))[1] else 0 end) 所労時間                               " _
             & vbCrLf & "       from  " & 配置状況_m_shokuinjoho & "                                                      " _
             & vbCrLf & "      where                                                                           " _
             & vbCrLf & "             " & 配置状況_条件_施設人員 & " and " & 配置状況_リジェクト & "                                                            " _
@@ -496,10 +496,10 @@ Partial Module マスタ職員情報
             & vbCrLf & "                                      and '" & 対象年月 & "01' >= ""開始年月日"" and ""終了年月日"" >= '" & 対象年月 & "01' " _
             & vbCrLf & "                                      and trim(""システムコード"") = F1.yobi_22),'0') = '12') " _
             & vbCrLf & "        and  " & 施設が判断する日数条件_0 _
-            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット & ",F1.yobi_19" _
+            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "     ) "
         CN2_数 = vbCrLf & " ( " _
-            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then cast(F1.yobi_19 as numeric) else 0 end) 所労時間                               " _
+            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then (array_agg(cast(F1.yobi_19 as numeric) order by F1.yobi_06 desc))[1] else 0 end) 所労時間                               " _
             & vbCrLf & "       from  " & 配置状況_m_shokuinjoho & "                                                      " _
             & vbCrLf & "      where                                                                           " _
             & vbCrLf & "             " & 配置状況_条件_施設人員 & " and " & 配置状況_リジェクト & "                                                            " _
@@ -511,7 +511,7 @@ Partial Module マスタ職員情報
             & vbCrLf & "                                      and '" & 対象年月 & "01' >= ""開始年月日"" and ""終了年月日"" >= '" & 対象年月 & "01' " _
             & vbCrLf & "                                      and trim(""システムコード"") = F1.yobi_22),'0') = '12') " _
             & vbCrLf & "        and  " & 施設が判断する日数条件_0 _
-            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット & ",F1.yobi_19" _
+            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "     ) "
         Ad_数 = vbCrLf & " ( " _
             & vbCrLf & "     select  " & 配置状況_キー項目 & "," & 配置状況_日数日割計算_常勤_条件満たす & " 人月数                                 " _
@@ -525,14 +525,14 @@ Partial Module マスタ職員情報
             & vbCrLf & "     ) "
         ' Its 所労時間 column feeds A_e, summing yobi_19 of rejected staff with '3' in 分類コード2.
         Ae_数 = vbCrLf & " ( " _
-            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then cast(F1.yobi_19 as numeric) else 0 end) 所労時間                               " _
+            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then (array_agg(cast(F1.yobi_19 as numeric) order by F1.yobi_06 desc))[1] else 0 end) 所労時間                               " _
             & vbCrLf & "       from  " & 配置状況_m_shokuinjoho & "                                                      " _
             & vbCrLf & "      where                                                                           " _
             & vbCrLf & "             " & 配置状況_条件_施設人員 & " and " & 配置状況_リジェクト & "                                                            " _
             & vbCrLf & "        and  (   (select ""分類コード2"" from ""FNコード""                                           " _
             & vbCrLf & "                                    where ""コード種別ID"" = '028429'                            " _
             & vbCrLf & "                                      and trim(""システムコード"") = " & 雇用区分_給与為_非常勤等 & " ) like '%3%'  )" _
-            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット & ",F1.yobi_19" _
+            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "     ) "
         ' Tests the raw SYOKUSYU_CD, so the staff-number classification override has no effect
         ' here.
@@ -546,12 +546,12 @@ Partial Module マスタ職員情報
             & vbCrLf & "     ) "
         ' Rejected-staff counterpart of X4 on the raw SYOKUSYU_CD.
         Z4_数 = vbCrLf & " (" _
-            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then cast(F1.yobi_19 as numeric) else 0 end) 所労時間                                  " _
+            & vbCrLf & "     select  " & 配置状況_キー項目 & ",(case when" & 配置状況_日数日割計算_常勤_条件満たす & "=1 then (array_agg(cast(F1.yobi_19 as numeric) order by F1.yobi_06 desc))[1] else 0 end) 所労時間                                  " _
             & vbCrLf & "       from  " & 配置状況_m_shokuinjoho & "                                                      " _
             & vbCrLf & "      where                                                                           " _
             & vbCrLf & "             " & 配置状況_条件_施設人員 & " and " & 配置状況_リジェクト & "                                                            " _
             & vbCrLf & "        and F1.SYOKUSYU_CD in ('0108','0109','0320','0321','0420','0421') " _
-            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット & ",F1.yobi_19" _
+            & vbCrLf & "             " & 配置状況_日数日割計算_常勤_条件満たす_セット _
             & vbCrLf & "     ) "
         ' Bonus counterpart of A1. It uses the bonus filter, the 0-or-1 weight from _M and the
         ' bonus staff-number classification, so it is 0 outside months '06' and '12'.

@@ -135,18 +135,18 @@ Partial Module マスタ職員情報
 
         ' Hours count only when sql_main1 comes out exactly 1, which also happens when both
         ' yobi_25 and yobi_26 are '1'. Otherwise the hours are 0, and those rows are dropped
-        ' later. Grouping by yobi_19 as well gives one row for each distinct hours value of a
-        ' staff.
+        ' later. One row per staff: when the hours change within the month, the latest record's
+        ' hours count.
         sql_main3 = _
            vbCrLf + " ( " +
-           vbCrLf + "     select  " + sql_shisetsu_no + ",(case when" + sql_main1 + "=1 then cast(F1.yobi_19 as numeric) else 0 end) 所労時間                               " +
+           vbCrLf + "     select  " + sql_shisetsu_no + ",(case when" + sql_main1 + "=1 then (array_agg(cast(F1.yobi_19 as numeric) order by F1.yobi_06 desc))[1] else 0 end) 所労時間                               " +
            vbCrLf + "       from  " + sql_from + "                                                      " +
            vbCrLf + "      where                                                                           " +
            vbCrLf + "             " + sql_where1_base + " and " + sql_where2_not + "                                                            " +
            vbCrLf + "        and  (   (select ""分類コード2"" from ""FNコード""                                           " +
            vbCrLf + "                                    where ""コード種別ID"" = '028429'                            " +
            vbCrLf + "                                      and trim(""システムコード"") = " + sql_select + " ) = '3'  )" +
-           vbCrLf + "             " + sql_groupby + ",F1.yobi_19" +
+           vbCrLf + "             " + sql_groupby +
            vbCrLf + "     ) "
 
         ' Matches 分類コード2 containing '2', where sql_main2 requires it to equal '3'.
@@ -164,14 +164,14 @@ Partial Module マスタ職員情報
 
         sql_main5 = _
            vbCrLf + " ( " +
-           vbCrLf + "     select  " + sql_shisetsu_no + ",(case when" + sql_main1 + "=1 then cast(F1.yobi_19 as numeric) else 0 end) 所労時間                               " +
+           vbCrLf + "     select  " + sql_shisetsu_no + ",(case when" + sql_main1 + "=1 then (array_agg(cast(F1.yobi_19 as numeric) order by F1.yobi_06 desc))[1] else 0 end) 所労時間                               " +
            vbCrLf + "       from  " + sql_from + "                                                      " +
            vbCrLf + "      where                                                                           " +
            vbCrLf + "             " + sql_where1_base + " and " + sql_where2_not + "                                                            " +
            vbCrLf + "        and  (   (select ""分類コード2"" from ""FNコード""                                           " +
            vbCrLf + "                                    where ""コード種別ID"" = '028429'                            " +
            vbCrLf + "                                      and trim(""システムコード"") = " + sql_select + " ) like '%2%'  )" +
-           vbCrLf + "             " + sql_groupby + ",F1.yobi_19" +
+           vbCrLf + "             " + sql_groupby +
            vbCrLf + "     ) "
 
 
