@@ -361,6 +361,24 @@ Public Class JidouMasterTests
     End Sub
 
     <Fact>
+    Public Sub 年度更新で4月開始の履歴の3号児童が3歳を過ぎると2号になり保育料が0になる()
+        SeedJidou(JIDOU, "202504", Nothing, #4/1/2025#)
+        Sql("UPDATE M_JIDOUJOHO SET NINTEI_KBN = '3', SHIKIJUN_HOIKURYO = 10000, RIYOUSHAFUTANGAKU = 8000 WHERE SHISETSU_NO = @S")
+        Dim frm = OpenMaster()
+        dicDialog(NameOf(Frm_Dialog_NendoKoushin)) = Sub(dlg)
+                                                          Dim nendo = DirectCast(dlg, Frm_Dialog_NendoKoushin)
+                                                          nendo.dtpTaishouNendo.Value = #4/1/2025#
+                                                          nendo.btnKakunin.PerformClick()
+                                                      End Sub
+        dicDialog(NameOf(Frm_NendoKoushin_Confirm)) = Sub(dlg) DirectCast(dlg, Frm_NendoKoushin_Confirm).Button2.PerformClick()
+        dicDialog(NameOf(Frm_Dialog_Progress)) = AddressOf CloseWhenDone
+        frm.btnNendoKoushin.Enabled = True    '3月15日～5月31日に押せる
+        frm.btnNendoKoushin.PerformClick()
+
+        Assert.Equal("2,0,0", Sql("SELECT TRIM(NINTEI_KBN) || ',' || SHIKIJUN_HOIKURYO || ',' || RIYOUSHAFUTANGAKU FROM M_JIDOUJOHO WHERE SHISETSU_NO = @S"))
+    End Sub
+
+    <Fact>
     Public Sub 施設検索で選んだ施設の児童が一覧に出る()
         Sql("INSERT INTO M_SHISETSUJOHO (SHISETSU_NO, SHISETSU_NAME, SHISETSU_SBT, SHISETSU_TYPE, SHISETSU_TEKIYOU_START) VALUES (@S || '1', 'テスト第二保育園', '02', '01', '201504')")
         Sql("INSERT INTO M_JIDOUJOHO (SHISETSU_NO, JIDOU_TEKIYOU_START, JIDOU_NAME, JIDOU_KANA_NAME, JIDOU_SEINEN_DATE, NINTEISHO_NO, NYUSHO_DATE) VALUES (@S || '1', '202404', 'テスト　二郎', 'ﾃｽﾄ ｼﾞﾛｳ', '2021-06-01', @P0, '2024-04-01')", JIDOU2)

@@ -1524,13 +1524,15 @@ Module マスタ児童情報
 
         updateSQL.AppendLine("UPDATE m_jidoujoho ")
         updateSQL.AppendLine("SET ")
-        ' shikijun_hoikuryo and riyoushafutangaku are left unchanged here. ①, ②③ and ⑥ set them to
-        ' 0 for children moved from '3' to '2'.
+        ' As in ①, ②③ and ⑥, shikijun_hoikuryo and riyoushafutangaku are set to 0 for children
+        ' moved from '3' to '2'.
         updateSQL.AppendLine(" JIDOU_TEKIYOU_END = case when taisho_date is null then null else JIDOU_TEKIYOU_END end ")
         updateSQL.AppendLine(" , nintei_kbn = case when trim(nintei_kbn) = '3' then ")
         updateSQL.AppendLine("                       case when jidou_seinen_date <= :ninteiKbnKijunDate then '2 ' else nintei_kbn end ")
         updateSQL.AppendLine("                     else nintei_kbn end ")
         updateSQL.AppendLine(" , shogaiji_kbn = :shogaiClear, shogainintei_kbn = :shogaiClear, shogaijihoiku_kbn = :shogaiClear ")
+        updateSQL.AppendLine(" , shikijun_hoikuryo = case when trim(nintei_kbn) = '3' and jidou_seinen_date <= :ninteiKbnKijunDate then 0 else shikijun_hoikuryo end ")
+        updateSQL.AppendLine(" , riyoushafutangaku = case when trim(nintei_kbn) = '3' and jidou_seinen_date <= :ninteiKbnKijunDate then 0 else riyoushafutangaku end ")
         updateSQL.AppendLine(" , update_time = :updateTime")                                                '更新日時
         updateSQL.AppendLine(" , update_user_id = :strUser_Id ")                                            '更新者
         updateSQL.AppendLine(" , update_user_name = :strUser_Name ")                                        '更新者名称
