@@ -181,11 +181,11 @@ Partial Module メイン処理
                     p_EOSYORI_JOKEN.set加算名(FNコード.Get_FNコード_加算名(iKijunDT, strHENSU_SBT))
 
                     ' Carry-over for iSEIKYU_SBT 2. It applies when the base date falls in the
-                    ' month of entry but is not the entry date itself, and the type is not 816,
-                    ' 817, 823 or 824. Such types are not priced below, so the existing detail
-                    ' line, if the latest edition has one, is appended as the unpriced template
-                    ' instead.
-                    If iSEIKYU_SBT = 2 And (p_ThisMonth = p_NyushoMonth And iKijunDT <> rowJ("NYUSHO_DATE")) And (strHENSU_SBT <> "816" And strHENSU_SBT <> "817" And strHENSU_SBT <> "823" And strHENSU_SBT <> "824") Then
+                    ' month of entry but is not the entry date itself, the type is not 816,
+                    ' 817, 823 or 824, and SHISETSU_SBT is neither 02 nor 05. Such types are not
+                    ' priced below, so the existing detail line, if the latest edition has one, is
+                    ' appended as the unpriced template instead.
+                    If iSEIKYU_SBT = 2 And (p_ThisMonth = p_NyushoMonth And iKijunDT <> rowJ("NYUSHO_DATE")) And (strHENSU_SBT <> "816" And strHENSU_SBT <> "817" And strHENSU_SBT <> "823" And strHENSU_SBT <> "824") And (rowS("SHISETSU_SBT") <> "02" And rowS("SHISETSU_SBT") <> "05") Then
                         Dim wHANNO As Integer = 0
                         ' The claim code is the type code, then the facility's pricing type, then
                         ' 00.
@@ -200,9 +200,9 @@ Partial Module メイン処理
 
                     ' Pricing is skipped when the base date lies in the entry month but is not the
                     ' entry date. Types 816, 817, 823 and 824 are exempt from that skip. For every
-                    ' other type the skip also requires the SHISETSU_SBT test to hold. Outside the
-                    ' entry month every type goes on to the checks below.
-                    If Not ((p_ThisMonth = p_NyushoMonth And iKijunDT <> rowJ("NYUSHO_DATE")) AndAlso (strHENSU_SBT <> "816" And strHENSU_SBT <> "817" And ((rowS("SHISETSU_SBT") <> "02" Or rowS("SHISETSU_SBT") <> "05") And strHENSU_SBT <> "823") And ((rowS("SHISETSU_SBT") <> "02" Or rowS("SHISETSU_SBT") <> "05") And strHENSU_SBT <> "824"))) Then
+                    ' other type the skip also requires SHISETSU_SBT to be neither 02 nor 05. Outside
+                    ' the entry month every type goes on to the checks below.
+                    If Not ((p_ThisMonth = p_NyushoMonth And iKijunDT <> rowJ("NYUSHO_DATE")) AndAlso (strHENSU_SBT <> "816" And strHENSU_SBT <> "817" And ((rowS("SHISETSU_SBT") <> "02" And rowS("SHISETSU_SBT") <> "05") And strHENSU_SBT <> "823") And ((rowS("SHISETSU_SBT") <> "02" And rowS("SHISETSU_SBT") <> "05") And strHENSU_SBT <> "824"))) Then
 
                         ' Reset per type, so a 0 left by the previous type cannot suppress the
                         ' carry-over check for this one.
