@@ -336,6 +336,23 @@ Public Class ExcelTests
         End Using
     End Sub
 
+    ''' <summary>請求金額内訳：保育所の書式は利用者負担額の行があっても、その段を置かずに出力する</summary>
+    <Fact>
+    Public Sub SeikyuUchiwake_NurseryFormatLeavesOutParentFees()
+        PutRows()
+        Exec("UPDATE T_SEIKYUM_J_M SET M_FUTAN_GAKU = 12000 WHERE SHISETSU_NO = 'T980000001'")
+        Dim frm As New Frm_Print_SeikyuUchiwake
+        RunWithDialogs(AddressOf frm.Show)
+        frm.dtpTaishouYM.Value = #5/1/2026#
+        frm.btnHansuHyoji.PerformClick()
+
+        Using wb As XLWorkbook = ClickAndOpen(frm, frm.btnExcelOutput)
+            Assert.Equal("819001", wb.Worksheet("請求金額内訳").Cell(5, 5).GetString())
+            '公定価格の2行（5・6行目）の下に利用者負担額と差引公定価格の行は置かない
+            Assert.Equal(6, wb.Worksheet("請求金額内訳").LastRowUsed().RowNumber())
+        End Using
+    End Sub
+
     ''' <summary>平均勤続年数計算書：職員ごとの勤続年数（累積経験を足す）と平均</summary>
     <Fact>
     Public Sub HeikinKinzokunensuu_WritesEachStaffAndTheAverage()

@@ -211,7 +211,7 @@ Public Class Frm_Print_SeikyuUchiwake
         End If
 
         ' ExcelData3 gets the parent-fee rows only for the "" format; for 保育所 it is a single empty
-        ' element.
+        ' element and the parent-fee block is left out of the sheet.
         If FormatType = "" AndAlso taishouData3 IsNot Nothing Then
             ReDim ExcelData3(taishouData3.Rows.Count - 1, taishouData3.Columns.Count - 1)
             For row As Integer = 0 To taishouData3.Rows.Count - 1
@@ -221,6 +221,7 @@ Public Class Frm_Print_SeikyuUchiwake
             Next
         Else
             ReDim ExcelData3(0, 0)
+            taishouData3 = Nothing
         End If
 
 
