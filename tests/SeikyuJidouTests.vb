@@ -272,6 +272,22 @@ Public Class SeikyuJidouTests
     End Sub
 
     <Fact>
+    Public Sub 児童の請求明細の作成に失敗すると登録を取り消す()
+        SeedJidou()
+        '基準額(年齢)が空だと児童の請求明細の登録文を作る途中で失敗する
+        Sql("UPDATE T_SEIKYUM_J_M SET CLASS_KBN = NULL WHERE SHISETSU_NO = @S")
+        Dim frm = NewJidou("請求（児童明細）情報参照")
+        frm.Show()
+        frm.pAutoMode = 1
+        frm.btnBaseExec_Click(Nothing, Nothing)
+        Assert.Equal("エラー", String.Join("/", lstCaption))
+        '削除した児童の請求明細も、請求基本・利用実績の書込みも取り消される
+        Assert.Equal(1, Count("T_SEIKYUM_J_M", " AND NINTEISHO_NO = '" & JIDOU & "' AND HAN_NO = 0"))
+        Assert.Equal(0, Count("T_SEIKYUM_KIHON"))
+        Assert.Equal(0, Count("T_SEIKYUM_J_RIYOJ"))
+    End Sub
+
+    <Fact>
     Public Sub 令和7年4月からの登録で年齢区分が学年から決まる()
         SeedJidou()
         For Each strTable As String In {"T_SEIKYUM_J_M", "T_SEIKYUM_JS_CODE"}

@@ -534,6 +534,9 @@ Partial Public Class Frm_Seikyu_Jidou
             MessageBox.Show("エラーが発生しました。" & vbCrLf &
                     ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             LogClass.OutDebugLog(strUser_Id & " " & ex.Message, "")
+            '請求基本・請求明細（児童）の削除・登録に失敗したら明細は書かずに取り消す（Data_Koushin で取り消し済みならそのまま）
+            If ncnConn_Koushin.State = ConnectionState.Open Then Data_Koushin_Rollback()
+            Exit Sub
         Finally
             objCmd.Dispose()
             If Not objRd Is Nothing Then
