@@ -345,6 +345,44 @@ Public Class CommonTests
     End Sub
 
     <Fact>
+    Public Sub DB復元は壊れた保存ファイルなら失敗を知らせDBのバージョンを戻す()
+        Dim strZip As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "common44_kowareta")).FullName, "db.zip")
+        Using zip As New ZipFile
+            zip.Password = "pass44"
+            zip.Encryption = EncryptionAlgorithm.WinZipAes256
+            zip.AddEntry("DB_DMP_FILE.dmp", "PGDMP壊れたファイル")
+            zip.Save(strZip)
+        End Using
+        Dim strVer As String = Sql("SELECT VERSION FROM DB_VERSION")
+
+        For intTry As Integer = 1 To 3
+            Dim menu As New Frm_Menu
+            menu.Show()
+            dicDialog(GetType(Frm_Dialog_DB)) = Sub(f)
+                DirectCast(f, Frm_Dialog_DB).txtPassWord.Text = "pass44"
+                DirectCast(f, Frm_Dialog_DB).btnExec.PerformClick()
+                CloseProgressWhenDone()
+            End Sub
+            Dim blnOpened As Boolean = False
+            Run(Sub() menu.btnDBHukugen.PerformClick(), strZip,
+                Function(f As Form)
+                    If f.Text <> "ファイルを選択してください" OrElse blnOpened Then Return False
+                    blnOpened = True
+                    Dim ofd As Object = GetType(Frm_Menu).GetField("ofdOpenFileDialog", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(menu)
+                    Dim fld = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ofd)
+                    DirectCast(fld("fileNameComboBox"), ComboBox).Text = strZip
+                    f.BeginInvoke(Sub() DirectCast(fld("openSaveButton"), Button).PerformClick())
+                    Return True
+                End Function)
+            NpgsqlConnection.ClearAllPools()
+            If Not dicDialog.ContainsKey(GetType(Frm_Dialog_DB)) Then Exit For
+        Next
+
+        Assert.Contains("エラーが発生しました。" & vbCrLf & "データベースの復元に失敗しました。", lstMsg)
+        Assert.Equal(strVer, Sql("SELECT VERSION FROM DB_VERSION"))
+    End Sub
+
+    <Fact>
     Public Sub 復元するzipは正しいパスワードでだけ開く()
         Dim strDir As String = Path.Combine(Path.GetTempPath(), "common44_unzip")
         Directory.CreateDirectory(strDir)

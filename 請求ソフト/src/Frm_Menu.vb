@@ -351,6 +351,8 @@ Public Class Frm_Menu
                     If FrmDialogProgress.ShowDialog(Me) = DialogResult.OK Then
                         Dim newForm = New Frm_Menu()
                         intFormCnt = 1
+                        'DB保存処理用のフラグを初期化する。
+                        IsUpdateDbException = False
                     End If
 
                 End If
@@ -612,8 +614,10 @@ Public Class Frm_Menu
                     psiProcessStartInfo.Arguments =
                             " " & "-U postgres -f " & strFilePath & " -F c -d SEIKYU_SOLNERA"
                 End If
-                ' PostgreSQLコマンドの実行
-                Process.Start(psiProcessStartInfo).WaitForExit()
+                ' PostgreSQLコマンドの実行（失敗時は空のファイルを圧縮せずエラーとする）
+                Dim prcDump As Process = Process.Start(psiProcessStartInfo)
+                prcDump.WaitForExit()
+                If prcDump.ExitCode <> 0 Then Throw New Exception("データベースの保存に失敗しました。")
 
                 Me.Invoke(New MethodInvoker(Sub() lblPassWord.Text = FrmSeikyuDB.PassWord))
 
@@ -666,8 +670,10 @@ Public Class Frm_Menu
                             psiProcessStartInfo.Arguments =
                                     " " & "-U postgres -f " & stBackUpFilePath & " -F c -d SEIKYU_SOLNERA"
                         End If
-                        ' PostgreSQLコマンドの実行
-                        Process.Start(psiProcessStartInfo).WaitForExit()
+                        ' PostgreSQLコマンドの実行（失敗時は復元を中止する）
+                        Dim prcDump As Process = Process.Start(psiProcessStartInfo)
+                        prcDump.WaitForExit()
+                        If prcDump.ExitCode <> 0 Then Throw New Exception("データベースの保存に失敗しました。")
                         Me.Invoke(New MethodInvoker(Sub() lblPassWord.Text = dtDbFukugen.Rows(0)("password")))
                         ' 指定して圧縮
                         ZipFile_Create(stBackUpFileBasePath & dtDbFukugen.Rows(0)("shoridate") & "_" & dtDbFukugen.Rows(0)("filename"))
@@ -745,13 +751,15 @@ Public Class Frm_Menu
 
                 If PortNo <> "" Then
                     psiRestoreStartInfo.Arguments =
-                            " -h localhost" & " " & "-p" & " " & PortNo & " -U postgres -c -d SEIKYU_SOLNERA " & strFilePath
+                            " -h localhost" & " " & "-p" & " " & PortNo & " -U postgres -c --if-exists -d SEIKYU_SOLNERA " & strFilePath
                 Else
                     psiRestoreStartInfo.Arguments =
-                            " -h localhost -p 5432 -U postgres -c -d SEIKYU_SOLNERA " & strFilePath
+                            " -h localhost -p 5432 -U postgres -c --if-exists -d SEIKYU_SOLNERA " & strFilePath
                 End If
-                ' PostgreSQLコマンドの実行
-                Process.Start(psiRestoreStartInfo).WaitForExit()
+                ' PostgreSQLコマンドの実行（失敗時はエラーとする）
+                Dim prcRestore As Process = Process.Start(psiRestoreStartInfo)
+                prcRestore.WaitForExit()
+                If prcRestore.ExitCode <> 0 Then Throw New Exception("データベースの復元に失敗しました。")
 
                 ncnShisetsuConn = New NpgsqlConnection(DBCONNECTION)
                 If (ncnShisetsuConn.State = ConnectionState.Closed) Then

@@ -426,6 +426,13 @@ Public Class Frm_Seikyu
             'プロセスが終了するまで待機 
             psProc.WaitForExit()
 
+            'DBバックアップに失敗した場合は削除を中止する
+            If psProc.ExitCode <> 0 Then
+                MessageBox.Show("エラーが発生しました。" & vbCrLf & "データベースの保存に失敗しました。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Me.Cursor = System.Windows.Forms.Cursors.Default
+                Exit Sub
+            End If
+
             'DBバックアップのZIPファイル作成。 ※zipファイル名は後から変更可能。
             Dim StrFileName_Zip As String = "請求データ削除時点のＤＢ保存データ"
             Dim strZipFilePath As String = strFilePath & Now.ToString("yyyyMMdd-HHmmss") & "_" & StrFileName_Zip & "_" & ndrShisetsuData("SHISETSU_NAME").ToString & ".zip"
