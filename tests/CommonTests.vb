@@ -519,4 +519,27 @@ Public Class CommonTests
         Assert.False(menu.Visible)
     End Sub
 
+    <Fact>
+    Public Sub 進捗画面は完了前にOKを押しても閉じない()
+        Dim frm As New Frm_Dialog_Progress
+        frm.btnOK.Visible = True
+        Dim intAtClose As Integer = -1
+        AddHandler frm.FormClosed, Sub() intAtClose = frm.prgProgressBar.Value
+        dicDialog(GetType(Frm_Dialog_Progress)) = Sub(f)
+            frm.btnOK.PerformClick()
+            '開いたままなら完了にしてもう一度押す
+            frm.BeginInvoke(Sub()
+                frm.prgProgressBar.Value = frm.prgProgressBar.Maximum
+                frm.btnOK.PerformClick()
+            End Sub)
+        End Sub
+        Dim dr As DialogResult
+        Run(Sub() dr = frm.ShowDialog())
+
+        Assert.Equal("データ送信処理が完了していません。" & vbCrLf & "もうしばらくお待ちください。", lstMsg.Single)
+        '完了後の OK で閉じ、結果は OK
+        Assert.Equal(frm.prgProgressBar.Maximum, intAtClose)
+        Assert.Equal(DialogResult.OK, dr)
+    End Sub
+
 End Class

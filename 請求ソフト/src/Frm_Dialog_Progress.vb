@@ -27,6 +27,7 @@ Public Class Frm_Dialog_Progress
                             MessageBoxIcon.Information)
             Exit Sub
         End If
+        Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
 End Class
