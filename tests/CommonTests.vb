@@ -304,18 +304,10 @@ Public Class CommonTests
         Assert.False(File.Exists(Path.Combine(Path.GetTempPath(), "DB_DMP_FILE.dmp")))
     End Sub
 
-    <Fact>
-    Public Sub DB復元は保存時点に戻し復元の記録を残す()
-        Dim strZip As String = Path.Combine(Path.GetTempPath(), "common44_fukugen.zip")
-        File.Delete(strZip)
-        Dim menu As New Frm_Menu
-        menu.Show()
-        DbHozon(menu, strZip, "pass44")
-        Sql("INSERT INTO M_USER (USER_ID, USER_NAME, USER_PASSWORD) VALUES (@U || 'x', '保存後', 'x')")
-
-        'Mono のファイル選択画面の操作が取りこぼされることがあるので、復元が始まらなければやり直す
+    ''' <summary>新しいメニューから strZip を DB復元する。Mono のファイル選択画面の操作が取りこぼされることがあるので、blnStarted が偽ならやり直す（3回まで）</summary>
+    Private Sub DbFukugen(ByVal strZip As String, ByVal blnStarted As Func(Of Boolean))
         For intTry As Integer = 1 To 3
-            menu = New Frm_Menu
+            Dim menu As New Frm_Menu
             menu.Show()
             dicDialog(GetType(Frm_Dialog_DB)) = Sub(f)
                 DirectCast(f, Frm_Dialog_DB).txtPassWord.Text = "pass44"
@@ -335,8 +327,20 @@ Public Class CommonTests
                     Return True
                 End Function)
             NpgsqlConnection.ClearAllPools()
-            If Sql("SELECT COUNT(*) FROM pg_tables WHERE tablename = 'db_fukugen'") > 0 Then Exit For
+            If blnStarted() Then Exit For
         Next
+    End Sub
+
+    <Fact>
+    Public Sub DB復元は保存時点に戻し復元の記録を残す()
+        Dim strZip As String = Path.Combine(Path.GetTempPath(), "common44_fukugen.zip")
+        File.Delete(strZip)
+        Dim menu As New Frm_Menu
+        menu.Show()
+        DbHozon(menu, strZip, "pass44")
+        Sql("INSERT INTO M_USER (USER_ID, USER_NAME, USER_PASSWORD) VALUES (@U || 'x', '保存後', 'x')")
+
+        DbFukugen(strZip, Function() Sql("SELECT COUNT(*) FROM pg_tables WHERE tablename = 'db_fukugen'") > 0)
         NpgsqlConnection.ClearAllPools()
 
         Assert.Equal(0L, Sql("SELECT COUNT(*) FROM M_USER WHERE USER_ID = @U || 'x'"))
@@ -355,28 +359,7 @@ Public Class CommonTests
         End Using
         Dim strVer As String = Sql("SELECT VERSION FROM DB_VERSION")
 
-        For intTry As Integer = 1 To 3
-            Dim menu As New Frm_Menu
-            menu.Show()
-            dicDialog(GetType(Frm_Dialog_DB)) = Sub(f)
-                DirectCast(f, Frm_Dialog_DB).txtPassWord.Text = "pass44"
-                DirectCast(f, Frm_Dialog_DB).btnExec.PerformClick()
-                CloseProgressWhenDone()
-            End Sub
-            Dim blnOpened As Boolean = False
-            Run(Sub() menu.btnDBHukugen.PerformClick(), strZip,
-                Function(f As Form)
-                    If f.Text <> "ファイルを選択してください" OrElse blnOpened Then Return False
-                    blnOpened = True
-                    Dim ofd As Object = GetType(Frm_Menu).GetField("ofdOpenFileDialog", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(menu)
-                    Dim fld = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ofd)
-                    DirectCast(fld("fileNameComboBox"), ComboBox).Text = strZip
-                    f.BeginInvoke(Sub() DirectCast(fld("openSaveButton"), Button).PerformClick())
-                    Return True
-                End Function)
-            NpgsqlConnection.ClearAllPools()
-            If Not dicDialog.ContainsKey(GetType(Frm_Dialog_DB)) Then Exit For
-        Next
+        DbFukugen(strZip, Function() Not dicDialog.ContainsKey(GetType(Frm_Dialog_DB)))
 
         Assert.Contains("エラーが発生しました。" & vbCrLf & "データベースの復元に失敗しました。", lstMsg)
         Assert.Equal(strVer, Sql("SELECT VERSION FROM DB_VERSION"))

@@ -323,9 +323,8 @@ Public Class JidouMasterTests
         End If
     End Sub
 
-    <Fact>
-    Public Sub 年度更新で4月からの履歴が作られる()
-        SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
+    ''' <summary>児童情報の画面から2025年度の年度更新を実行する</summary>
+    Private Sub NendoKoushin2025()
         Dim frm = OpenMaster()
         dicDialog(NameOf(Frm_Dialog_NendoKoushin)) = Sub(dlg)
                                                           Dim nendo = DirectCast(dlg, Frm_Dialog_NendoKoushin)
@@ -336,6 +335,12 @@ Public Class JidouMasterTests
         dicDialog(NameOf(Frm_Dialog_Progress)) = AddressOf CloseWhenDone
         frm.btnNendoKoushin.Enabled = True    '3月15日～5月31日に押せる
         frm.btnNendoKoushin.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub 年度更新で4月からの履歴が作られる()
+        SeedJidou(JIDOU, "202404", Nothing, #4/1/2024#)
+        NendoKoushin2025()
 
         Assert.Equal({"202404,202503,", "202504,,"}, Rireki(JIDOU))
     End Sub
@@ -346,16 +351,7 @@ Public Class JidouMasterTests
         SeedJidou(JIDOU, "202506", Nothing, #4/1/2024#)
         '長く使われたデータベースの児童マスタPK（16ビットに入らない値）
         Sql("UPDATE M_JIDOUJOHO SET SISETSUJIDOU_MASTER_PK = SISETSUJIDOU_MASTER_PK + 2000000000 WHERE SHISETSU_NO = @S")
-        Dim frm = OpenMaster()
-        dicDialog(NameOf(Frm_Dialog_NendoKoushin)) = Sub(dlg)
-                                                          Dim nendo = DirectCast(dlg, Frm_Dialog_NendoKoushin)
-                                                          nendo.dtpTaishouNendo.Value = #4/1/2025#
-                                                          nendo.btnKakunin.PerformClick()
-                                                      End Sub
-        dicDialog(NameOf(Frm_NendoKoushin_Confirm)) = Sub(dlg) DirectCast(dlg, Frm_NendoKoushin_Confirm).Button2.PerformClick()
-        dicDialog(NameOf(Frm_Dialog_Progress)) = AddressOf CloseWhenDone
-        frm.btnNendoKoushin.Enabled = True    '3月15日～5月31日に押せる
-        frm.btnNendoKoushin.PerformClick()
+        NendoKoushin2025()
 
         Assert.Equal({"202404,202503,", "202504,202505,", "202506,,"}, Rireki(JIDOU))
     End Sub
@@ -364,16 +360,7 @@ Public Class JidouMasterTests
     Public Sub 年度更新で4月開始の履歴の3号児童が3歳を過ぎると2号になり保育料が0になる()
         SeedJidou(JIDOU, "202504", Nothing, #4/1/2025#)
         Sql("UPDATE M_JIDOUJOHO SET NINTEI_KBN = '3', SHIKIJUN_HOIKURYO = 10000, RIYOUSHAFUTANGAKU = 8000 WHERE SHISETSU_NO = @S")
-        Dim frm = OpenMaster()
-        dicDialog(NameOf(Frm_Dialog_NendoKoushin)) = Sub(dlg)
-                                                          Dim nendo = DirectCast(dlg, Frm_Dialog_NendoKoushin)
-                                                          nendo.dtpTaishouNendo.Value = #4/1/2025#
-                                                          nendo.btnKakunin.PerformClick()
-                                                      End Sub
-        dicDialog(NameOf(Frm_NendoKoushin_Confirm)) = Sub(dlg) DirectCast(dlg, Frm_NendoKoushin_Confirm).Button2.PerformClick()
-        dicDialog(NameOf(Frm_Dialog_Progress)) = AddressOf CloseWhenDone
-        frm.btnNendoKoushin.Enabled = True    '3月15日～5月31日に押せる
-        frm.btnNendoKoushin.PerformClick()
+        NendoKoushin2025()
 
         Assert.Equal("2,0,0", Sql("SELECT TRIM(NINTEI_KBN) || ',' || SHIKIJUN_HOIKURYO || ',' || RIYOUSHAFUTANGAKU FROM M_JIDOUJOHO WHERE SHISETSU_NO = @S"))
     End Sub
